@@ -1,0 +1,45 @@
+Imports System.Web
+Imports System.Net
+Imports System.Net.Http
+Imports System.IO
+Imports Newtonsoft.Json
+Public Class utilitiez
+
+    Async Function GetRemoteFileSize(ByVal url As String) As Task(Of Integer)
+        Using client As HttpClient = New HttpClient()
+            Dim msg As HttpRequestMessage = New HttpRequestMessage()
+
+            ' HEAD returns headers only, so no body is downloaded.
+            msg.Method = New HttpMethod("HEAD")
+            msg.RequestUri = New Uri(url)
+
+            Using objR As HttpResponseMessage = Await client.SendAsync(msg, HttpCompletionOption.ResponseHeadersRead).ConfigureAwait(False)
+                Return objR.Content.Headers.ContentLength
+            End Using
+        End Using
+    End Function
+    Async Function LeerArchivoDeRemoteURL(strUrl As String, Optional intMaxSize As Integer = 10240) As Task(Of String)
+        ' These are process-wide settings; they affect every later connection in the application,
+        ' not just this request.
+        ServicePointManager.Expect100Continue = True
+        ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12
+
+        Using client As HttpClient = New HttpClient()
+            ' Range ends are inclusive, so this asks for bytes 0 through intMaxSize.
+            client.DefaultRequestHeaders.Range = New Headers.RangeHeaderValue(0, intMaxSize)
+            Dim oReq As HttpRequestMessage = New HttpRequestMessage()
+            oReq.RequestUri = New Uri(strUrl)
+            oReq.Method = HttpMethod.Get
+            Using objRes As HttpResponseMessage = Await client.SendAsync(oReq, HttpCompletionOption.ResponseHeadersRead).ConfigureAwait(False)
+                Dim s As IO.Stream = Await objRes.Content.ReadAsStreamAsync(), Leidos As Integer
+                Using s
+                    ' VB array bounds are inclusive, so this holds intMaxSize + 1 bytes (10241 by
+                    ' default), matching the inclusive Range header.
+                    Dim baSalida(0 To intMaxSize) As Byte
+                    Leidos = s.Read(baSalida, 0, baSalida.Length)
+                    Return System.Text.Encoding.UTF8.GetString(baSalida, 0, Leidos)
+                End Using
+            End Using
+        End Using
+    End Function
+End Class

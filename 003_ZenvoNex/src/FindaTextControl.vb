@@ -1,0 +1,105 @@
+Public Class AnimatorFlashingButton
+    Inherits RenneLin.Button.AnimatorFlashingButton
+
+End Class
+
+Public Class ColoredListBox
+    Inherits RenneLin.ListBox.ColoredListBox
+
+End Class
+
+''' <summary>
+''' This is the only class here that adds a member. The rest add nothing and behave exactly like
+''' their base controls.
+''' </summary>
+Public Class FlatComboBox
+    Inherits RenneLin.ComboBox.FlatComboBox
+
+    ''' <summary>
+    ''' Stored apart from the list. Setting it does not change the selection, and picking an
+    ''' item does not update it. It starts at 0 and takes any Integer, negatives included, since
+    ''' nothing here checks its range.
+    ''' </summary>
+    Public Property Value As Integer
+
+End Class
+
+Public Class RoundedPanelColoredBorder
+    Inherits RenneLin.Panel.RoundedPanelColoredBorder
+
+End Class
+
+Public Class GroupBoxWithTitle
+    Inherits RenneLin.GroupBox.GroupBoxWithTitle
+
+End Class
+
+Public Class FlashingButton
+    Inherits RenneLin.Button.FlashingButton
+
+End Class
+
+Public Class ColoredContextMenuStrip
+    Inherits RenneLin.ContextMenuStrip.ColoredContextMenuStrip
+
+End Class
+
+Public Class ColoredTrackbar
+    Inherits RenneLin.TrackBar.ColoredTrackbar
+
+End Class
+
+Public Class VistaTreeView
+    Inherits RenneLin.TreeView.VistaTreeView
+
+End Class
+
+Public Class TextboxWaterMaker
+    Inherits RenneLin.TextBox.TextboxWaterMaker
+
+End Class
+
+Public Class FlatColoredTabControl
+    Inherits RenneLin.TabControl.FlatColoredTabControl
+
+End Class
+
+Public Class RoundedColoredGroupBox
+    Inherits RenneLin.GroupBox.RoundedColoredGroupBox
+
+End Class
+
+Public Class SlimProgressPar
+    Inherits RenneLin.ProgressBar.SlimProgressPar
+
+End Class
+
+Public Class DragControl
+    Inherits RenneLin.Components.DragControl
+
+End Class
+
+Public Class ProgressIndicator
+    Inherits RenneLin.Indicator.ProgressIndicator
+
+End Class
+
+Public Class RoundedTextbox
+    Inherits RenneLin.TextBox.RoundedTextbox
+
+End Class
+
+Public Class TransparentIndicator
+    Inherits RenneLin.Indicator.TransparentIndicator
+
+End Class
+
+Public Class LinesCombobox
+    Inherits RenneLin.ComboBox.LinesCombobox
+
+End Class
+
+Public Class RoundFlatCheckbox
+    Inherits RenneLin.CheckBox.RoundFlatCheckbox
+
+End Class

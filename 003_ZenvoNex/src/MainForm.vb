@@ -1,0 +1,311 @@
+Imports CyteTec
+Imports LiteDB
+Imports RenneLin.ProgressBar
+Imports ZenvoNex.VideoThumbnailer
+
+Public Class MainForm
+    Private Sub B_close_Click(ByVal sender As Object, ByVal e As EventArgs) Handles B_close.Click
+        ' Settings are written back to the database before the form closes. The window has no
+        ' system border, so this button is the normal way out.
+        LoadSaveDB(DBEnum.Save)
+
+        Close()
+    End Sub
+
+    Private Sub B_Minimize_Click(ByVal sender As Object, ByVal e As EventArgs) Handles B_Minimize.Click
+        Me.WindowState = FormWindowState.Minimized
+    End Sub
+
+    Private Sub MainForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        ' The form has FormBorderStyle None, so dragging and double-click maximise come from
+        ' P_TITLE through DragControl.
+        Dim del = New DragControl With {.TargetControl = P_TITLE, .MaximiseOnDoubleClick = True}
+        ' This splitter's ControlToHide is P_UploadOutput, the panel holding the link grid, so
+        ' this flips that panel's shown state once at startup.
+        AnimatorSplitter1.ToggleState()
+        ' The Color mapping must be registered before CreateDB and LoadSaveDB touch LiteDB.
+        ' BsonMapper.Global is process-wide, so it applies to every later read and write.
+        initialisecolor()
+        ProgressIndicator1.Start()
+
+        CreateDB()
+        LoadSaveDB(DBEnum.Load)
+
+        ProgressIndicator1.Stop()
+
+        LoadSettings()
+    End Sub
+
+    Sub initialisecolor()
+        ' A Color is stored as the text "A,R,G,B". For example, opaque red becomes "255,255,0,0".
+        ' Reading strips quotes, splits on commas and needs four integer parts.
+        BsonMapper.Global.RegisterType(Of Color)(Function(g As Color) g.A.ToString & "," & g.R.ToString & "," & g.G.ToString & "," & g.B.ToString,
+                                                 Function(s As BsonValue)
+                                                     Dim p = s.ToString.Trim(""""c).Split(","c)
+                                                     Return Drawing.Color.FromArgb(CInt(p(0)), CInt(p(1)), CInt(p(2)), CInt(p(3)))
+                                                 End Function)
+    End Sub
+
+    ''' <summary>
+    ''' This seeds one document per collection on first run. LoadSaveDB reads id 1 from both, so the
+    ''' first insert must be the one it finds.
+    ''' </summary>
+    Sub CreateDB()
+        Try
+            Using db = New LiteDatabase(Application.StartupPath + "\Settings\ZenvoNexDB.db")
+                Dim opt = db.GetCollection(Of OptionsTable)("Options")
+                If db.CollectionExists("Options") = False Then
+                    opt.Insert(New OptionsTable With {.ImageServers = ImageServerDic()})
+                End If
+            End Using
+
+            Using db2 = New LiteDatabase(Application.StartupPath + "\Settings\ZenvoNexDB.db")
+                Dim str = db2.GetCollection(Of ArgumentSettingsCls)("Arguments")
+                If db2.CollectionExists("Arguments") = False Then
+                    str.Insert(New ArgumentSettingsCls)
+                End If
+            End Using
+        Catch ex As LiteException
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Options and argument settings are stored as separate collections in the same file. Only
+    ''' LiteException is caught and shown.
+    ''' </summary>
+    Sub LoadSaveDB(ByVal Action As DBEnum)
+        Try
+            Using db = New LiteDatabase(Application.StartupPath + "\Settings\ZenvoNexDB.db")
+                Dim opt = db.GetCollection(Of OptionsTable)("Options")
+                Select Case Action
+                    Case DBEnum.Load
+                        ReadOnlySettings.opt = opt.FindById(1)
+                        ' Only servers whose flag is True get a button. Buttons are appended
+                        ' without clearing, so Load runs once, from MainForm_Load.
+                        For Each i In ReadOnlySettings.opt.ImageServers
+                            If i.Value = False Then
+                                Continue For
+                            Else
+                                ToolStrip1_ImgServ.Items.Add(New ToolStripButton With {.Text = i.Key, .ToolTipText = i.Key, .Image = ImgServerIcon(i.Key), .DisplayStyle = ToolStripItemDisplayStyle.Image})
+                            End If
+                        Next
+                    Case DBEnum.Save
+                        ' Update only replaces a document whose id already exists. It never
+                        ' inserts one.
+                        opt.Update(ReadOnlySettings.opt)
+                End Select
+            End Using
+
+            Using db = New LiteDatabase(Application.StartupPath + "\Settings\ZenvoNexDB.db")
+                Dim str = db.GetCollection(Of ArgumentSettingsCls)("Arguments")
+                Select Case Action
+                    Case DBEnum.Load
+                        ReadOnlySettings.thumb = str.FindById(1)
+                    Case DBEnum.Save
+                        str.Update(ReadOnlySettings.thumb)
+                End Select
+            End Using
+        Catch ex As LiteException
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    Private Sub TSB_Opations_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TSB_Opations.Click
+        Dim n = New _opations
+        If n.ShowDialog = DialogResult.OK Then
+        End If
+    End Sub
+
+    Private Sub DataGridView1_CellMouseMove(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseMove
+        ' Indexes 2 and 3 are Col_Copy and Col_delete, following the AddRange order. The hand
+        ' cursor marks the clickable columns.
+        If DataGridView1.Columns.Item(e.ColumnIndex).Index = 2 OrElse DataGridView1.Columns.Item(e.ColumnIndex).Index = 3 Then
+            DataGridView1.Cursor = Cursors.Hand
+        Else
+            DataGridView1.Cursor = Cursors.Default
+        End If
+    End Sub
+
+    Private Sub DataGridView1_CellMouseLeave(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellMouseLeave
+        DataGridView1.Cursor = Cursors.Default
+    End Sub
+
+    Private Sub LoadSettings()
+        T_output.Text = ReadOnlySettings.thumb.OutputDir
+        CB_UseOutput.Checked = ReadOnlySettings.thumb.UseOutput
+        ' The property grid edits ReadOnlySettings.thumb in place, so edits reach the object that
+        ' is saved on close.
+        PropertyGridEx1.SelectedObject = ReadOnlySettings.thumb
+    End Sub
+
+    Private Sub B_SaveProfile_Click(sender As Object, e As EventArgs) Handles B_SaveProfile.Click
+        ' InputBox returns an empty string on cancel, so cancelling saves nothing.
+        Dim g As String = InputBox("Present Name:", "Save as...")
+        If String.IsNullOrEmpty(g) Then
+        Else
+            Try
+                ' Profiles are kept in PresentDB.db, apart from the main settings file. Each one
+                ' takes the next id after the current maximum.
+                Using db = New LiteDB.LiteDatabase(Application.StartupPath + "\Settings\PresentDB.db")
+                    Dim st As LiteDB.LiteCollection(Of ArgumentSettingsCls) = db.GetCollection(Of ArgumentSettingsCls)("Present")
+                    ReadOnlySettings.thumb._id = GetMaxIDinDatabase() + 1
+                    ReadOnlySettings.thumb._presentName = g
+                    Dim is1 = st.Insert(ReadOnlySettings.thumb)
+                End Using
+            Catch ex As LiteException
+                MsgBox(ex.Message)
+            End Try
+        End If
+    End Sub
+
+    Private Sub DD_Presents_DropDownOpening(sender As Object, e As EventArgs) Handles DD_Presents.DropDownOpening
+        ' The list is rebuilt on every opening so newly saved profiles appear. Default always
+        ' comes first.
+        DD_Presents.DropDownItems.Clear()
+        DD_Presents.DropDownItems.Add(Present_defultButton)
+        Present_profilesButton.ForEach(Sub(x) DD_Presents.DropDownItems.Add(x))
+    End Sub
+
+    Function Present_defultButton() As ToolStripItem
+        Dim de As New ToolStripMenuItem
+        de.Text = "Default"
+        de.ForeColor = Color.FromArgb(0, 97, 213)
+        AddHandler de.Click, Sub()
+                                 ' Default means a fresh ArgumentSettingsCls with its own initial
+                                 ' values, not a stored record.
+                                 ReadOnlySettings.thumb = New ArgumentSettingsCls
+                                 LoadSettings()
+                             End Sub
+        Return de
+    End Function
+
+    Function Present_profilesButton() As List(Of ToolStripItem)
+        Dim st As New List(Of ToolStripItem)
+        Try
+            Using db = New LiteDatabase(Application.StartupPath + "\Settings\PresentDB.db")
+                Dim xt = db.GetCollection(Of ArgumentSettingsCls)("Present")
+                For Each i In xt.FindAll()
+                    Dim de As New ToolStripMenuItem
+                    de.Text = i._presentName
+                    ' The profile id rides in Tag. The click handler opens its own database
+                    ' because the outer one is disposed by then.
+                    de.Tag = i._id
+                    de.ForeColor = Color.FromArgb(0, 97, 213)
+                    de.BackColor = Color.White
+                    AddHandler de.Click, Sub()
+                                             Try
+                                                 Using db2 = New LiteDatabase(Application.StartupPath + "\Settings\PresentDB.db")
+                                                     Dim st2 = db2.GetCollection(Of ArgumentSettingsCls)("Present")
+                                                     ReadOnlySettings.thumb = st2.FindById(CInt(de.Tag))
+                                                     LoadSettings()
+                                                     ' The loaded profile takes id 1, so the Update on
+                                                     ' close overwrites the Arguments record rather than
+                                                     ' looking for the profile's id.
+                                                     ReadOnlySettings.thumb._id = 1
+                                                 End Using
+                                             Catch ex As LiteException
+                                                 MsgBox(ex.Message)
+                                             End Try
+                                         End Sub
+                    st.Add(de)
+                Next
+            End Using
+            Return st
+        Catch ex As LiteException
+            MsgBox(ex.Message)
+        End Try
+    End Function
+
+    Private Sub B_DB_Click(sender As Object, e As EventArgs) Handles B_DB.Click
+        Using frm As New _Presents
+            If frm.ShowDialog = DialogResult.OK Then
+            End If
+        End Using
+    End Sub
+
+    Private Async Sub B_StartCreating_Click(ByVal sender As Object, ByVal e As EventArgs) Handles B_StartCreating.Click
+        Dim L = Await StartGenerating()
+        MsgBox(L.Value)
+    End Sub
+
+    Private Sub T_input_BTNButtonClicked(sender As Object, e As EventArgs) Handles T_input.BTNButtonClicked
+        Dim ofd As New OpenFileDialog With {.Title = "Select Video", .Filter = "Video Files |*.mp4;*.3gp;*.avi;*.mov;*.m2t;*.flv;*.m4v;*.mkv;*.mpeg;*.mpg;*.mts;*.vob;*.webm;*.ogv;*.rm;*.ts;*.asf;*.dv;", .Multiselect = False}
+        If ofd.ShowDialog = DialogResult.OK AndAlso Not String.IsNullOrEmpty(ofd.FileName) Then
+            T_input.Text = ofd.FileName
+        End If
+    End Sub
+
+    Private Sub T_input_DragOver(sender As Object, e As DragEventArgs) Handles T_input.DragOver
+        ' The Move effect is set only for file drops. Anything else keeps None and is refused.
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then e.Effect = DragDropEffects.Move
+    End Sub
+
+    Private Sub T_input_DragDrop(sender As Object, e As DragEventArgs) Handles T_input.DragDrop
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then
+            Dim files As String() = CType(e.Data.GetData(DataFormats.FileDrop), String())
+            ' When several files are dropped, only the first is used.
+            T_input.Text = files(0)
+        End If
+    End Sub
+
+    Private Sub T_output_BTNButtonClicked(sender As Object, e As EventArgs) Handles T_output.BTNButtonClicked
+        Dim fbd As New FolderBrowserDialog With {.Description = "Save to..."}
+        If fbd.ShowDialog = DialogResult.OK AndAlso Not String.IsNullOrEmpty(fbd.SelectedPath) Then
+            T_output.Text = fbd.SelectedPath
+        End If
+    End Sub
+
+    Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
+        If PictureBox1.Tag IsNot Nothing Then
+            ' Tag holds what Process.Start opens. Clicks do nothing until it is set.
+            Process.Start(PictureBox1.Tag)
+        End If
+    End Sub
+
+    Private Sub DataGridView1_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
+        ' A header click gives RowIndex -1 and is ignored.
+        If e.RowIndex = -1 Then
+        Else
+            If DataGridView1.Rows.Count <= 0 Then Exit Sub
+            Dim row As DataGridViewRow = DataGridView1.Rows(e.RowIndex)
+            Dim col As Integer = e.ColumnIndex
+            If col = DataGridView1.Columns("Col_Copy").Index Then
+                Clipboard.SetText(CStr(row.Cells("Col_imgUrl").Value))
+            ElseIf col = DataGridView1.Columns("Col_delete").Index Then
+                ' This removes the row from the grid only.
+                DataGridView1.Rows.Remove(row)
+            End If
+        End If
+    End Sub
+
+    Private Sub TSB_Log_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Using frm As New _Logging
+            If frm.ShowDialog = DialogResult.OK Then
+
+            End If
+        End Using
+    End Sub
+
+    Private Sub B_About_Click(sender As Object, e As EventArgs) Handles B_About.Click
+        Using frm As New _About
+            If frm.ShowDialog = DialogResult.OK Then
+
+            End If
+        End Using
+    End Sub
+
+    Private Sub B_Cache_Click(sender As Object, e As EventArgs) Handles B_Cache.Click
+        Dim frm As New _Cache
+        If frm.ShowDialog = DialogResult.OK Then
+
+        End If
+    End Sub
+
+    Private Sub B_Multiple_Click(sender As Object, e As EventArgs) Handles B_Multiple.Click
+        Dim frm As New _Multiple
+        If frm.ShowDialog = DialogResult.OK Then
+
+        End If
+    End Sub
+End Class
