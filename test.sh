@@ -10,8 +10,6 @@ set +e
 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" tests/*/bin/Debug/net48/*.Tests.dll -noappdomain -parallel none 2>&1 | tee "$log"
 rc=${PIPESTATUS[0]}
 set -e
-total=$(grep -oP 'Total: \K[0-9]+' "$log" | tail -1)
-failed=$(grep -oP 'Total: [0-9]+, Errors: [0-9]+, Failed: \K[0-9]+' "$log" | tail -1)
-errors=$(grep -oP 'Total: [0-9]+, Errors: \K[0-9]+' "$log" | tail -1)
-echo "$(( ${total:-0} - ${failed:-0} )) passed, $(( ${failed:-0} + ${errors:-0} )) failed"
+read -r passed failed < <(grep -oP 'Total: \K[0-9]+, Errors: [0-9]+, Failed: [0-9]+' "$log" | tr -d ',' | awk '{t+=$1; e+=$3; f+=$5} END {print t-f, f+e}')
+echo "${passed:-0} passed, ${failed:-0} failed"
 exit $rc
