@@ -91,4 +91,15 @@ Public Class ReportStatus
     Public Property TextStatus As String
     Public Property Finished As Boolean
     Public Property OperationStatus As Object
+
+    Sub New(Optional ProgressPercentage As Object = Nothing, Optional TextStatus As String = Nothing)
+        Me.ProgressPercentage = ProgressPercentage
+        Me.TextStatus = TextStatus
+    End Sub
+
+    Sub New(ProgressPercentage As Object, BytesTransferred As Object, TotalBytes As Object, TextStatus As String)
+        Me.New(ProgressPercentage, TextStatus)
+        Me.BytesTransferred = BytesTransferred
+        Me.TotalBytes = TotalBytes
+    End Sub
 End Class
