@@ -1,0 +1,646 @@
+#!/usr/bin/env python3
+# Local stand-in for the web services CyteTec and the program call: image, file, text and PDF
+# hosts, page archive/capture services, ezgif and the GitHub release feed read by GithubAppUpdate.
+# It is an HTTP proxy on 127.0.0.1 (plain http with absolute URLs, https through CONNECT with TLS
+# ended here, using per-host certificates from a local CA it makes under its data folder) and also
+# answers direct requests by their Host header. What each host does comes from rules/*.json (see
+# /work/notes/webcontract.md): uploads are kept and served back at the links it answers with.
+# It never contacts an outside address: a host without a rule answers 404.
+import argparse, html.parser, json, mimetypes, os, re, secrets, shutil, ssl
+import struct, subprocess, sys, tempfile, threading, time, urllib.parse, zlib
+from http.server import BaseHTTPRequestHandler, ThreadingHTTPServer
+
+HERE = os.path.dirname(os.path.abspath(__file__))
+DATA = os.environ.get('STANDIN_DATA') or os.path.join(HERE, '.data')
+RULES = os.environ.get('STANDIN_RULES') or os.path.join(HERE, 'rules')
+RELEASES = os.environ.get('STANDIN_RELEASES') or os.path.join(HERE, 'releases')
+
+
+# ---------------------------------------------------------------- certificates
+
+def ssl_run(*args, data=None):
+    subprocess.run(['openssl'] + list(args), input=data, check=True,
+                   stdout=subprocess.DEVNULL, stderr=subprocess.PIPE)
+
+
+def make_ca():
+    """Creates the local CA (ca.crt / ca.key) and the key shared by all host certificates."""
+    d = os.path.join(DATA, 'ca')
+    os.makedirs(os.path.join(d, 'hosts'), exist_ok=True)
+    crt, key = os.path.join(d, 'ca.crt'), os.path.join(d, 'ca.key')
+    if not os.path.exists(crt):
+        ssl_run('req', '-x509', '-newkey', 'rsa:2048', '-nodes', '-sha256', '-days', '3650',
+                '-keyout', key, '-out', crt, '-subj', '/CN=Stand-in Local CA/O=stubs-web',
+                '-addext', 'basicConstraints=critical,CA:TRUE',
+                '-addext', 'keyUsage=critical,keyCertSign,cRLSign')
+    if not os.path.exists(os.path.join(d, 'host.key')):
+        ssl_run('genrsa', '-out', os.path.join(d, 'host.key'), '2048')
+    return crt
+
+
+CERT_LOCK = threading.Lock()
+CONTEXTS = {}
+
+
+def host_context(host):
+    """An SSLContext with a certificate for host, signed by the local CA (made once, kept on disk)."""
+    with CERT_LOCK:
+        if host in CONTEXTS:
+            return CONTEXTS[host]
+        d = os.path.join(DATA, 'ca')
+        make_ca()
+        safe = re.sub(r'[^A-Za-z0-9._-]', '_', host)
+        crt = os.path.join(d, 'hosts', safe + '.crt')
+        if not os.path.exists(crt):
+            is_ip = re.fullmatch(r'[0-9.]+|[0-9a-fA-F:]+', host) is not None
+            with tempfile.TemporaryDirectory() as t:
+                ext, csr = os.path.join(t, 'ext.cnf'), os.path.join(t, 'host.csr')
+                with open(ext, 'w') as f:
+                    f.write('subjectAltName=%s:%s\nbasicConstraints=CA:FALSE\n'
+                            'keyUsage=critical,digitalSignature,keyEncipherment\n'
+                            'extendedKeyUsage=serverAuth\n' % ('IP' if is_ip else 'DNS', host))
+                ssl_run('req', '-new', '-key', os.path.join(d, 'host.key'), '-subj', '/CN=' + host[:64],
+                        '-out', csr)
+                ssl_run('x509', '-req', '-in', csr, '-CA', os.path.join(d, 'ca.crt'), '-CAkey',
+                        os.path.join(d, 'ca.key'), '-set_serial', '0x' + secrets.token_hex(12),
+                        '-days', '800', '-sha256', '-extfile', ext, '-out', crt + '.tmp')
+            os.replace(crt + '.tmp', crt)
+        ctx = ssl.SSLContext(ssl.PROTOCOL_TLS_SERVER)
+        ctx.minimum_version = ssl.TLSVersion.TLSv1
+        try:
+            ctx.set_ciphers('DEFAULT:@SECLEVEL=0')
+        except ssl.SSLError:
+            pass
+        ctx.load_cert_chain(crt, os.path.join(d, 'host.key'))
+        CONTEXTS[host] = ctx
+        return ctx
+
+
+# ---------------------------------------------------------------- stored items
+
+def item_dir(iid):
+    return os.path.join(DATA, 'items', re.sub(r'[^A-Za-z0-9_-]', '', iid) or '_')
+
+
+def store_item(data, name, ctype=None):
+    iid = secrets.token_hex(6)
+    d = item_dir(iid)
+    os.makedirs(d)
+    with open(os.path.join(d, 'data'), 'wb') as f:
+        f.write(data)
+    meta = {'id': iid, 'name': name or 'upload.bin', 'size': len(data),
+            'content_type': ctype or guess_type(name, data), 'time': time.time()}
+    with open(os.path.join(d, 'meta.json'), 'w') as f:
+        json.dump(meta, f)
+    return meta
+
+
+def load_item(iid):
+    d = item_dir(iid)
+    try:
+        with open(os.path.join(d, 'meta.json')) as f:
+            meta = json.load(f)
+        with open(os.path.join(d, 'data'), 'rb') as f:
+            return meta, f.read()
+    except OSError:
+        return None, None
+
+
+def guess_type(name, data):
+    t = mimetypes.guess_type(name or '')[0]
+    if t and not (name or '').endswith('.bin'):
+        return t
+    for magic, t in ((b'\x89PNG', 'image/png'), (b'\xff\xd8', 'image/jpeg'), (b'GIF8', 'image/gif'),
+                     (b'%PDF', 'application/pdf'), (b'PK\x03\x04', 'application/zip'),
+                     (b'\x1aE\xdf\xa3', 'video/webm'), (b'BM', 'image/bmp')):
+        if data.startswith(magic):
+            return t
+    if data[4:8] == b'ftyp':
+        return 'video/mp4'
+    head = data[:512].lstrip().lower()
+    if head.startswith((b'<!doctype html', b'<html')):
+        return 'text/html; charset=utf-8'
+    try:
+        data[:4096].decode('utf-8')
+        return 'text/plain; charset=utf-8'
+    except UnicodeDecodeError:
+        return 'application/octet-stream'
+
+
+# ---------------------------------------------------------------- request bodies
+
+def header_params(value):
+    """'form-data; name="a"; filename="b"' -> ('form-data', {'name': 'a', 'filename': 'b'})"""
+    parts = re.findall(r'''(?:[^;"]|"(?:\\.|[^"])*")+''', value or '')
+    main, params = (parts[0].strip().lower() if parts else ''), {}
+    for p in parts[1:]:
+        if '=' in p:
+            k, v = p.split('=', 1)
+            k, v = k.strip().lower(), v.strip()
+            if v.startswith('"') and v.endswith('"'):
+                v = re.sub(r'\\(.)', r'\1', v[1:-1])
+            if k.endswith('*'):
+                k, v = k[:-1], urllib.parse.unquote(v.split("'", 2)[-1])
+            params[k] = v
+    return main, params
+
+
+def parse_body(ctype, body, query):
+    """Returns (fields dict, files list of (field, filename, content_type, bytes), kind)."""
+    fields = dict(urllib.parse.parse_qsl(query, keep_blank_values=True))
+    files, main, params = [], *header_params(ctype)
+    if main.startswith('multipart/') and params.get('boundary'):
+        sep = b'--' + params['boundary'].encode()
+        for chunk in body.split(sep)[1:]:
+            if chunk.startswith(b'--'):
+                break
+            head, _, content = chunk.lstrip(b'\r\n').partition(b'\r\n\r\n')
+            if content.endswith(b'\r\n'):
+                content = content[:-2]
+            hdrs = {}
+            for line in head.decode('utf-8', 'replace').split('\r\n'):
+                if ':' in line:
+                    k, v = line.split(':', 1)
+                    hdrs[k.strip().lower()] = v.strip()
+            _, disp = header_params(hdrs.get('content-disposition', ''))
+            name = disp.get('name', '')
+            if 'filename' in disp:
+                files.append((name, disp['filename'], hdrs.get('content-type'), content))
+            else:
+                fields[name] = content.decode('utf-8', 'replace')
+        return fields, files, 'multipart'
+    if main == 'application/x-www-form-urlencoded':
+        form = urllib.parse.parse_qsl(body.decode('utf-8', 'replace'), keep_blank_values=True)
+        fields.update(form)
+        return fields, [(k, None, None, v.encode()) for k, v in form], 'form'
+    if 'json' in main or (body[:1] in (b'{', b'[') and not main.startswith(('text/', 'image/'))):
+        try:
+            doc = json.loads(body.decode('utf-8'))
+            if isinstance(doc, dict):
+                for k, v in doc.items():
+                    fields[k] = v if isinstance(v, str) else json.dumps(v)
+            return fields, [], 'json'
+        except ValueError:
+            pass
+    return fields, [], 'raw'
+
+
+def pick_upload(rule, fields, files, kind, body, ctype):
+    """What a store rule keeps: (bytes, file name or None, content type or None)."""
+    want = rule.get('field')
+    if want and want != '@path':
+        for f, fn, ct, data in files:
+            if f == want:
+                return data, fn, ct
+        if want in fields:
+            return fields[want].encode('utf-8'), None, None
+    if kind == 'multipart':
+        for f, fn, ct, data in files:
+            return data, fn, ct
+        vals = list(fields.values())
+        longs = [v for v in vals if len(v) >= 64 or '\n' in v]
+        if longs or vals:
+            return (longs or [max(vals, key=len)])[0].encode('utf-8'), None, None
+    if kind == 'form' and files:
+        return files[0][3], None, None
+    return body, None, (ctype or None) if kind == 'raw' and not ctype.startswith('application/x-www') else None
+
+
+# ---------------------------------------------------------------- conversions
+
+class TextOf(html.parser.HTMLParser):
+    BLOCK = {'p', 'div', 'br', 'li', 'tr', 'h1', 'h2', 'h3', 'h4', 'h5', 'h6', 'title', 'pre', 'table'}
+
+    def __init__(self):
+        super().__init__()
+        self.out, self.skip = [], 0
+
+    def handle_starttag(self, tag, attrs):
+        if tag in ('script', 'style', 'head'):
+            self.skip += tag != 'head'
+        if tag in self.BLOCK:
+            self.out.append('\n')
+        if tag == 'img':
+            alt = dict(attrs).get('alt') or dict(attrs).get('src')
+            if alt:
+                self.out.append('[image: %s]' % alt)
+
+    def handle_endtag(self, tag):
+        if tag in ('script', 'style'):
+            self.skip = max(0, self.skip - 1)
+        if tag in self.BLOCK:
+            self.out.append('\n')
+
+    def handle_data(self, d):
+        if not self.skip:
+            self.out.append(re.sub(r'\s+', ' ', d))
+
+
+def visible_text(data, ctype):
+    text = data.decode('utf-8', 'replace')
+    if 'html' in (ctype or '') or re.search(r'<(html|body|p|div|!doctype)\b', text[:2000], re.I):
+        p = TextOf()
+        p.feed(text)
+        text = ''.join(p.out)
+    lines = [l.strip() for l in text.replace('\r', '').split('\n')]
+    out = []
+    for l in lines:
+        if l or (out and out[-1]):
+            out.extend([l[i:i + 95] for i in range(0, len(l), 95)] or [''])
+    return out or ['']
+
+
+def image_to(data, fmt):
+    p = subprocess.run(['convert', '-', fmt + ':-'], input=data, capture_output=True)
+    return p.stdout if p.returncode == 0 and p.stdout else None
+
+
+def to_pdf(data, ctype):
+    """A PDF of the page/text: one Helvetica text page per 60 lines (images through ImageMagick)."""
+    if ctype.startswith('application/pdf'):
+        return data
+    if ctype.startswith('image/'):
+        got = image_to(data, 'pdf')
+        if got:
+            return got
+    lines = visible_text(data, ctype)
+    pages = [lines[i:i + 60] for i in range(0, len(lines), 60)]
+    objs = ['<< /Type /Catalog /Pages 2 0 R >>', None,
+            '<< /Type /Font /Subtype /Type1 /BaseFont /Helvetica /Encoding /WinAnsiEncoding >>']
+    kids = []
+    for page in pages:
+        esc = [l.encode('cp1252', 'replace').decode('latin-1').replace('\\', '\\\\')
+               .replace('(', '\\(').replace(')', '\\)') for l in page]
+        stream = 'BT /F1 10 Tf 12 TL 40 800 Td ' + ' '.join('(%s) Tj T*' % l for l in esc) + ' ET'
+        objs.append('<< /Length %d >>\nstream\n%s\nendstream' % (len(stream.encode('latin-1')), stream))
+        objs.append('<< /Type /Page /Parent 2 0 R /MediaBox [0 0 595 842] '
+                    '/Resources << /Font << /F1 3 0 R >> >> /Contents %d 0 R >>' % (len(objs)))
+        kids.append('%d 0 R' % len(objs))
+    objs[1] = '<< /Type /Pages /Kids [%s] /Count %d >>' % (' '.join(kids), len(kids))
+    out, offs = bytearray(b'%PDF-1.4\n'), []
+    for n, o in enumerate(objs, 1):
+        offs.append(len(out))
+        out += ('%d 0 obj\n%s\nendobj\n' % (n, o)).encode('latin-1')
+    xref = len(out)
+    out += ('xref\n0 %d\n0000000000 65535 f \n' % (len(objs) + 1)).encode()
+    out += b''.join(b'%010d 00000 n \n' % o for o in offs)
+    out += ('trailer\n<< /Size %d /Root 1 0 R >>\nstartxref\n%d\n%%%%EOF\n' % (len(objs) + 1, xref)).encode()
+    return bytes(out)
+
+
+def to_png(data, ctype):
+    """A picture of the page/text: its visible text drawn by ImageMagick (or a plain PNG of text marks)."""
+    if ctype.startswith('image/png'):
+        return data
+    if ctype.startswith('image/'):
+        got = image_to(data, 'png')
+        if got:
+            return got
+    lines = visible_text(data, ctype)[:80]
+    text = '\n'.join(lines).replace('\\', '\\\\').replace('%', '%%')
+    if shutil.which('convert'):
+        p = subprocess.run(['convert', '-size', '800x%d' % (20 + 16 * len(lines)), 'xc:white', '-fill', 'black',
+                            '-pointsize', '13', '-annotate', '+10+16', ' ' + text, 'png:-'], capture_output=True)
+        if p.returncode == 0 and p.stdout:
+            return p.stdout
+    w, h = 100, max(1, len(lines))   # fallback: one pixel per character, dark where it is not a space
+    raw = b''.join(b'\0' + bytes(0 if i < len(l) and l[i] != ' ' else 255 for i in range(w)) for l in lines)
+    chunk = lambda t, d: struct.pack('>I', len(d)) + t + d + struct.pack('>I', zlib.crc32(t + d) & 0xffffffff)
+    return (b'\x89PNG\r\n\x1a\n' + chunk(b'IHDR', struct.pack('>IIBBBBB', w, h, 8, 0, 0, 0, 0))
+            + chunk(b'IDAT', zlib.compress(raw)) + chunk(b'IEND', b''))
+
+
+# ---------------------------------------------------------------- rules and the release feed
+
+RULE_CACHE = {'key': None, 'rules': []}
+
+
+def load_rules():
+    try:
+        files = sorted(os.path.join(RULES, f) for f in os.listdir(RULES) if f.endswith('.json'))
+    except OSError:
+        files = []
+    key = [(f, os.path.getmtime(f)) for f in files]
+    if key != RULE_CACHE['key']:
+        rules = []
+        for f in files:
+            try:
+                with open(f, encoding='utf-8') as fh:
+                    got = json.load(fh)
+                rules.extend(got if isinstance(got, list) else [got])
+            except (OSError, ValueError) as e:
+                log('rules file %s skipped: %s' % (f, e))
+        RULE_CACHE.update(key=key, rules=rules)
+    return RULE_CACHE['rules']
+
+
+def host_matches(pattern, host):
+    pattern = pattern.lower()
+    if pattern.startswith('*.'):
+        return host == pattern[2:] or host.endswith(pattern[1:])
+    return host == pattern
+
+
+def find_rule(host, method, path):
+    best = None
+    for r in load_rules():
+        if host_matches(r.get('host', ''), host) and r.get('method', method).upper() == method \
+                and path.startswith(r.get('path', '/')):
+            if best is None or len(r.get('path', '/')) > len(best.get('path', '/')):
+                best = r
+    return best
+
+
+def version_key(tag):
+    return [int(n) for n in re.findall(r'\d+', tag)] or [-1], tag
+
+
+def find_dir(parent, name):
+    try:
+        return next((os.path.join(parent, d) for d in os.listdir(parent) if d.lower() == name.lower()), None)
+    except OSError:
+        return None
+
+
+def releases(owner, repo):
+    d = find_dir(RELEASES, owner)
+    d = d and find_dir(d, repo)
+    if not d:
+        return []
+    out = []
+    for tag in sorted(os.listdir(d), key=version_key, reverse=True):
+        td = os.path.join(d, tag)
+        if not os.path.isdir(td):
+            continue
+        assets = []
+        for a in sorted(os.listdir(td)):
+            p = os.path.join(td, a)
+            if os.path.isfile(p):
+                aid = zlib.crc32(('%s/%s/%s/%s' % (owner, repo, tag, a)).lower().encode())
+                assets.append({'id': aid, 'name': a, 'label': '', 'size': os.path.getsize(p),
+                               'content_type': mimetypes.guess_type(a)[0] or 'application/octet-stream',
+                               'state': 'uploaded', 'download_count': 0,
+                               'url': 'https://api.github.com/repos/%s/%s/releases/assets/%d' % (owner, repo, aid),
+                               'browser_download_url': 'https://github.com/%s/%s/releases/download/%s/%s'
+                                                       % (owner, repo, tag, urllib.parse.quote(a)),
+                               'path': p})
+        stamp = time.strftime('%Y-%m-%dT%H:%M:%SZ', time.gmtime(os.path.getmtime(td)))
+        out.append({'id': zlib.crc32(('%s/%s/%s' % (owner, repo, tag)).lower().encode()), 'tag_name': tag,
+                    'name': tag, 'draft': False, 'prerelease': False, 'created_at': stamp, 'published_at': stamp,
+                    'html_url': 'https://github.com/%s/%s/releases/tag/%s' % (owner, repo, tag),
+                    'body': '', 'assets': assets})
+    return out
+
+
+def public(rel):
+    return dict(rel, assets=[{k: v for k, v in a.items() if k != 'path'} for a in rel['assets']])
+
+
+def read_file(p):
+    with open(p, 'rb') as f:
+        return f.read()
+
+
+def github(host, method, path, accept):
+    """Release feed answers: (status, content type, bytes, extra headers) or None when not a feed path."""
+    if method not in ('GET', 'HEAD'):
+        return None
+    seg = [urllib.parse.unquote(s) for s in path.strip('/').split('/')]
+    j = lambda st, v: (st, 'application/json; charset=utf-8', json.dumps(v, indent=1).encode(), {})
+    nf = j(404, {'message': 'Not Found', 'documentation_url': 'https://docs.github.com/rest'})
+    if host == 'api.github.com' and len(seg) >= 4 and seg[0] == 'repos' and seg[3] == 'releases':
+        rels = releases(seg[1], seg[2])
+        rest = seg[4:]
+        if not rest:
+            return j(200, [public(r) for r in rels])
+        if rest == ['latest']:
+            return j(200, public(rels[0])) if rels else nf
+        if len(rest) == 2 and rest[0] == 'tags':
+            return next((j(200, public(r)) for r in rels if r['tag_name'] == rest[1]), nf)
+        if len(rest) == 2 and rest[0] == 'assets':
+            for r in rels:
+                for a in r['assets']:
+                    if str(a['id']) == rest[1]:
+                        if 'octet-stream' in (accept or ''):
+                            return 200, 'application/octet-stream', read_file(a['path']), \
+                                {'Content-Disposition': 'attachment; filename="%s"' % a['name']}
+                        return j(200, {k: v for k, v in a.items() if k != 'path'})
+        if len(rest) == 1 and rest[0].isdigit():
+            return next((j(200, public(r)) for r in rels if str(r['id']) == rest[0]), nf)
+        return nf
+    if host == 'github.com' and len(seg) == 6 and seg[2:4] == ['releases', 'download']:
+        for r in releases(seg[0], seg[1]):
+            if r['tag_name'] == seg[4]:
+                for a in r['assets']:
+                    if a['name'] == seg[5]:
+                        return 200, 'application/octet-stream', read_file(a['path']), \
+                            {'Content-Disposition': 'attachment; filename="%s"' % a['name']}
+        return 404, 'text/plain', b'Not Found', {}
+    return None
+
+
+# ---------------------------------------------------------------- answering
+
+def fill(value, ctx):
+    if isinstance(value, str):
+        if value == '{size}':
+            return ctx['size']
+        return re.sub(r'\{(field:[^{}]*|link|id|name|size|ext|host|url)\}', lambda m: str(
+            ctx['fields'].get(m.group(1)[6:], '') if m.group(1).startswith('field:') else ctx.get(m.group(1), '')),
+            value)
+    if isinstance(value, list):
+        return [fill(v, ctx) for v in value]
+    if isinstance(value, dict):
+        return {k: fill(v, ctx) for k, v in value.items()}
+    return value
+
+
+def serve_item(iid):
+    meta, data = load_item(iid)
+    if meta is None:
+        return 404, 'text/plain', b'Not Found', {}
+    return 200, meta['content_type'], data, {'Content-Disposition': 'inline; filename="%s"' % meta['name']}
+
+
+def dispatch(scheme, host, method, path, query, headers, body):
+    """The answer to one request: (status, content type, bytes, extra headers)."""
+    m = re.match(r'/standin/([A-Za-z0-9_-]+)(/|$)', path)
+    if m and method in ('GET', 'HEAD'):
+        return serve_item(m.group(1))
+    got = github(host, method, path, headers.get('Accept'))
+    if got:
+        return got
+    rule = find_rule(host, method, path)
+    if rule is None:
+        return 404, 'text/plain', ('stand-in: no rule for %s %s%s\n' % (method, host, path)).encode(), {}
+    ctype = headers.get('Content-Type', '')
+    fields, files, kind = parse_body(ctype, body, query)
+    action = rule.get('action', 'store')
+    if action == 'get':
+        want = rule.get('field')
+        iid = fields.get(want, '') if want else path[len(rule.get('path', '/')):].lstrip('/').split('/')[0]
+        return serve_item(iid)
+    if action == 'fetch':
+        if rule.get('field') == '@path':
+            url = urllib.parse.unquote(path[len(rule.get('path', '/')):]) + ('?' + query if query else '')
+        else:
+            url = fields.get(rule.get('field', 'url'), '')
+        st, fct, data, _ = fetch_local(url)
+        if st != 200:
+            return 404, 'text/plain', ('stand-in: cannot fetch %r (only what it serves itself)\n' % url).encode(), {}
+        src = os.path.basename(urllib.parse.urlsplit(url).path) or 'page.html'
+        conv = rule.get('convert')
+        if conv == 'pdf':
+            data, name, sct = to_pdf(data, fct), os.path.splitext(src)[0] + '.pdf', 'application/pdf'
+        elif conv == 'png':
+            data, name, sct = to_png(data, fct), os.path.splitext(src)[0] + '.png', 'image/png'
+        else:
+            name, sct = src, fct
+        meta = store_item(data, rule.get('name') or name, sct)
+        fields.setdefault('url', url)
+    else:
+        data, name, sct = pick_upload(rule, fields, files, kind, body, ctype)
+        meta = store_item(data, rule.get('name') or name or 'upload.bin', sct)
+    port = '' if (scheme, headers.get('_port')) in (('https', 443), ('http', 80)) else ':%s' % headers.get('_port')
+    ctx = {'id': meta['id'], 'name': meta['name'], 'size': meta['size'], 'host': host, 'fields': fields,
+           'ext': os.path.splitext(meta['name'])[1].lstrip('.'), 'url': fields.get('url', '')}
+    ctx['link'] = '%s://%s%s/standin/%s/%s' % (scheme, host, port, meta['id'], urllib.parse.quote(meta['name']))
+    reply = fill(rule.get('body', {'link': '{link}'}), ctx)
+    out = reply.encode('utf-8') if isinstance(reply, str) else json.dumps(reply).encode('utf-8')
+    rtype = rule.get('content_type') or ('text/plain; charset=utf-8' if isinstance(reply, str)
+                                          else 'application/json; charset=utf-8')
+    extra = {k: str(fill(v, ctx)) for k, v in rule.get('headers', {}).items()}
+    return int(rule.get('status', 200)), rtype, out, extra
+
+
+def fetch_local(url):
+    """GET of a URL answered by the stand-in itself (stored items, rule 'get' paths, release assets)."""
+    u = urllib.parse.urlsplit(url.strip())
+    if u.scheme not in ('http', 'https') or not u.hostname:
+        return 404, '', b'', {}
+    port = u.port or (443 if u.scheme == 'https' else 80)
+    return dispatch(u.scheme, u.hostname.lower(), 'GET', u.path or '/', u.query,
+                    {'_port': port, 'Accept': 'application/octet-stream'}, b'')
+
+
+def log(msg):
+    sys.stderr.write('[standin %s] %s\n' % (time.strftime('%H:%M:%S'), msg))
+    sys.stderr.flush()
+
+
+class SockWriter:
+    def __init__(self, sock):
+        self.sock = sock
+
+    def write(self, b):
+        self.sock.sendall(b)
+        return len(b)
+
+    def flush(self):
+        pass
+
+
+class Handler(BaseHTTPRequestHandler):
+    protocol_version = 'HTTP/1.1'
+    server_version = 'stand-in/1'
+    tls_host = None
+
+    def log_message(self, fmt, *args):
+        log('%s %s' % (self.tls_host and 'tls:' + self.tls_host or '', fmt % args))
+
+    def do_CONNECT(self):
+        host, _, port = self.path.rpartition(':')
+        host = (host or self.path).strip('[]').lower()
+        try:
+            ctx = host_context(host)
+        except (subprocess.CalledProcessError, ssl.SSLError, OSError) as e:
+            self.send_error(502, 'no certificate for %s: %s' % (host, e))
+            return
+        self.send_response(200, 'Connection established')
+        self.end_headers()
+        try:
+            conn = ctx.wrap_socket(self.connection, server_side=True)
+        except (ssl.SSLError, OSError) as e:
+            log('TLS handshake with client for %s failed: %s' % (host, e))
+            self.close_connection = True
+            return
+        self.connection, self.tls_host, self.tls_port = conn, host, int(port or 443)
+        self.rfile, self.wfile = conn.makefile('rb', -1), SockWriter(conn)
+        self.close_connection = False
+
+    def answer(self):
+        method = self.command
+        u = urllib.parse.urlsplit(self.path)
+        if self.tls_host:
+            scheme, host, port = 'https', self.tls_host, self.tls_port
+        elif u.scheme in ('http', 'https') and u.hostname:
+            scheme, host, port = u.scheme, u.hostname.lower(), u.port or (443 if u.scheme == 'https' else 80)
+        else:
+            hh = urllib.parse.urlsplit('//' + (self.headers.get('Host') or '127.0.0.1'))
+            scheme, host, port = 'http', (hh.hostname or '127.0.0.1').lower(), hh.port or 80
+        body = self.read_body()
+        hdrs = {k: v for k, v in self.headers.items()}
+        hdrs['_port'] = port
+        try:
+            st, ctype, data, extra = dispatch(scheme, host, method, u.path or '/', u.query, hdrs, body)
+        except Exception as e:  # report it to the client instead of dropping the connection
+            log('error: %r' % e)
+            st, ctype, data, extra = 500, 'text/plain', ('stand-in error: %r\n' % e).encode(), {}
+        rng = re.fullmatch(r'bytes=(\d*)-(\d*)', self.headers.get('Range', '').strip())
+        if st == 200 and rng and method == 'GET' and data and rng.group(0) != 'bytes=-':
+            a, b = rng.groups()
+            a, b = (int(a), min(int(b or len(data) - 1), len(data) - 1)) if a else (len(data) - int(b), len(data) - 1)
+            extra['Content-Range'] = 'bytes %d-%d/%d' % (a, b, len(data))
+            st, data = 206, data[a:b + 1]
+        self.send_response(st)
+        self.send_header('Content-Type', ctype)
+        self.send_header('Content-Length', str(len(data)))
+        self.send_header('Accept-Ranges', 'bytes')
+        for k, v in extra.items():
+            self.send_header(k, v)
+        if self.close_connection:
+            self.send_header('Connection', 'close')
+        self.end_headers()
+        if method != 'HEAD':
+            self.wfile.write(data)
+
+    def read_body(self):
+        if 'chunked' in self.headers.get('Transfer-Encoding', '').lower():
+            out = bytearray()
+            while True:
+                size = int(self.rfile.readline().split(b';')[0].strip() or b'0', 16)
+                if size == 0:
+                    while self.rfile.readline().strip():
+                        pass
+                    return bytes(out)
+                out += self.rfile.read(size)
+                self.rfile.readline()
+        n = int(self.headers.get('Content-Length') or 0)
+        return self.rfile.read(n) if n else b''
+
+    do_GET = do_POST = do_PUT = do_HEAD = do_DELETE = do_PATCH = do_OPTIONS = answer
+
+
+def main():
+    global DATA
+    ap = argparse.ArgumentParser(description='Local stand-in for the web services (see the top comment).')
+    ap.add_argument('--port', type=int, default=8888)
+    ap.add_argument('--data', help='data folder (default $STANDIN_DATA or stubs/web/.data)')
+    ap.add_argument('--make-ca', action='store_true', help='create the local CA, print its path and stop')
+    a = ap.parse_args()
+    DATA = os.path.abspath(a.data or DATA)
+    crt = make_ca()
+    if a.make_ca:
+        print(crt)
+        return
+    ThreadingHTTPServer.daemon_threads = True
+    srv = ThreadingHTTPServer(('127.0.0.1', a.port), Handler)
+    log('listening on 127.0.0.1:%d (data %s, rules %s, releases %s)' % (a.port, DATA, RULES, RELEASES))
+    try:
+        srv.serve_forever()
+    except KeyboardInterrupt:
+        pass
+
+
+if __name__ == '__main__':
+    main()
