@@ -8,7 +8,7 @@ Namespace TextBox
 ''' Composite control that paints only a rounded border. It hosts a watermark TextBox, which in turn
 ''' hosts the round button, so the button's coordinates are relative to the inner box.
 ''' </summary>
-Public Class TextboxAccessToken
+Partial Public Class TextboxAccessToken
     Inherits Control
 
 
@@ -425,16 +425,16 @@ Public Class TextboxAccessToken
     Private _ButtonFlashingNumbers As Integer = 1
     <Category("Button")>
     <DefaultValue("")>
-    Public Property ButtonContextMenu As ContextMenuStrip
+    Public Property ButtonContextMenu As Windows.Forms.ContextMenuStrip
         Get
             Return _ButtonContextMenu
         End Get
-        Set(value As ContextMenuStrip)
+        Set(value As Windows.Forms.ContextMenuStrip)
             _ButtonContextMenu = value
             Invalidate()
         End Set
     End Property
-    Private _ButtonContextMenu As ContextMenuStrip
+    Private _ButtonContextMenu As Windows.Forms.ContextMenuStrip
 
     Public Property ToolTipButton As String
         Get
@@ -672,7 +672,7 @@ Public Class TextboxAccessToken
 #Region "Flashing Button"
 
     Partial Public Class RoundedFlashingButton
-        Inherits Button
+        Inherits Windows.Forms.Button
 
         ''' <summary>
         ''' A Windows Forms timer (it raises Tick), so ticks run on the UI thread and can touch

@@ -130,7 +130,7 @@ Public Class TextboxButton : Inherits Control
 #End Region
 #Region "  Declarations  "
     Private WithEvents TB As New TBWMWaterMarkTBox
-    Public WithEvents BTN As New Button
+    Public WithEvents BTN As New Windows.Forms.Button
     Private _allowpassword As Boolean = False
     ''' <summary>
     ''' Same as the standard TextBox default.
