@@ -25,7 +25,7 @@ def ssl_run(*args, data=None):
 
 def make_ca():
     """Creates the local CA (ca.crt / ca.key) and the key shared by all host certificates."""
-    d = os.path.join(DATA, 'ca')
+    d = DATA
     os.makedirs(os.path.join(d, 'hosts'), exist_ok=True)
     crt, key = os.path.join(d, 'ca.crt'), os.path.join(d, 'ca.key')
     if not os.path.exists(crt):
@@ -47,7 +47,7 @@ def host_context(host):
     with CERT_LOCK:
         if host in CONTEXTS:
             return CONTEXTS[host]
-        d = os.path.join(DATA, 'ca')
+        d = DATA
         make_ca()
         safe = re.sub(r'[^A-Za-z0-9._-]', '_', host)
         crt = os.path.join(d, 'hosts', safe + '.crt')
@@ -188,7 +188,7 @@ def parse_body(ctype, body, query):
 def pick_upload(rule, fields, files, kind, body, ctype):
     """What a store rule keeps: (bytes, file name or None, content type or None)."""
     want = rule.get('field')
-    if want and want != '@path':
+    if want and want not in ('{rest}', '@path'):
         for f, fn, ct, data in files:
             if f == want:
                 return data, fn, ct
@@ -310,6 +310,19 @@ def to_png(data, ctype):
             + chunk(b'IDAT', zlib.compress(raw)) + chunk(b'IEND', b''))
 
 
+def to_cut(data, name, start, end):
+    """The part of a video from start to end seconds, cut (and encoded again) by ffmpeg."""
+    ext = os.path.splitext(name)[1] or '.mp4'
+    with tempfile.TemporaryDirectory() as t:
+        src, dst = os.path.join(t, 'in' + ext), os.path.join(t, 'out' + ext)
+        with open(src, 'wb') as f:
+            f.write(data)
+        span = ['-ss', str(float(start or 0))] + (['-to', str(float(end))] if end else [])
+        subprocess.run(['ffmpeg', '-v', 'error', '-y', '-i', src] + span + [dst],
+                       check=True, capture_output=True)
+        return read_file(dst)
+
+
 # ---------------------------------------------------------------- rules and the release feed
 
 RULE_CACHE = {'key': None, 'rules': []}
@@ -367,6 +380,7 @@ def releases(owner, repo):
     d = d and find_dir(d, repo)
     if not d:
         return []
+    owner, repo = os.path.basename(os.path.dirname(d)), os.path.basename(d)  # names as the folders spell them
     out = []
     for tag in sorted(os.listdir(d), key=version_key, reverse=True):
         td = os.path.join(d, tag)
@@ -481,8 +495,9 @@ def dispatch(scheme, host, method, path, query, headers, body):
         iid = fields.get(want, '') if want else path[len(rule.get('path', '/')):].lstrip('/').split('/')[0]
         return serve_item(iid)
     if action == 'fetch':
-        if rule.get('field') == '@path':
+        if rule.get('field') in ('{rest}', '@path'):
             url = urllib.parse.unquote(path[len(rule.get('path', '/')):]) + ('?' + query if query else '')
+            url = re.sub(r'^(https?):/+', r'\1://', url)  # a client's Uri may have merged the '//'
         else:
             url = fields.get(rule.get('field', 'url'), '')
         st, fct, data, _ = fetch_local(url)
@@ -494,6 +509,9 @@ def dispatch(scheme, host, method, path, query, headers, body):
             data, name, sct = to_pdf(data, fct), os.path.splitext(src)[0] + '.pdf', 'application/pdf'
         elif conv == 'png':
             data, name, sct = to_png(data, fct), os.path.splitext(src)[0] + '.png', 'image/png'
+        elif conv == 'cut':
+            data, name, sct = to_cut(data, src, fields.get(rule.get('from_field', 'new-start'), '0'),
+                                     fields.get(rule.get('to_field', 'new-end'), '')), src, fct
         else:
             name, sct = src, fct
         meta = store_item(data, rule.get('name') or name, sct)
@@ -509,6 +527,8 @@ def dispatch(scheme, host, method, path, query, headers, body):
     out = reply.encode('utf-8') if isinstance(reply, str) else json.dumps(reply).encode('utf-8')
     rtype = rule.get('content_type') or ('text/plain; charset=utf-8' if isinstance(reply, str)
                                           else 'application/json; charset=utf-8')
+    if rule.get('body') == '{content}':  # the stored (converted) bytes themselves
+        out, rtype = data, rule.get('content_type') or meta['content_type']
     extra = {k: str(fill(v, ctx)) for k, v in rule.get('headers', {}).items()}
     return int(rule.get('status', 200)), rtype, out, extra
 
