@@ -30,21 +30,21 @@ Public Class DataGridViewLogRow
 
         Select Case tsk
 
-            Case LoggingTable.LoggingEnum.DT_THUMBNAILER_PERFORMED_USER_CREATE_NEW_FOLDER
+            Case LoggingTable.LoggingEnum.Create
                 Return My.Resources.folder_16
-            Case LoggingTable.LoggingEnum.DT_THUMBNAILER_PERFORMED_USER_DELETED_FILE
+            Case LoggingTable.LoggingEnum.Delete
                 Return My.Resources.log_delete_16
-            Case LoggingTable.LoggingEnum.DT_THUMBNAILER_PERFORMED_USER_SEND_TO_FOLDER_LOGIN
+            Case LoggingTable.LoggingEnum.Send
                 Return My.Resources.log_send_16
-            Case LoggingTable.LoggingEnum.DT_THUMBNAILER_PERFORMED_USER_ADD_TO_SHARE_LINK
+            Case LoggingTable.LoggingEnum.FileSharingUrl
                 Return My.Resources.log_share_16
-            Case LoggingTable.LoggingEnum.DT_THUMBNAILER_PERFORMED_USER_UNSHARE_FILEFOLDER
+            Case LoggingTable.LoggingEnum.UnShare
                 Return My.Resources.log_unshare_16
-            Case LoggingTable.LoggingEnum.DT_THUMBNAILER_PERFORMED_USER_UNKNOWN_EVENT
+            Case LoggingTable.LoggingEnum.Unknown
                 Return My.Resources.log_unknown_16
-            Case LoggingTable.LoggingEnum.DT_THUMBNAILER_PERFORMED_USER_UPLOAD_WITH_TOKEN
+            Case LoggingTable.LoggingEnum.Upload
                 Return My.Resources.log_upload_16
-            Case LoggingTable.LoggingEnum.DT_THUMBNAILER_PERFORMED_USER_LOGIN
+            Case LoggingTable.LoggingEnum.Login
                 Return My.Resources.log_login_16
         End Select
 

@@ -15,7 +15,7 @@ Public Class _Cache
     'save thumb to Db
     Public Shared Function InsertThumbToDB(PosterByteArray As Byte(), PosterName As String) As Boolean
         Try
-            Dim dbName = Application.StartupPath & "\Settings\Thumbs"
+            Dim dbName = Path.Combine(Application.StartupPath, "Settings", "Thumbs")
             ' MapSize is 1073741824 bytes, that is 1024 × 1024 × 1024 = 1 GiB, the most the thumb
             ' store can grow to. One named database, "mThumb", is all it holds.
             Dim config = New EnvironmentConfiguration() With {.MapSize = 1073741824L, .MaxDatabases = 1}
@@ -44,7 +44,7 @@ Public Class _Cache
         ' environment.
         If Not Directory.Exists(Application.StartupPath & "\Settings\Thumbs") Then Return Nothing
         Try
-            Dim dbName = Application.StartupPath & "\Settings\Thumbs"
+            Dim dbName = Path.Combine(Application.StartupPath, "Settings", "Thumbs")
             Dim config = New EnvironmentConfiguration() With {.MapSize = 1073741824L, .MaxDatabases = 1}
             Using env = New LightningEnvironment(dbName, config)
                 If Not env.IsOpened Then env.Open(EnvironmentOpenFlags.NoSync, UnixAccessMode.Default)
@@ -53,7 +53,8 @@ Public Class _Cache
                     ' Without the Create flag, a missing "mThumb" raises LightningException, which
                     ' ends in the message box.
                     Using db = tx.OpenDatabase("mThumb", New DatabaseConfiguration With {.Flags = DatabaseOpenFlags.None})
-                        Dim buffer() As Byte = tx.Get(db, Text.Encoding.UTF8.GetBytes(ThumbName))
+                        Dim got = tx.Get(db, Text.Encoding.UTF8.GetBytes(ThumbName))
+                        Dim buffer() As Byte = If(got.resultCode = MDBResultCode.Success, got.value.CopyToNewArray(), Nothing)
                         ' The MemoryStream must stay open, because a GDI+ image keeps reading from
                         ' its stream for as long as the image lives.
                         Return If(buffer Is Nothing, Nothing, Image.FromStream(New MemoryStream(buffer)))
@@ -68,7 +69,7 @@ Public Class _Cache
     Public Shared Function IsSmallThumbExistInDB(ThumbName As String) As Boolean
         If Not Directory.Exists(Application.StartupPath & "\Settings\Thumbs") Then Return False
         Try
-            Dim dbName = Application.StartupPath & "\Settings\Thumbs"
+            Dim dbName = Path.Combine(Application.StartupPath, "Settings", "Thumbs")
             Dim config = New EnvironmentConfiguration() With {.MapSize = 1073741824L, .MaxDatabases = 4}
             Using env = New LightningEnvironment(dbName, config)
                 ' The environment is opened read-only, so this check never creates or changes the

@@ -72,7 +72,7 @@ Public Class _Multiple
 
     Select Case e.ColumnIndex
       Case Col_Open.Index
-        Dim pathfull = row.Cells(Col_Open.Index).Tag
+        Dim pathfull = row.Tag
         If pathfull Is Nothing OrElse Not IO.File.Exists(pathfull) Then Exit Sub
         ' The /select switch opens the containing folder with the file highlighted; the quotes
         ' keep paths with spaces intact.
