@@ -6,8 +6,8 @@
 # answers direct requests by their Host header. What each host does comes from rules/*.json (see
 # /work/notes/webcontract.md): uploads are kept and served back at the links it answers with.
 # It never contacts an outside address: a host without a rule answers 404.
-import argparse, html.parser, json, mimetypes, os, re, secrets, shutil, ssl
-import struct, subprocess, sys, tempfile, threading, time, urllib.parse, zlib
+import argparse, html.parser, json, mimetypes, os, re, secrets, ssl
+import subprocess, sys, tempfile, threading, time, urllib.parse, zlib
 from http.server import BaseHTTPRequestHandler, ThreadingHTTPServer
 
 HERE = os.path.dirname(os.path.abspath(__file__))
@@ -15,13 +15,11 @@ DATA = os.environ.get('STANDIN_DATA') or os.path.join(HERE, '.data')
 RULES = os.environ.get('STANDIN_RULES') or os.path.join(HERE, 'rules')
 RELEASES = os.environ.get('STANDIN_RELEASES') or os.path.join(HERE, 'releases')
 
-
 # ---------------------------------------------------------------- certificates
 
 def ssl_run(*args, data=None):
     subprocess.run(['openssl'] + list(args), input=data, check=True,
                    stdout=subprocess.DEVNULL, stderr=subprocess.PIPE)
-
 
 def make_ca():
     """Creates the local CA (ca.crt / ca.key) and the key shared by all host certificates."""
@@ -30,17 +28,15 @@ def make_ca():
     crt, key = os.path.join(d, 'ca.crt'), os.path.join(d, 'ca.key')
     if not os.path.exists(crt):
         ssl_run('req', '-x509', '-newkey', 'rsa:2048', '-nodes', '-sha256', '-days', '3650',
-                '-keyout', key, '-out', crt, '-subj', '/CN=Stand-in Local CA/O=stubs-web',
+                '-keyout', key, '-out', crt, '-subj', '/CN=Stand-in Local CA %s/O=stubs-web' % secrets.token_hex(4),  # own name: stores key by subject
                 '-addext', 'basicConstraints=critical,CA:TRUE',
                 '-addext', 'keyUsage=critical,keyCertSign,cRLSign')
     if not os.path.exists(os.path.join(d, 'host.key')):
         ssl_run('genrsa', '-out', os.path.join(d, 'host.key'), '2048')
     return crt
 
-
 CERT_LOCK = threading.Lock()
 CONTEXTS = {}
-
 
 def host_context(host):
     """An SSLContext with a certificate for host, signed by the local CA (made once, kept on disk)."""
@@ -75,12 +71,10 @@ def host_context(host):
         CONTEXTS[host] = ctx
         return ctx
 
-
 # ---------------------------------------------------------------- stored items
 
 def item_dir(iid):
     return os.path.join(DATA, 'items', re.sub(r'[^A-Za-z0-9_-]', '', iid) or '_')
-
 
 def store_item(data, name, ctype=None):
     iid = secrets.token_hex(6)
@@ -94,7 +88,6 @@ def store_item(data, name, ctype=None):
         json.dump(meta, f)
     return meta
 
-
 def load_item(iid):
     d = item_dir(iid)
     try:
@@ -105,27 +98,23 @@ def load_item(iid):
     except OSError:
         return None, None
 
-
 def guess_type(name, data):
     t = mimetypes.guess_type(name or '')[0]
     if t and not (name or '').endswith('.bin'):
         return t
     for magic, t in ((b'\x89PNG', 'image/png'), (b'\xff\xd8', 'image/jpeg'), (b'GIF8', 'image/gif'),
-                     (b'%PDF', 'application/pdf'), (b'PK\x03\x04', 'application/zip'),
-                     (b'\x1aE\xdf\xa3', 'video/webm'), (b'BM', 'image/bmp')):
-        if data.startswith(magic):
+                     (b'%PDF', 'application/pdf'), (b'PK\x03\x04', 'application/zip'), (b'BM', 'image/bmp'),
+                     (b'\x1aE\xdf\xa3', 'video/webm'), (b'<!doctype html', 'text/html; charset=utf-8'),
+                     (b'<html', 'text/html; charset=utf-8')):
+        if data[:512].lstrip().lower().startswith(magic.lower()):
             return t
     if data[4:8] == b'ftyp':
         return 'video/mp4'
-    head = data[:512].lstrip().lower()
-    if head.startswith((b'<!doctype html', b'<html')):
-        return 'text/html; charset=utf-8'
     try:
         data[:4096].decode('utf-8')
         return 'text/plain; charset=utf-8'
     except UnicodeDecodeError:
         return 'application/octet-stream'
-
 
 # ---------------------------------------------------------------- request bodies
 
@@ -143,7 +132,6 @@ def header_params(value):
                 k, v = k[:-1], urllib.parse.unquote(v.split("'", 2)[-1])
             params[k] = v
     return main, params
-
 
 def parse_body(ctype, body, query):
     """Returns (fields dict, files list of (field, filename, content_type, bytes), kind)."""
@@ -184,7 +172,6 @@ def parse_body(ctype, body, query):
             pass
     return fields, [], 'raw'
 
-
 def pick_upload(rule, fields, files, kind, body, ctype):
     """What a store rule keeps: (bytes, file name or None, content type or None)."""
     want = rule.get('field')
@@ -205,41 +192,30 @@ def pick_upload(rule, fields, files, kind, body, ctype):
         return files[0][3], None, None
     return body, None, (ctype or None) if kind == 'raw' and not ctype.startswith('application/x-www') else None
 
-
 # ---------------------------------------------------------------- conversions
 
 class TextOf(html.parser.HTMLParser):
+    """The visible text of a page: no script/style, a line break at block tags, [image: alt] for pictures."""
     BLOCK = {'p', 'div', 'br', 'li', 'tr', 'h1', 'h2', 'h3', 'h4', 'h5', 'h6', 'title', 'pre', 'table'}
-
-    def __init__(self):
-        super().__init__()
-        self.out, self.skip = [], 0
+    out, skip = None, 0
 
     def handle_starttag(self, tag, attrs):
-        if tag in ('script', 'style', 'head'):
-            self.skip += tag != 'head'
-        if tag in self.BLOCK:
-            self.out.append('\n')
-        if tag == 'img':
-            alt = dict(attrs).get('alt') or dict(attrs).get('src')
-            if alt:
-                self.out.append('[image: %s]' % alt)
+        self.skip += tag in ('script', 'style')
+        self.out.append('\n' if tag in self.BLOCK else '[image: %s]' % (dict(attrs).get('alt') or 'picture')
+                        if tag == 'img' else '')
 
     def handle_endtag(self, tag):
-        if tag in ('script', 'style'):
-            self.skip = max(0, self.skip - 1)
-        if tag in self.BLOCK:
-            self.out.append('\n')
+        self.skip = max(0, self.skip - (tag in ('script', 'style')))
+        self.out.append('\n' if tag in self.BLOCK else '')
 
     def handle_data(self, d):
-        if not self.skip:
-            self.out.append(re.sub(r'\s+', ' ', d))
-
+        self.out.append('' if self.skip else re.sub(r'\s+', ' ', d))
 
 def visible_text(data, ctype):
     text = data.decode('utf-8', 'replace')
     if 'html' in (ctype or '') or re.search(r'<(html|body|p|div|!doctype)\b', text[:2000], re.I):
         p = TextOf()
+        p.out = []
         p.feed(text)
         text = ''.join(p.out)
     lines = [l.strip() for l in text.replace('\r', '').split('\n')]
@@ -249,11 +225,9 @@ def visible_text(data, ctype):
             out.extend([l[i:i + 95] for i in range(0, len(l), 95)] or [''])
     return out or ['']
 
-
 def image_to(data, fmt):
     p = subprocess.run(['convert', '-', fmt + ':-'], input=data, capture_output=True)
     return p.stdout if p.returncode == 0 and p.stdout else None
-
 
 def to_pdf(data, ctype):
     """A PDF of the page/text: one Helvetica text page per 60 lines (images through ImageMagick)."""
@@ -287,9 +261,8 @@ def to_pdf(data, ctype):
     out += ('trailer\n<< /Size %d /Root 1 0 R >>\nstartxref\n%d\n%%%%EOF\n' % (len(objs) + 1, xref)).encode()
     return bytes(out)
 
-
 def to_png(data, ctype):
-    """A picture of the page/text: its visible text drawn by ImageMagick (or a plain PNG of text marks)."""
+    """A picture of the page/text: its visible text drawn by ImageMagick."""
     if ctype.startswith('image/png'):
         return data
     if ctype.startswith('image/'):
@@ -298,17 +271,9 @@ def to_png(data, ctype):
             return got
     lines = visible_text(data, ctype)[:80]
     text = '\n'.join(lines).replace('\\', '\\\\').replace('%', '%%')
-    if shutil.which('convert'):
-        p = subprocess.run(['convert', '-size', '800x%d' % (20 + 16 * len(lines)), 'xc:white', '-fill', 'black',
-                            '-pointsize', '13', '-annotate', '+10+16', ' ' + text, 'png:-'], capture_output=True)
-        if p.returncode == 0 and p.stdout:
-            return p.stdout
-    w, h = 100, max(1, len(lines))   # fallback: one pixel per character, dark where it is not a space
-    raw = b''.join(b'\0' + bytes(0 if i < len(l) and l[i] != ' ' else 255 for i in range(w)) for l in lines)
-    chunk = lambda t, d: struct.pack('>I', len(d)) + t + d + struct.pack('>I', zlib.crc32(t + d) & 0xffffffff)
-    return (b'\x89PNG\r\n\x1a\n' + chunk(b'IHDR', struct.pack('>IIBBBBB', w, h, 8, 0, 0, 0, 0))
-            + chunk(b'IDAT', zlib.compress(raw)) + chunk(b'IEND', b''))
-
+    p = subprocess.run(['convert', '-size', '800x%d' % (20 + 16 * len(lines)), 'xc:white', '-fill', 'black',
+                        '-pointsize', '13', '-annotate', '+10+16', ' ' + text, 'png:-'], capture_output=True, check=True)
+    return p.stdout
 
 def to_cut(data, name, start, end):
     """The part of a video from start to end seconds, cut (and encoded again) by ffmpeg."""
@@ -322,11 +287,9 @@ def to_cut(data, name, start, end):
                        check=True, capture_output=True)
         return read_file(dst)
 
-
 # ---------------------------------------------------------------- rules and the release feed
 
 RULE_CACHE = {'key': None, 'rules': []}
-
 
 def load_rules():
     try:
@@ -346,13 +309,11 @@ def load_rules():
         RULE_CACHE.update(key=key, rules=rules)
     return RULE_CACHE['rules']
 
-
 def host_matches(pattern, host):
     pattern = pattern.lower()
     if pattern.startswith('*.'):
         return host == pattern[2:] or host.endswith(pattern[1:])
     return host == pattern
-
 
 def find_rule(host, method, path):
     best = None
@@ -363,17 +324,14 @@ def find_rule(host, method, path):
                 best = r
     return best
 
-
 def version_key(tag):
     return [int(n) for n in re.findall(r'\d+', tag)] or [-1], tag
-
 
 def find_dir(parent, name):
     try:
         return next((os.path.join(parent, d) for d in os.listdir(parent) if d.lower() == name.lower()), None)
     except OSError:
         return None
-
 
 def releases(owner, repo):
     d = find_dir(RELEASES, owner)
@@ -405,15 +363,16 @@ def releases(owner, repo):
                     'body': '', 'assets': assets})
     return out
 
-
 def public(rel):
     return dict(rel, assets=[{k: v for k, v in a.items() if k != 'path'} for a in rel['assets']])
-
 
 def read_file(p):
     with open(p, 'rb') as f:
         return f.read()
 
+def download(asset):
+    return 200, 'application/octet-stream', read_file(asset['path']), \
+        {'Content-Disposition': 'attachment; filename="%s"' % asset['name']}
 
 def github(host, method, path, accept):
     """Release feed answers: (status, content type, bytes, extra headers) or None when not a feed path."""
@@ -431,27 +390,15 @@ def github(host, method, path, accept):
             return j(200, public(rels[0])) if rels else nf
         if len(rest) == 2 and rest[0] == 'tags':
             return next((j(200, public(r)) for r in rels if r['tag_name'] == rest[1]), nf)
-        if len(rest) == 2 and rest[0] == 'assets':
-            for r in rels:
-                for a in r['assets']:
-                    if str(a['id']) == rest[1]:
-                        if 'octet-stream' in (accept or ''):
-                            return 200, 'application/octet-stream', read_file(a['path']), \
-                                {'Content-Disposition': 'attachment; filename="%s"' % a['name']}
-                        return j(200, {k: v for k, v in a.items() if k != 'path'})
-        if len(rest) == 1 and rest[0].isdigit():
-            return next((j(200, public(r)) for r in rels if str(r['id']) == rest[0]), nf)
-        return nf
+        asset = next((a for r in rels for a in r['assets'] if rest == ['assets', str(a['id'])]), None)
+        if asset and 'octet-stream' in (accept or ''):
+            return download(asset)
+        return j(200, {k: v for k, v in asset.items() if k != 'path'}) if asset else nf
     if host == 'github.com' and len(seg) == 6 and seg[2:4] == ['releases', 'download']:
-        for r in releases(seg[0], seg[1]):
-            if r['tag_name'] == seg[4]:
-                for a in r['assets']:
-                    if a['name'] == seg[5]:
-                        return 200, 'application/octet-stream', read_file(a['path']), \
-                            {'Content-Disposition': 'attachment; filename="%s"' % a['name']}
-        return 404, 'text/plain', b'Not Found', {}
+        asset = next((a for r in releases(seg[0], seg[1]) for a in r['assets'] if [r['tag_name'], a['name']] == seg[4:]),
+                     None)
+        return download(asset) if asset else (404, 'text/plain', b'Not Found', {})
     return None
-
 
 # ---------------------------------------------------------------- answering
 
@@ -468,13 +415,11 @@ def fill(value, ctx):
         return {k: fill(v, ctx) for k, v in value.items()}
     return value
 
-
 def serve_item(iid):
     meta, data = load_item(iid)
     if meta is None:
         return 404, 'text/plain', b'Not Found', {}
     return 200, meta['content_type'], data, {'Content-Disposition': 'inline; filename="%s"' % meta['name']}
-
 
 def dispatch(scheme, host, method, path, query, headers, body):
     """The answer to one request: (status, content type, bytes, extra headers)."""
@@ -532,7 +477,6 @@ def dispatch(scheme, host, method, path, query, headers, body):
     extra = {k: str(fill(v, ctx)) for k, v in rule.get('headers', {}).items()}
     return int(rule.get('status', 200)), rtype, out, extra
 
-
 def fetch_local(url):
     """GET of a URL answered by the stand-in itself (stored items, rule 'get' paths, release assets)."""
     u = urllib.parse.urlsplit(url.strip())
@@ -542,23 +486,9 @@ def fetch_local(url):
     return dispatch(u.scheme, u.hostname.lower(), 'GET', u.path or '/', u.query,
                     {'_port': port, 'Accept': 'application/octet-stream'}, b'')
 
-
 def log(msg):
     sys.stderr.write('[standin %s] %s\n' % (time.strftime('%H:%M:%S'), msg))
     sys.stderr.flush()
-
-
-class SockWriter:
-    def __init__(self, sock):
-        self.sock = sock
-
-    def write(self, b):
-        self.sock.sendall(b)
-        return len(b)
-
-    def flush(self):
-        pass
-
 
 class Handler(BaseHTTPRequestHandler):
     protocol_version = 'HTTP/1.1'
@@ -585,7 +515,7 @@ class Handler(BaseHTTPRequestHandler):
             self.close_connection = True
             return
         self.connection, self.tls_host, self.tls_port = conn, host, int(port or 443)
-        self.rfile, self.wfile = conn.makefile('rb', -1), SockWriter(conn)
+        self.rfile, self.wfile = conn.makefile('rb', -1), conn.makefile('wb')  # flushed per answer
         self.close_connection = False
 
     def answer(self):
@@ -623,6 +553,7 @@ class Handler(BaseHTTPRequestHandler):
         self.end_headers()
         if method != 'HEAD':
             self.wfile.write(data)
+        self.wfile.flush()
 
     def read_body(self):
         if 'chunked' in self.headers.get('Transfer-Encoding', '').lower():
@@ -639,7 +570,6 @@ class Handler(BaseHTTPRequestHandler):
         return self.rfile.read(n) if n else b''
 
     do_GET = do_POST = do_PUT = do_HEAD = do_DELETE = do_PATCH = do_OPTIONS = answer
-
 
 def main():
     global DATA
@@ -660,7 +590,6 @@ def main():
         srv.serve_forever()
     except KeyboardInterrupt:
         pass
-
 
 if __name__ == '__main__':
     main()

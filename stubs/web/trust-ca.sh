@@ -12,7 +12,7 @@ name=standin-$(openssl x509 -noout -fingerprint -sha1 -in "$crt" | tr -dc '0-9A-
 $sudo cp "$crt" "/usr/local/share/ca-certificates/$name"
 $sudo update-ca-certificates >/dev/null 2>&1
 if command -v cert-sync >/dev/null 2>&1; then
-  $sudo cert-sync --quiet /etc/ssl/certs/ca-certificates.crt
+  $sudo cert-sync /etc/ssl/certs/ca-certificates.crt
 else
   echo "trust-ca.sh: cert-sync not found (install ca-certificates-mono); Mono will not trust the CA" >&2
 fi
