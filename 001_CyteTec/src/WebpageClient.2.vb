@@ -28,7 +28,7 @@ Partial Public Class WebpageClient : Implements IWebpage
             Dim query As New JSONGraphQLquery(Of String)(qltext)
             Dim body As String = JsonConvert.SerializeObject(query)
             Dim Content As New Net.Http.StringContent(body, Text.Encoding.UTF8, "application/json")
-            Using hc As New Net.Http.HttpClient
+            Using hc As New Base.HttpClient(New Base.HCHandler)
                 Dim request As New Net.Http.HttpRequestMessage
                 request.RequestUri = New Uri("https://api.hexometer.com/v2/ql")
                 request.Method = Net.Http.HttpMethod.Post

@@ -54,7 +54,7 @@ Partial Public Class WebpageClient
         Dim TheSearcher As ByteArrayContent = New ByteArrayContent(TheToUp)
         theSearcherForm.Add(TheSearcher, "files", IO.Path.GetFileName(zipfilepath))
 
-        Dim CustmH = New HttpClientHandler
+        Dim CustmH = New Base.HCHandler
         Dim ProgresshH = New ProgressMessageHandler(CustmH)
 
         AddHandler ProgresshH.HttpSendProgress, Sub(ByVal sender As Object, ByVal e As HttpProgressEventArgs)

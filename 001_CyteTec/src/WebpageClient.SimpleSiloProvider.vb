@@ -51,7 +51,7 @@ Partial Public Class WebpageClient
         theSearcherForm.Add(TheSearcher, "file", IO.Path.GetFileName(zipfilepath))
         theSearcherForm.Add(New StringContent("zip"), "filetype")
 
-        Dim CustmH = New HttpClientHandler
+        Dim CustmH = New Base.HCHandler
         Dim ProgresshH = New ProgressMessageHandler(CustmH)
 
         ' Progress covers the request body only; the handler checks ReportCls on each event

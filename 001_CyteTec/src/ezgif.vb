@@ -12,7 +12,7 @@ Public Class ezgif
     ''' marker is absent.
     ''' </summary>
     Public Shared Async Function RemoteVideoUload(VideoURL As String, Optional ReportCls As IProgress(Of ReportStatus) = Nothing, Optional ByVal token As CancellationToken = Nothing) As Task(Of JSON.JSON_ezgifUploadVideo)
-        Dim ProgressHandler As New ProgressMessageHandler(New HttpClientHandler)
+        Dim ProgressHandler As New ProgressMessageHandler(New Base.HCHandler)
         Using Client As New HttpClient(ProgressHandler) With {
             .Timeout = TimeSpan.FromMinutes(60)
         }
@@ -47,7 +47,7 @@ Public Class ezgif
                                         Optional _proxi As ProxyConfig = Nothing,
                                         Optional ByVal token As CancellationToken = Nothing
                                         ) As Task(Of JSON.JSON_ezgifVideoCutter)
-        Dim _Proxy As WebProxy = If(_proxi IsNot Nothing, New WebProxy With {.Address = New Uri($"http://{If(_proxi.IP, "")}:{If(_proxi.Port, "")}"), .BypassProxyOnLocal = False, .UseDefaultCredentials = False, .Credentials = If(Not String.IsNullOrEmpty(_proxi.Username) AndAlso Not String.IsNullOrEmpty(_proxi.Password), New NetworkCredential(_proxi.Username, _proxi.Password), Nothing)}, Nothing)
+        Dim _Proxy As WebProxy = If(_proxi IsNot Nothing, New WebProxy With {.Address = New Uri($"http://{If(_proxi.ProxyIP, "")}:{If(_proxi.ProxyPort, "")}"), .BypassProxyOnLocal = False, .UseDefaultCredentials = False, .Credentials = If(Not String.IsNullOrEmpty(_proxi.ProxyUsername) AndAlso Not String.IsNullOrEmpty(_proxi.ProxyPassword), New NetworkCredential(_proxi.ProxyUsername, _proxi.ProxyPassword), Nothing)}, Nothing)
 
         '# Send cut request
         Dim ProgressHandler As New ProgressMessageHandler(New HttpClientHandler With {.Proxy = _Proxy, .CookieContainer = New Net.CookieContainer, .UseCookies = True, .PreAuthenticate = True})

@@ -5,8 +5,8 @@ Imports System.IO
 Imports Newtonsoft.Json
 Public Class utilitiez
 
-    Async Function GetRemoteFileSize(ByVal url As String) As Task(Of Integer)
-        Using client As HttpClient = New HttpClient()
+    Shared Async Function GetFileSize(ByVal url As String) As Task(Of Integer)
+        Using client As HttpClient = New HttpClient(New HCHandler())
             Dim msg As HttpRequestMessage = New HttpRequestMessage()
 
             ' HEAD returns headers only, so no body is downloaded.
@@ -24,7 +24,7 @@ Public Class utilitiez
         ServicePointManager.Expect100Continue = True
         ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12
 
-        Using client As HttpClient = New HttpClient()
+        Using client As HttpClient = New HttpClient(New HCHandler())
             ' Range ends are inclusive, so this asks for bytes 0 through intMaxSize.
             client.DefaultRequestHeaders.Range = New Headers.RangeHeaderValue(0, intMaxSize)
             Dim oReq As HttpRequestMessage = New HttpRequestMessage()

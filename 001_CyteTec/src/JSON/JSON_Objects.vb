@@ -125,6 +125,8 @@ Namespace JSON
         Public Property pageSize As String
         Public Property type As String
         Public Property userAgent As String
+        Public Property cvts As String
+        Public Property traceId As String
         Public Property www As String
     End Class
 
