@@ -37,7 +37,7 @@ Public Class TextboxWaterMaker : Inherits Global.System.Windows.Forms.TextBox
     ''' <summary>
     ''' True while the box is empty, which is when the watermark is drawn.
     ''' </summary>
-    Protected ReadOnly Property ShowsWaterMark As Boolean
+    Private ReadOnly Property ShowsWaterMark As Boolean
         Get
             Return TextLength = 0 AndAlso Not String.IsNullOrEmpty(WaterMarkText)
         End Get
