@@ -7,7 +7,7 @@
 # /work/notes/webcontract.md): uploads are kept and served back at the links it answers with.
 # It never contacts an outside address: a host without a rule answers 404.
 import argparse, html.parser, json, mimetypes, os, re, secrets, ssl
-import subprocess, sys, tempfile, threading, time, urllib.parse, zlib
+import struct, subprocess, sys, tempfile, threading, time, urllib.parse, zlib
 from http.server import BaseHTTPRequestHandler, ThreadingHTTPServer
 
 HERE = os.path.dirname(os.path.abspath(__file__))
@@ -212,7 +212,7 @@ class TextOf(html.parser.HTMLParser):
         self.out.append('' if self.skip else re.sub(r'\s+', ' ', d))
 
 def visible_text(data, ctype):
-    text = data.decode('utf-8', 'replace')
+    text = re.sub(r'[\x00-\x08\x0b\x0c\x0e-\x1f\x7f]', '', data.decode('utf-8', 'replace'))
     if 'html' in (ctype or '') or re.search(r'<(html|body|p|div|!doctype)\b', text[:2000], re.I):
         p = TextOf()
         p.out = []
@@ -404,9 +404,9 @@ def github(host, method, path, accept):
 
 def fill(value, ctx):
     if isinstance(value, str):
-        if value == '{size}':
-            return ctx['size']
-        return re.sub(r'\{(field:[^{}]*|link|id|name|size|ext|host|url)\}', lambda m: str(
+        if value in ('{size}', '{width}', '{height}'):
+            return ctx[value[1:-1]]
+        return re.sub(r'\{(field:[^{}]*|link|id|name|size|ext|host|url|width|height)\}', lambda m: str(
             ctx['fields'].get(m.group(1)[6:], '') if m.group(1).startswith('field:') else ctx.get(m.group(1), '')),
             value)
     if isinstance(value, list):
@@ -445,6 +445,8 @@ def dispatch(scheme, host, method, path, query, headers, body):
             url = re.sub(r'^(https?):/+', r'\1://', url)  # a client's Uri may have merged the '//'
         else:
             url = fields.get(rule.get('field', 'url'), '')
+            found = re.search(r'https?:/+[^\s"\'<>\\]+', url)  # the first address in the value (e.g. a query)
+            url = found.group(0) if found else url
         st, fct, data, _ = fetch_local(url)
         if st != 200:
             return 404, 'text/plain', ('stand-in: cannot fetch %r (only what it serves itself)\n' % url).encode(), {}
@@ -466,7 +468,9 @@ def dispatch(scheme, host, method, path, query, headers, body):
         meta = store_item(data, rule.get('name') or name or 'upload.bin', sct)
     port = '' if (scheme, headers.get('_port')) in (('https', 443), ('http', 80)) else ':%s' % headers.get('_port')
     ctx = {'id': meta['id'], 'name': meta['name'], 'size': meta['size'], 'host': host, 'fields': fields,
-           'ext': os.path.splitext(meta['name'])[1].lstrip('.'), 'url': fields.get('url', '')}
+           'ext': os.path.splitext(meta['name'])[1].lstrip('.'), 'url': fields.get('url', ''), 'width': 0, 'height': 0}
+    if data[:4] == b'\x89PNG':  # a picture's size, e.g. for captures
+        ctx['width'], ctx['height'] = struct.unpack('>II', data[16:24])
     ctx['link'] = '%s://%s%s/standin/%s/%s' % (scheme, host, port, meta['id'], urllib.parse.quote(meta['name']))
     reply = fill(rule.get('body', {'link': '{link}'}), ctx)
     out = reply.encode('utf-8') if isinstance(reply, str) else json.dumps(reply).encode('utf-8')
