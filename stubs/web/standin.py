@@ -438,8 +438,12 @@ def dispatch(scheme, host, method, path, query, headers, body):
     if action == 'get':
         want = rule.get('field')
         iid = fields.get(want, '') if want else path[len(rule.get('path', '/')):].lstrip('/').split('/')[0]
-        return serve_item(iid)
-    if action == 'fetch':
+        if 'body' not in rule:
+            return serve_item(iid)
+        meta, data = load_item(iid)  # with a body: a reply about the stored item (e.g. a task's status)
+        if meta is None:
+            return 404, 'text/plain', b'Not Found', {}
+    elif action == 'fetch':
         if rule.get('field') in ('{rest}', '@path'):
             url = urllib.parse.unquote(path[len(rule.get('path', '/')):]) + ('?' + query if query else '')
             url = re.sub(r'^(https?):/+', r'\1://', url)  # a client's Uri may have merged the '//'
