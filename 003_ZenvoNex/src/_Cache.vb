@@ -28,7 +28,7 @@ Public Class _Cache
                     Using db = tx.OpenDatabase("mThumb", New DatabaseConfiguration With {.Flags = DatabaseOpenFlags.Create})
                         ' Keys are the UTF-8 bytes of the name, so readers must encode names the
                         ' same way. Putting a name that already exists replaces its image.
-                        tx.Put(db, Text.Encoding.UTF8.GetBytes(PosterName), PosterByteArray)
+                        tx.Put(db, System.Text.Encoding.UTF8.GetBytes(PosterName), PosterByteArray)
                         tx.Commit()
                     End Using
                 End Using
@@ -53,7 +53,7 @@ Public Class _Cache
                     ' Without the Create flag, a missing "mThumb" raises LightningException, which
                     ' ends in the message box.
                     Using db = tx.OpenDatabase("mThumb", New DatabaseConfiguration With {.Flags = DatabaseOpenFlags.None})
-                        Dim got = tx.Get(db, Text.Encoding.UTF8.GetBytes(ThumbName))
+                        Dim got = tx.Get(db, System.Text.Encoding.UTF8.GetBytes(ThumbName))
                         Dim buffer() As Byte = If(got.resultCode = MDBResultCode.Success, got.value.CopyToNewArray(), Nothing)
                         ' The MemoryStream must stay open, because a GDI+ image keeps reading from
                         ' its stream for as long as the image lives.
@@ -77,7 +77,7 @@ Public Class _Cache
                 env.Open(EnvironmentOpenFlags.ReadOnly, UnixAccessMode.Default)
                 Using tx = env.BeginTransaction(TransactionBeginFlags.ReadOnly)
                     Using db = tx.OpenDatabase("mThumb", New DatabaseConfiguration With {.Flags = DatabaseOpenFlags.None})
-                        Return tx.ContainsKey(db, Text.Encoding.UTF8.GetBytes(ThumbName))
+                        Return tx.ContainsKey(db, System.Text.Encoding.UTF8.GetBytes(ThumbName))
                     End Using
                 End Using
             End Using
