@@ -234,7 +234,7 @@ Partial Public Class ImgClient
     ''' The reply text is the Shuk; Nothing when the login fails.
     ''' </summary>
     Public Async Function TinyPicGetShuk(ByVal Username As String, ByVal Password As String) As Task(Of String) Implements IImg.TinyPicGetShuk
-        Dim Result = Await Upload(Of String)("https://api.tinypic.com/api.php?action=userauth", Nothing, Nothing, Nothing, Nothing, Function(s) New JSON.JSON_Image With {.Success = s.Trim <> ""}, Nothing, Nothing, Fields("email", Username, "password", Password))
+        Dim Result = Await Upload(Of String)("https://api.tinypic.com/userauth.php", Nothing, Nothing, Nothing, Nothing, Function(s) New JSON.JSON_Image With {.Success = s.Trim <> ""}, Nothing, Nothing, Fields("email", Username, "password", Password))
         Return If(Result.Success, CStr(Result.Original).Trim, Nothing)
     End Function
 
