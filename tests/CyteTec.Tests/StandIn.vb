@@ -1,23 +1,27 @@
 Imports System.Net
 Imports System.Net.Sockets
-Imports System.Security.Cryptography.X509Certificates
 Imports CyteTec
 Imports CyteTec.ConnectionBase
 
 ''' <summary>
-''' Starts the local web stand-in (stubs/web/standin.py) on a free port with its own data folder,
-''' trusts its CA in this process, and stops it on Dispose. Use: Using s As New StandIn ... End Using
+''' Starts the local web stand-in (stubs/web/standin.py) on a free port, with its CA (kept in its
+''' default data folder) trusted through stubs/web/trust-ca.sh once per run, and stops it on Dispose.
+''' Use: Using s As New StandIn ... End Using. Tests using it set HClient's process-wide settings:
+''' mark their classes &lt;Collection(StandIn.Collection)&gt;.
 ''' </summary>
 Public NotInheritable Class StandIn
     Implements IDisposable
 
+    Public Const Collection = "StandIn"
     Public ReadOnly Property Port As Integer
-    Public ReadOnly Property DataDir As String
+    ''' <summary>A scratch folder for the test's files, removed on Dispose.</summary>
+    Public ReadOnly Property DataDir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath, "standin-test-" & Guid.NewGuid.ToString("N"))).FullName
     Private ReadOnly proc As Process
+    Private Shared trusted As Boolean
 
     Public Shared ReadOnly Property RepoRoot As String
         Get
-            Dim d = New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+            Dim d = New DirectoryInfo(Path.GetDirectoryName(GetType(StandIn).Assembly.Location))
             Do Until d Is Nothing OrElse File.Exists(Path.Combine(d.FullName, "ZenvoNex.sln"))
                 d = d.Parent
             Loop
@@ -26,13 +30,14 @@ Public NotInheritable Class StandIn
     End Property
 
     Sub New()
+        Dim web = Path.Combine(RepoRoot, "stubs", "web")
+        If Not trusted Then
+            Process.Start(New ProcessStartInfo("sh", Quote(Path.Combine(web, "trust-ca.sh"))) With {.UseShellExecute = False}).WaitForExit()
+            trusted = True
+        End If
         Dim l As New TcpListener(IPAddress.Loopback, 0)
         l.Start() : Port = CType(l.LocalEndpoint, IPEndPoint).Port : l.Stop()
-        DataDir = Path.Combine(Path.GetTempPath, "standin-" & Guid.NewGuid.ToString("N"))
-        Directory.CreateDirectory(DataDir)
-        Dim psi As New ProcessStartInfo("python3", $"""{Path.Combine(RepoRoot, "stubs", "web", "standin.py")}"" --port {Port}") With {.UseShellExecute = False}
-        psi.EnvironmentVariables("STANDIN_DATA") = DataDir
-        proc = Process.Start(psi)
+        proc = Process.Start(New ProcessStartInfo("python3", Quote(Path.Combine(web, "standin.py")) & " --port " & Port) With {.UseShellExecute = False})
         Dim until = Date.Now.AddSeconds(30)
         Do
             Try
@@ -44,8 +49,11 @@ Public NotInheritable Class StandIn
                 Threading.Thread.Sleep(100)
             End Try
         Loop
-        ServicePointManager.ServerCertificateValidationCallback = AddressOf IssuedByStandIn
     End Sub
+
+    Private Shared Function Quote(s As String) As String
+        Return """" & s & """"
+    End Function
 
     ''' <summary>The proxy setting pointing at this stand-in.</summary>
     Public Function Proxy() As ProxyConfig
@@ -64,27 +72,9 @@ Public NotInheritable Class StandIn
         End Using
     End Function
 
-    Private Function IssuedByStandIn(sender As Object, cert As X509Certificate, chain As X509Chain, errors As Security.SslPolicyErrors) As Boolean
-        If errors = Security.SslPolicyErrors.None Then Return True
-        Dim caFile = Path.Combine(DataDir, "ca.crt")
-        If Not File.Exists(caFile) Then Return False
-        Dim ca As New X509Certificate2(caFile)
-        Using ch As New X509Chain
-            ch.ChainPolicy.RevocationMode = X509RevocationMode.NoCheck
-            ch.ChainPolicy.VerificationFlags = X509VerificationFlags.AllowUnknownCertificateAuthority
-            ch.ChainPolicy.ExtraStore.Add(ca)
-            ch.Build(New X509Certificate2(cert))
-            Return ch.ChainElements.Count > 1 AndAlso ch.ChainElements(ch.ChainElements.Count - 1).Certificate.Thumbprint = ca.Thumbprint
-        End Using
-    End Function
-
     Public Sub Dispose() Implements IDisposable.Dispose
         If Not proc.HasExited Then proc.Kill()
         proc.WaitForExit(5000)
-        ServicePointManager.ServerCertificateValidationCallback = Nothing
-        Try
-            Directory.Delete(DataDir, True)
-        Catch ex As IOException
-        End Try
+        Directory.Delete(DataDir, True)
     End Sub
 End Class

@@ -1,0 +1,81 @@
+Imports CyteTec
+
+''' <summary>
+''' One test per CyteTec job, each through HClient and the web stand-in: the returned link serves
+''' what was sent (or what the host made of it).
+''' </summary>
+<Collection(StandIn.Collection)>
+Public Class C3toC6Tests
+
+    <Fact>
+    Public Async Function C3_TextPaste() As Task
+        Using s As New StandIn
+            Dim txt = s.Client.Txt
+            Dim haste = Await txt.HasteBinUpload("pasted text", TxtClient.HTMLSentType.string)
+            Assert.Equal("pasted text", Text.Encoding.UTF8.GetString(s.GetBytes(haste.URL)))
+            Dim ubuntu = Await txt.PasteUbuntuUpload("ubuntu text", TxtClient.HTMLSentType.string, "me", TxtClient.ExpiresInEnum.week)
+            Assert.Equal("ubuntu text", Text.Encoding.UTF8.GetString(s.GetBytes(ubuntu)))
+        End Using
+    End Function
+
+    <Fact>
+    Public Async Function C4_UrlToPdf() As Task
+        Using s As New StandIn
+            Dim hc = s.Client
+            Dim page = Await hc.Webpage.FileTownUpload("<html><body><p>Invoice 42</p></body></html>", WebpageClient.HTMLSentType.string)
+            Dim pdf = Await hc.Pdf.PDFaceUpload_UrlToPDF(page)
+            Dim body = Text.Encoding.ASCII.GetString(pdf)
+            Assert.StartsWith("%PDF", body)
+            Assert.Contains("Invoice 42", body)
+        End Using
+    End Function
+
+    <Fact>
+    Public Async Function C5_HostArchivePage() As Task
+        Dim folder = Path.Combine(Path.GetTempPath, "site" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(folder)
+        File.WriteAllText(Path.Combine(folder, "index.html"), "<p>site</p>")
+        Try
+            Using s As New StandIn
+                Dim web = s.Client.Webpage
+                Dim html = "<html><p>hosted</p></html>"
+                Dim link = Await web.HostHtml5Upload(html, WebpageClient.HTMLSentType.string)
+                Assert.Equal(html, Text.Encoding.UTF8.GetString(s.GetBytes(link)))
+                ' A folder is zipped first.
+                Dim silo = Await web.SimpleSiloUpload(folder, WebpageClient.HTMLSentType.file)
+                Dim zip = Text.Encoding.ASCII.GetString(s.GetBytes(silo.Result.URL))
+                Assert.StartsWith("PK", zip)
+                Assert.Contains("index.html", zip)
+                Dim archived = Await web.WaybackArchive(link)
+                Assert.StartsWith("https://web.archive.org/", archived)
+                Assert.Equal(html, Text.Encoding.UTF8.GetString(s.GetBytes(archived)))
+            End Using
+        Finally
+            Directory.Delete(folder, True)
+        End Try
+    End Function
+
+    <Fact>
+    Public Async Function C6_EzgifCutsVideo() As Task
+        Dim video = Path.GetTempFileName & ".mp4"
+        Process.Start(New ProcessStartInfo("ffmpeg", $"-v error -y -f lavfi -i testsrc=duration=4:size=64x48:rate=10 ""{video}""") With {.UseShellExecute = False}).WaitForExit()
+        Try
+            Using s As New StandIn
+                Dim hc = s.Client
+                Dim sent = Await hc.Webpage.FileTownUpload(video, WebpageClient.HTMLSentType.file)
+                Dim up = Await ezgif.RemoteVideoUload(sent)
+                Assert.Equal(File.ReadAllBytes(video), s.GetBytes(up.UploadedVideoUrl))
+                Dim cut = Await ezgif.VideoCutter(up.UploadedVideoUrl, 1, 3, up.Token, _proxi:=s.Proxy)
+                Dim cutFile = video & ".cut.mp4"
+                File.WriteAllBytes(cutFile, s.GetBytes(cut.ConvertedVideoUrl))
+                Dim probe = Process.Start(New ProcessStartInfo("ffprobe", $"-v error -show_entries format=duration -of csv=p=0 ""{cutFile}""") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                Dim seconds = Double.Parse(probe.StandardOutput.ReadToEnd.Trim, Globalization.CultureInfo.InvariantCulture)
+                Assert.InRange(seconds, 1.5, 2.5)
+                Assert.Equal(New FileInfo(cutFile).Length.ToString, cut.Size)
+                File.Delete(cutFile)
+            End Using
+        Finally
+            File.Delete(video)
+        End Try
+    End Function
+End Class
