@@ -133,7 +133,7 @@ Partial Public Class FileClient
     ''' gofile.io: the link is the download page of the code
     ''' </summary>
     Public Function GoFileIOUpload(ByVal TheFile As Object, ByVal TheFileType As FileClient.FileSentType, ByVal FileName As String, Optional ByVal ReportCls As IProgress(Of ReportStatus) = Nothing, Optional ByVal token As CancellationToken = Nothing) As Task(Of JSON.JSON_File) Implements IFile.GoFileIOUpload
-        Return Upload(Of JSON.JSON_GoFileIO)("https://store1.gofile.io/uploadFile", TheFile, TheFileType, FileName, "file", Function(r) Got(r.Success, If(r.Success, If(r.DirectFileUrl, r.DownloadFileUrl), Nothing)), ReportCls, token)
+        Return Upload(Of JSON.JSON_GoFileIO)("https://store1.gofile.io/uploadFile", TheFile, TheFileType, FileName, "file", Function(r) Got(r.Success, If(r.Success, If(r.DirectFileUrl, r.DownloadFileUrl), Nothing), FileName), ReportCls, token)
     End Function
 
     ''' <summary>

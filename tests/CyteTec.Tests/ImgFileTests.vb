@@ -5,7 +5,7 @@ Imports CyteTec
 ''' ImgClient (C1) and FileClient (C2) through the web stand-in: the links they return serve the
 ''' bytes sent; failures, progress and cancellation.
 ''' </summary>
-<Collection("StandIn")>
+<Collection(StandIn.Collection)>
 Public Class ImgFileTests
 
     ''' <summary>Keeps every report, in order, as it is made.</summary>
