@@ -1,5 +1,7 @@
 Imports CyteTec
 Imports LiteDB
+Imports System.IO
+Imports System.Threading
 Imports RenneLin.ProgressBar
 Imports ZenvoNex.VideoThumbnailer
 
@@ -81,6 +83,7 @@ Public Class MainForm
                 Select Case Action
                     Case DBEnum.Load
                         ReadOnlySettings.opt = opt.FindById(1)
+                        ReadOnlySettings.ApplyProxy()
                         ' Only servers whose flag is True get a button. Buttons are appended
                         ' without clearing, so Load runs once, from MainForm_Load.
                         For Each i In ReadOnlySettings.opt.ImageServers
@@ -114,6 +117,7 @@ Public Class MainForm
     Private Sub TSB_Opations_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TSB_Opations.Click
         Dim n = New _opations
         If n.ShowDialog = DialogResult.OK Then
+            ReadOnlySettings.ApplyProxy()
         End If
     End Sub
 
@@ -148,7 +152,7 @@ Public Class MainForm
                 ' Profiles are kept in PresentDB.db, apart from the main settings file. Each one
                 ' takes the next id after the current maximum.
                 Using db = New LiteDB.LiteDatabase(Application.StartupPath + "\Settings\PresentDB.db")
-                    Dim st As LiteDB.LiteCollection(Of ArgumentSettingsCls) = db.GetCollection(Of ArgumentSettingsCls)("Present")
+                    Dim st As LiteDB.ILiteCollection(Of ArgumentSettingsCls) = db.GetCollection(Of ArgumentSettingsCls)("Present")
                     ReadOnlySettings.thumb._id = GetMaxIDinDatabase() + 1
                     ReadOnlySettings.thumb._presentName = g
                     Dim is1 = st.Insert(ReadOnlySettings.thumb)
@@ -307,5 +311,195 @@ Public Class MainForm
         If frm.ShowDialog = DialogResult.OK Then
 
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Runs the thumbnailer tool from VideoThumbnailerLib beside the exe with the grid's settings and
+    ''' the input and output fields, and shows the sheet in the preview. Key True: Value is the sheet's
+    ''' path; False: Value is what the tool wrote to its error output.
+    ''' </summary>
+    Async Function StartGenerating() As Task(Of KeyValuePair(Of Boolean, String))
+        ReadOnlySettings.thumb.InputVideoPath = T_input.Text
+        ReadOnlySettings.thumb.UseOutput = CB_UseOutput.Checked
+        ReadOnlySettings.thumb.OutputDir = If(CB_UseOutput.Checked, T_output.Text, String.Empty)
+        Dim input = ReadOnlySettings.thumb.InputVideoPath
+        ' The tool overwrites an older sheet of the same name, so only one written from now on counts.
+        Dim started = Date.Now
+        Dim errors As String = String.Empty
+        L_status.Text = "Creating..."
+        ProgressIndicator1.Start()
+        Try
+            ' The default font paths are relative to the exe's folder.
+            Dim info As New ProcessStartInfo(Path.Combine(Application.StartupPath, "VideoThumbnailerLib", "mtn"), FormatArguments(ReadOnlySettings.thumb)) With {
+                .UseShellExecute = False, .CreateNoWindow = True, .RedirectStandardOutput = True, .RedirectStandardError = True, .WorkingDirectory = Application.StartupPath}
+            Using p = Process.Start(info)
+                Dim output = p.StandardOutput.ReadToEndAsync()
+                errors = Await p.StandardError.ReadToEndAsync()
+                Await output
+                Await Task.Run(Sub() p.WaitForExit())
+            End Using
+        Catch ex As System.ComponentModel.Win32Exception
+            errors = ex.Message
+        End Try
+        ProgressIndicator1.Stop()
+
+        Dim sheet As String = Nothing
+        If Not String.IsNullOrEmpty(input) Then
+            ' The tool names the sheet after the video plus OutputFilenamePrefix, in OutputDir or else
+            ' beside the video.
+            sheet = Path.Combine(If(String.IsNullOrEmpty(ReadOnlySettings.thumb.OutputDir), Path.GetDirectoryName(input), ReadOnlySettings.thumb.OutputDir),
+                                 Path.GetFileNameWithoutExtension(input) & ReadOnlySettings.thumb.OutputFilenamePrefix & "." & ReadOnlySettings.thumb.OutputImageExtension.ToString)
+        End If
+        If sheet Is Nothing OrElse Not File.Exists(sheet) OrElse File.GetLastWriteTime(sheet) < started Then
+            L_status.Text = "Idle..."
+            Return New KeyValuePair(Of Boolean, String)(False, errors)
+        End If
+
+        ' Read through a copy, so the file is not kept locked while it is shown.
+        Dim bytes = File.ReadAllBytes(sheet)
+        Dim img = Image.FromStream(New MemoryStream(bytes))
+        PictureBox1.Picture = img
+        PictureBox1.Tag = sheet
+
+        If ReadOnlySettings.opt.ActiveHistory Then
+            ' The record keeps the settings that made the sheet; the sheet itself goes to the thumb
+            ' store under thumbName.
+            Dim thumbName = Guid.NewGuid.ToString("N")
+            Try
+                Using db = New LiteDatabase(Application.StartupPath + "\Settings\HistoryDB.db")
+                    Dim col = db.GetCollection(Of HistoryTable)("HistoryMetadata")
+                    col.Insert(New HistoryTable With {.name = Path.GetFileName(input), .thumbName = thumbName, .insertDate = Date.Now,
+                               .dimensions = New HistoryTable.ThumbDimensions With {.width = img.Width, .height = img.Height}, .size = bytes.Length, .generateBy = ReadOnlySettings.thumb})
+                End Using
+                _Cache.InsertThumbToDB(bytes, thumbName)
+            Catch ex As LiteException
+                MsgBox(ex.Message)
+            End Try
+        End If
+        L_status.Text = sheet
+        Return New KeyValuePair(Of Boolean, String)(True, sheet)
+    End Function
+
+    ''' <summary>
+    ''' The highest preset id in PresentDB.db, 0 when it holds none.
+    ''' </summary>
+    Function GetMaxIDinDatabase() As Integer
+        Using db = New LiteDatabase(Application.StartupPath + "\Settings\PresentDB.db")
+            Dim col = db.GetCollection(Of ArgumentSettingsCls)("Present")
+            Dim all = col.FindAll().ToList
+            Return If(all.Count = 0, 0, all.Max(Function(x) x._id))
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Every image server the upload toolbar can show, all on at first; ImgServerIcon and the
+    ''' toolbar's click handler know the same names.
+    ''' </summary>
+    Function ImageServerDic() As Dictionary(Of String, Boolean)
+        Dim dic As New Dictionary(Of String, Boolean)
+        For Each i In {"Imgur", "Gyazo", "PostImages", "FramaPic", "CasImages", "FunkyImg", "Ifotki", "ImageBan", "ImgBB", "Imggmi", "PasteBoard", "IndianSupport", "PicIjo", "PicABox", "PicImage", "PicPlus", "PrntScr", "Putre", "Resmim", "SafeFieryMe", "SavePhoto", "Subefotos", "ZupImages"}
+            dic.Add(i, True)
+        Next
+        Return dic
+    End Function
+
+    Function ImgServerIcon(ByVal name As String) As Image
+        Select Case name
+            Case "Imgur" : Return My.Resources.Imgur_16
+            Case "Gyazo" : Return My.Resources.gyazo
+            Case "PostImages" : Return My.Resources.postimages
+            Case "FramaPic" : Return My.Resources.FramaPic
+            Case "CasImages" : Return My.Resources.casimages
+            Case "FunkyImg" : Return My.Resources.funkyimg
+            Case "Ifotki" : Return My.Resources.ifotki
+            Case "ImageBan" : Return My.Resources.imageban
+            Case "ImgBB" : Return My.Resources.imgbb
+            Case "Imggmi" : Return My.Resources.imggmi
+            Case "PasteBoard" : Return My.Resources.pasteboard
+            Case "IndianSupport" : Return My.Resources.indiansupport
+            Case "PicIjo" : Return My.Resources.picijo
+            Case "PicABox" : Return My.Resources.picabox
+            Case "PicImage" : Return My.Resources.picimage
+            Case "PicPlus" : Return My.Resources.picplus
+            Case "PrntScr" : Return My.Resources.prntscr
+            Case "Putre" : Return My.Resources.Putre
+            Case "Resmim" : Return My.Resources.resmim
+            Case "SafeFieryMe" : Return My.Resources.SafeFieryMe
+            Case "SavePhoto" : Return My.Resources.SavePhoto
+            Case "Subefotos" : Return My.Resources.subefotos
+            Case "ZupImages" : Return My.Resources.zupimages
+        End Select
+        Return Nothing
+    End Function
+
+    Private UploadCancel As CancellationTokenSource
+
+    ''' <summary>
+    ''' A server button uploads the sheet shown in the preview with that server's method; the link
+    ''' goes to the link grid.
+    ''' </summary>
+    Private Async Sub ToolStrip1_ImgServ_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles ToolStrip1_ImgServ.ItemClicked
+        If PictureBox1.Tag Is Nothing Then
+            MsgBox("Create a thumbnail first.")
+            Exit Sub
+        End If
+        Dim sheet = CStr(PictureBox1.Tag)
+        Dim name = Path.GetFileName(sheet)
+        UploadCancel = New CancellationTokenSource
+        Dim tok = UploadCancel.Token
+        Dim prog As New Progress(Of ReportStatus)(Sub(r)
+                                                      Dim pc As Double
+                                                      If Double.TryParse(r.ProgressPercentage, pc) Then ISProgressPar_Upload.Value = pc
+                                                      If Not String.IsNullOrEmpty(r.TextStatus) Then lbl_UploadStatus.Text = r.TextStatus
+                                                  End Sub)
+        ISProgressPar_Upload.Value = 0
+        lbl_UploadStatus.Text = "Uploading " & name & " to " & e.ClickedItem.Text & "..."
+        Dim img = ReadOnlySettings.IHSDK.Img
+        Dim t = ImgClient.SentType.file
+        Try
+            Dim res As JSON.JSON_Image = Nothing
+            Select Case e.ClickedItem.Text
+                Case "Imgur" : res = Await img.ImgurUpload(sheet, t, ReportCls:=prog, token:=tok)
+                Case "Gyazo" : res = Await img.GyazoUpload(sheet, t, name, prog, tok)
+                Case "PostImages" : res = Await img.PostImagesUpload(sheet, t, name, prog, tok)
+                Case "FramaPic" : res = Await img.FramaPicUploadLocal(sheet, t, name, prog, tok)
+                Case "CasImages" : res = Await img.CasImagesUpload(sheet, t, name, prog, tok)
+                Case "FunkyImg" : res = Await img.FunkyImgUpload(sheet, t, name, prog, tok)
+                Case "Ifotki" : res = Await img.IfotkiUpload(sheet, t, name, prog, tok)
+                Case "ImageBan" : res = Await img.ImageBanUpload(sheet, t, name, prog, tok)
+                Case "ImgBB" : res = Await img.ImgBBUpload(sheet, t, name, String.Empty, prog, tok)
+                Case "Imggmi" : res = Await img.ImggmiUpload(sheet, t, name, prog, tok)
+                Case "PasteBoard" : res = Await img.PasteBoardUpload(sheet, t, name, prog, tok)
+                Case "IndianSupport" : res = Await img.IndianSupportUpload(sheet, t, name, prog, tok)
+                Case "PicIjo" : res = Await img.PicIjoUpload(sheet, t, name, prog, tok)
+                Case "PicABox" : res = Await img.PicABoxUpload(sheet, t, name, prog, tok)
+                Case "PicImage" : res = Await img.PicImageUpload(sheet, t, name, prog, tok)
+                Case "PicPlus" : res = Await img.PicPlusUpload(sheet, t, name, prog, tok)
+                Case "PrntScr" : res = Await img.PrntScrUpload(sheet, t, name, prog, tok)
+                Case "Putre" : res = Await img.PutreUpload(sheet, t, name, prog, tok)
+                Case "Resmim" : res = Await img.ResmimUpload(sheet, t, name, prog, tok)
+                Case "SafeFieryMe" : res = Await img.SafeFieryMeUploadLocal(sheet, t, name, prog, tok)
+                Case "SavePhoto" : res = Await img.SavePhotoUpload(sheet, t, name, prog, tok)
+                Case "Subefotos" : res = Await img.SubefotosUpload(sheet, t, name, prog, tok)
+                Case "ZupImages" : res = Await img.ZupImagesUpload(sheet, t, name, prog, tok)
+            End Select
+            If res.Success Then
+                DataGridView1.Rows.Add(If(String.IsNullOrEmpty(res.ImageName), name, res.ImageName), res.ImageUrl)
+                If AnimatorSplitter1.IsCollapsed Then AnimatorSplitter1.ToggleState()
+                lbl_UploadStatus.Text = res.ImageUrl
+            Else
+                lbl_UploadStatus.Text = "Upload failed."
+                MsgBox(e.ClickedItem.Text & ": " & res.StatusCode & " " & res.ErrorMassage)
+            End If
+        Catch ex As OperationCanceledException
+            lbl_UploadStatus.Text = "Upload cancelled."
+        Catch ex As Exception
+            lbl_UploadStatus.Text = "Upload failed."
+            MsgBox(e.ClickedItem.Text & ": " & ex.Message)
+        End Try
+    End Sub
+
+    Private Sub B_cancelUpload_Click(sender As Object, e As EventArgs) Handles B_cancelUpload.Click
+        If UploadCancel IsNot Nothing Then UploadCancel.Cancel()
     End Sub
 End Class

@@ -7,6 +7,14 @@ Module ReadOnlySettings
     Public Property IHSDK As New HClient(Nothing)
     Public Property opt As New OptionsTable
     Public Property thumb As New ArgumentSettingsCls
+
+    ''' <summary>
+    ''' HClient reads its connection settings only when it is made, so IHSDK is made again from opt's
+    ''' proxy fields whenever they are loaded or changed.
+    ''' </summary>
+    Public Sub ApplyProxy()
+        IHSDK = New HClient(New ConnectionSettings With {.Proxy = New ProxyConfig With {.SetProxy = opt.SetProxy, .ProxyIP = opt.ProxyIP, .ProxyPort = opt.ProxyPort, .ProxyUsername = opt.ProxyUsername, .ProxyPassword = opt.ProxyPassword}})
+    End Sub
 End Module
 
 Public Class OptionsTable

@@ -34,7 +34,7 @@ Public Class _Logging
         ' The database is opened per action and closed by Using, so the file is not held between
         ' actions.
         Using Data As New LiteDatabase(Application.StartupPath & "\Settings\Log.db")
-            Dim Table As LiteCollection(Of LoggingTable) = Data.GetCollection(Of LoggingTable)("Logs")
+            Dim Table As ILiteCollection(Of LoggingTable) = Data.GetCollection(Of LoggingTable)("Logs")
 
             Dim Targets As List(Of LoggingTable) = Table.FindAll().ToList
 
@@ -56,7 +56,7 @@ Public Class _Logging
         DataGridView1.Rows.Clear()
 
         Using Data As New LiteDatabase(Application.StartupPath & "\Settings\Log.db")
-            Dim Table As LiteCollection(Of LoggingTable) = Data.GetCollection(Of LoggingTable)("Logs")
+            Dim Table As ILiteCollection(Of LoggingTable) = Data.GetCollection(Of LoggingTable)("Logs")
 
             ' Entries reach SortingDatabase already ordered by descending _id.
             Dim Targets As List(Of LoggingTable) = Table.FindAll().OrderByDescending(Function(f) f._id).ToList
@@ -81,7 +81,7 @@ Public Class _Logging
         DataGridView1.Rows.Clear()
 
         Using Data As New LiteDatabase(Application.StartupPath & "\Settings\Log.db")
-            Dim Table As LiteCollection(Of LoggingTable) = Data.GetCollection(Of LoggingTable)("Logs")
+            Dim Table As ILiteCollection(Of LoggingTable) = Data.GetCollection(Of LoggingTable)("Logs")
 
             Dim Targets As IEnumerable(Of LoggingTable) = Table.FindAll()
 

@@ -33,5 +33,7 @@ Partial Public Class _Presents
             ' Matches the preset by its displayed name and deletes only the first match's _id.
             _col.Delete(_col.Find(Query.EQ("_presentName", LB_Profiles.SelectedItem.ToString)).FirstOrDefault()._id)
         End Using
+        LB_Profiles.Items.Remove(LB_Profiles.SelectedItem)
+        B_Delete.Enabled = False
     End Sub
 End Class
