@@ -225,8 +225,8 @@ Public NotInheritable Class ReleaseFeed
         Dim psi As New ProcessStartInfo("python3", $"""{Path.Combine(web, "standin.py")}"" --port {port}") With {.UseShellExecute = False, .RedirectStandardError = True, .RedirectStandardOutput = True}
         psi.EnvironmentVariables("STANDIN_RELEASES") = releases
         proc = Process.Start(psi)
-        AddHandler proc.ErrorDataReceived, Sub(s, e) SyncLock log : log.AppendLine(e.Data) : End SyncLock
-        AddHandler proc.OutputDataReceived, Sub(s, e) SyncLock log : log.AppendLine(e.Data) : End SyncLock
+        AddHandler proc.ErrorDataReceived, AddressOf Logged
+        AddHandler proc.OutputDataReceived, AddressOf Logged
         proc.BeginErrorReadLine() : proc.BeginOutputReadLine()
         Dim until = Date.Now.AddSeconds(30)
         Do
@@ -241,6 +241,12 @@ Public NotInheritable Class ReleaseFeed
         Loop
         Environment.SetEnvironmentVariable("https_proxy", $"http://127.0.0.1:{port}")
         Environment.SetEnvironmentVariable("http_proxy", $"http://127.0.0.1:{port}")
+    End Sub
+
+    Private Sub Logged(sender As Object, e As DataReceivedEventArgs)
+        SyncLock log
+            log.AppendLine(e.Data)
+        End SyncLock
     End Sub
 
     ''' <summary>Lays out sampledev/FENLAVIA-Video-Thumbnailer/&lt;tag&gt;/asset for the given tags only.</summary>
