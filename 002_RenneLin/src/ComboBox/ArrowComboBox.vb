@@ -22,7 +22,8 @@ Namespace ComboBox
 		   ' UserPaint sends painting of the closed box through OnPaint.
 		   SetStyle(ControlStyles.UserPaint, True)
 		   SetStyle(ControlStyles.SupportsTransparentBackColor, True)
-		   BackColor = Color.Transparent
+		   ' Mono's combo box passes the colour on to its inner edit box, which refuses Transparent.
+		   Try : BackColor = Color.Transparent : Catch ex As ArgumentException : End Try
 		   Font = New Font("Myriad Pro", 11)
 		   ' OnDrawItem is only called for owner-drawn modes.
 		   DrawMode = Windows.Forms.DrawMode.OwnerDrawFixed
@@ -68,7 +69,8 @@ Namespace ComboBox
 		   Catch
 		   End Try
 		   ' Invalidating after each item repaints the closed box, so it shows the current Text.
-		   Invalidate()
+		   ' Mono draws the closed box itself through DrawItem (ComboBoxEdit); repainting then would never end.
+		   If (e.State And DrawItemState.ComboBoxEdit) = 0 Then Invalidate()
 	   End Sub
 	   Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
 		   ' The whole box is composed on a bitmap first and then copied to the screen in one

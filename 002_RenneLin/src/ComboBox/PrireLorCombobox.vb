@@ -254,7 +254,8 @@ Public Class PrireLorCombobox
             e.Graphics.DrawString(Me.GetItemText(Items(e.Index)), e.Font, New SolidBrush(ListItemForeColor), New Rectangle(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height), New StringFormat With {.Alignment = ListItemTextAlignment, .LineAlignment = StringAlignment.Center})
         Catch
         End Try
-        Invalidate()
+        ' Mono draws the closed box itself through DrawItem (ComboBoxEdit); repainting then would never end.
+        If (e.State And DrawItemState.ComboBoxEdit) = 0 Then Invalidate()
     End Sub
 
 #End Region
@@ -265,7 +266,7 @@ Public Class PrireLorCombobox
         ' OwnerDrawFixed makes every list row raise DrawItem at the fixed ItemHeight of 25.
         ' DropDownList keeps Text equal to the selected item, which is what OnPaint draws.
         ' StartIndex = 0 runs while the list is still empty.
-        DrawMode = DrawMode.OwnerDrawFixed : BackColor = Color.Transparent : DropDownStyle = ComboBoxStyle.DropDownList : StartIndex = 0 : ItemHeight = 25 : DoubleBuffered = True : Width = 200 : UpdateStyles()
+        DrawMode = DrawMode.OwnerDrawFixed : DropDownStyle = ComboBoxStyle.DropDownList : BackColor = Color.Transparent : StartIndex = 0 : ItemHeight = 25 : DoubleBuffered = True : Width = 200 : UpdateStyles()
     End Sub
 
     ''' <summary>
