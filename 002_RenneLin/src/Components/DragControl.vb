@@ -15,6 +15,8 @@ Namespace Components
         Private _dragging As Boolean
         Private _startMouse As Point
         Private _startForm As Point
+        ''' <summary>The bounds to go back to when maximising had to be done by hand.</summary>
+        Private _restoreBounds As Rectangle?
 
         <Category("Behavior")>
         Public Property MaximiseOnDoubleClick As Boolean
@@ -44,7 +46,7 @@ Namespace Components
         Private Sub Target_MouseDown(sender As Object, e As MouseEventArgs)
             Dim f = _target.FindForm()
             ' A maximised form stays where it is.
-            If e.Button <> MouseButtons.Left OrElse f Is Nothing OrElse f.WindowState = FormWindowState.Maximized Then Return
+            If e.Button <> MouseButtons.Left OrElse f Is Nothing OrElse f.WindowState = FormWindowState.Maximized OrElse _restoreBounds.HasValue Then Return
             _dragging = True
             _startMouse = Control.MousePosition
             _startForm = f.Location
@@ -64,7 +66,19 @@ Namespace Components
             _dragging = False
             Dim f = _target.FindForm()
             If Not MaximiseOnDoubleClick OrElse f Is Nothing Then Return
-            f.WindowState = If(f.WindowState = FormWindowState.Maximized, FormWindowState.Normal, FormWindowState.Maximized)
+            If f.WindowState = FormWindowState.Maximized OrElse _restoreBounds.HasValue Then
+                f.WindowState = FormWindowState.Normal
+                If _restoreBounds.HasValue Then f.Bounds = _restoreBounds.Value
+                _restoreBounds = Nothing
+            Else
+                f.WindowState = FormWindowState.Maximized
+                ' Without a window manager (a bare X server) the state stays Normal: the form then
+                ' fills the screen's working area itself.
+                If f.WindowState <> FormWindowState.Maximized Then
+                    _restoreBounds = f.Bounds
+                    f.Bounds = Screen.FromControl(f).WorkingArea
+                End If
+            End If
         End Sub
 
     End Class
