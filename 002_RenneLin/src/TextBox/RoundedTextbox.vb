@@ -97,6 +97,18 @@ Namespace TextBox
                 ' WaterMark_Toggle.
                 WaterMark_Toggle(Nothing, Nothing)
             End Sub
+            ''' <summary>
+            ''' Mono's text box paints itself and never calls OnPaint, so there the watermark is drawn
+            ''' after its own paint.
+            ''' </summary>
+            Protected Overrides Sub WndProc(ByRef m As Message)
+                MyBase.WndProc(m)
+                If m.Msg = &HF AndAlso waterMarkTextEnabled AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then
+                    Using g = CreateGraphics(), b As New SolidBrush(WaterMarkColor)
+                        g.DrawString(WaterMarkText, Font, b, New Point(0, 0))
+                    End Using
+                End If
+            End Sub
             Protected Overrides Sub OnPaint(e As System.Windows.Forms.PaintEventArgs)
                 Dim mFont As Font
                 Dim mFontBrush As SolidBrush

@@ -656,6 +656,18 @@ Partial Public Class TextboxAccessToken
             End Set
         End Property
 
+        ''' <summary>
+        ''' Mono's text box paints itself and never calls OnPaint, so there the watermark is drawn
+        ''' after its own paint.
+        ''' </summary>
+        Protected Overrides Sub WndProc(ByRef m As Message)
+            MyBase.WndProc(m)
+            If m.Msg = &HF AndAlso waterMarkTextEnabled AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then
+                Using g = CreateGraphics(), b As New SolidBrush(WaterMarkColor)
+                    g.DrawString(WaterMarkText, Font, b, New Point(0, 0))
+                End Using
+            End If
+        End Sub
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
             Dim newFont As New Font(Me.Font.FontFamily, Me.Font.Size, Me.Font.Style, Me.Font.Unit)
             Dim newBrush As New SolidBrush(WaterMarkColor)
