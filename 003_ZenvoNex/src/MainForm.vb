@@ -384,7 +384,10 @@ Public Class MainForm
     ''' The highest preset id in PresentDB.db, 0 when it holds none.
     ''' </summary>
     Function GetMaxIDinDatabase() As Integer
-        Using db = New LiteDatabase(Application.StartupPath + "\Settings\PresentDB.db")
+        Dim dbPath = Application.StartupPath + "\Settings\PresentDB.db"
+        If Not File.Exists(dbPath) Then Return 0
+        ' Read-only: Save As calls this while it holds the same file open for writing.
+        Using db = New LiteDatabase("Filename=" & dbPath & ";ReadOnly=true")
             Dim col = db.GetCollection(Of ArgumentSettingsCls)("Present")
             Dim all = col.FindAll().ToList
             Return If(all.Count = 0, 0, all.Max(Function(x) x._id))
@@ -484,7 +487,7 @@ Public Class MainForm
                 Case "ZupImages" : res = Await img.ZupImagesUpload(sheet, t, name, prog, tok)
             End Select
             If res.Success Then
-                DataGridView1.Rows.Add(If(String.IsNullOrEmpty(res.ImageName), name, res.ImageName), res.ImageUrl)
+                DataGridView1.Rows.Add(If(String.IsNullOrEmpty(res.ImageName), name, res.ImageName), res.ImageUrl, Col_Copy.Image, Col_delete.Image)
                 If AnimatorSplitter1.IsCollapsed Then AnimatorSplitter1.ToggleState()
                 lbl_UploadStatus.Text = res.ImageUrl
             Else

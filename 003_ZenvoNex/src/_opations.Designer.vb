@@ -321,7 +321,7 @@ Partial Class _opations
         Me.Controls.Add(Me.P_d)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
         Me.Name = "_opations"
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Preferences"
         Me.P_TITLE.ResumeLayout(False)
         Me.P_TITLE.PerformLayout()
