@@ -215,4 +215,32 @@ Public Class MainTests
         ReadOnlySettings.opt = New OptionsTable
         ReadOnlySettings.IHSDK = New CyteTec.HClient(Nothing)
     End Sub
+
+    <Fact>
+    Public Sub Upload_CancelButtonStopsAnUploadThatHangs()
+        ' A proxy that takes the connection and never answers.
+        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        l.Start()
+        Dim held = l.AcceptTcpClientAsync()
+        Try
+            Using f = NewForm()
+                ReadOnlySettings.opt = New OptionsTable With {.SetProxy = True, .ProxyIP = "127.0.0.1", .ProxyPort = CStr(CType(l.LocalEndpoint, Net.IPEndPoint).Port)}
+                ReadOnlySettings.ApplyProxy()
+                Dim sheet = Path.GetTempFileName()
+                Member(f, "PictureBox1").Tag = sheet
+                Raise(f, "ToolStrip1_ImgServ_ItemClicked", f, New ToolStripItemClickedEventArgs(New ToolStripButton("ImageBan")))
+                PumpUntil(Function() held.IsCompleted, 10)
+                Raise(f, "B_cancelUpload_Click", f, EventArgs.Empty)
+                Dim status As Label = Member(f, "lbl_UploadStatus")
+                PumpUntil(Function() status.Text = "Upload cancelled.", 20)
+                Assert.Equal("Upload cancelled.", status.Text)
+                Assert.Equal(0, CType(Member(f, "DataGridView1"), DataGridView).Rows.Count)
+                IO.File.Delete(sheet)
+            End Using
+        Finally
+            l.Stop()
+            ReadOnlySettings.opt = New OptionsTable
+            ReadOnlySettings.IHSDK = New CyteTec.HClient(Nothing)
+        End Try
+    End Sub
 End Class
