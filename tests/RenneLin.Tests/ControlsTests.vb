@@ -5,8 +5,9 @@ Imports RenneLin.Panel
 Imports RenneLin.Splitter
 
 ''' <summary>
-''' Rules of the splitter, glass button, drag component, expand/collapse panel, property grid and
-''' context menu renderer, one class per control family. Run under Xvfb (controls need a display).
+''' Rules of the splitter, glass button, drag component, expand/collapse panel, property grid, text box
+''' button and context menu renderer, one class per control family. Run under Xvfb (controls need a
+''' display).
 ''' </summary>
 Friend Module UI
     ''' <summary>Runs the message loop (timers included) for ms milliseconds.</summary>
@@ -220,6 +221,23 @@ Public Class ContextMenuTests
                 Next
                 Assert.Equal(0, bmp.GetPixel(w \ 2, h \ 2).A)
             End Using
+        End Using
+    End Sub
+End Class
+
+Public Class TextboxButtonTests
+    <Fact>
+    Public Sub ButtonStaysInsideTheBoxAfterFormScalingAndItsClickIsRaised()
+        Dim t As New TextBox.TextboxButton With {.Size = New Size(200, 29)}
+        Dim clicks = 0
+        AddHandler t.BTNButtonClicked, Sub(s, e) clicks += 1
+        Using f = ShownForm(t)
+            f.Scale(New SizeF(1.25F, 1.25F))
+            t.Refresh()
+            Dim r = t.RectangleToClient(t.BTN.RectangleToScreen(t.BTN.ClientRectangle))
+            Assert.True(t.ClientRectangle.Contains(r), r.ToString())
+            t.BTN.PerformClick()
+            Assert.Equal(1, clicks)
         End Using
     End Sub
 End Class

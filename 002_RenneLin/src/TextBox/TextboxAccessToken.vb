@@ -668,6 +668,13 @@ Partial Public Class TextboxAccessToken
                 End Using
             End If
         End Sub
+        ''' <summary>
+        ''' The outer control's OnResize places this box. Under Mono a form's font scaling scales it
+        ''' again after that, past the outer control's edge, which hid the button placed at its end.
+        ''' </summary>
+        Protected Overrides Sub ScaleControl(factor As SizeF, specified As BoundsSpecified)
+            If Type.GetType("Mono.Runtime") Is Nothing Then MyBase.ScaleControl(factor, specified)
+        End Sub
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
             Dim newFont As New Font(Me.Font.FontFamily, Me.Font.Size, Me.Font.Style, Me.Font.Unit)
             Dim newBrush As New SolidBrush(WaterMarkColor)

@@ -130,6 +130,13 @@ Public Class TextboxButton : Inherits Control
                 End Using
             End If
         End Sub
+        ''' <summary>
+        ''' The outer control's OnResize places this box. Under Mono a form's font scaling scales it
+        ''' again after that, past the outer control's edge, which hid the button placed at its end.
+        ''' </summary>
+        Protected Overrides Sub ScaleControl(factor As SizeF, specified As BoundsSpecified)
+            If Type.GetType("Mono.Runtime") Is Nothing Then MyBase.ScaleControl(factor, specified)
+        End Sub
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
             Dim f As New Font(Me.Font.FontFamily, Me.Font.Size, Me.Font.Style, Me.Font.Unit)
             Dim b As New SolidBrush(WaterMarkColor)
