@@ -263,7 +263,8 @@ Public Class MainForm
     Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
         If PictureBox1.Tag IsNot Nothing Then
             ' Tag holds what Process.Start opens. Clicks do nothing until it is set.
-            Process.Start(PictureBox1.Tag)
+            ' Mono's shell execute reaches no viewer on Linux, so there the default viewer is named.
+            If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & PictureBox1.Tag & """") Else Process.Start(PictureBox1.Tag)
         End If
     End Sub
 

@@ -151,7 +151,8 @@ Public Class _Cache
 
             ' This matches names that contain the text anywhere. Results are sorted by name after
             ' the query runs.
-            Return col.Find(Query.Contains("name", title)).OrderBy(Function(n) n.name).ToList
+            ' LiteDB 5 refuses an empty Contains value, which 4.x matched against every name.
+            Return If(String.IsNullOrEmpty(title), col.FindAll(), col.Find(Query.Contains("name", title))).OrderBy(Function(n) n.name).ToList
 
         End Using
     End Function
