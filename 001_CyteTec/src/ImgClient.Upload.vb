@@ -1,10 +1,6 @@
 Imports System.Threading
-Imports System.Net.Http
-Imports System.Net.Http.Handlers
-Imports System.Net.Http.Headers
 Imports System.Text.RegularExpressions
 Imports System.Web
-Imports Newtonsoft.Json
 Imports CyteTec.StrExt
 
 ''' <summary>
@@ -15,66 +11,14 @@ Partial Public Class ImgClient
     Implements IImg
 
     ''' <summary>
-    ''' The one upload every member goes through. Reads Img as TheFileType says (ReadByteTo) and posts
-    ''' it as the form part Field, named FileName, with Fields beside it to Url, through the client's
-    ''' proxy and timeout (Base.HttpClient, Base.HCHandler); without Img only the Fields are posted
-    ''' (remote uploads: the host fetches the address), and without either Url is fetched (GET).
-    ''' Progress goes to ReportCls, token cancels. The reply is read as T (String: the text as it
-    ''' stands, else JSON) and Read turns it into the JSON_Image; Original keeps T. A failed status,
-    ''' an unreadable reply or no link gives Success False with the status and the host's answer.
+    ''' The one upload every member goes through: reads Img as TheFileType says (ReadByteTo), then
+    ''' Sender.Upload posts it (named FileName, else image.png) and reads the reply into a JSON_Image.
     ''' </summary>
     Private Async Function Upload(Of T)(ByVal Url As String, ByVal Img As Object, ByVal TheFileType As SentType, ByVal FileName As String, ByVal Field As String, ByVal Read As Func(Of T, JSON.JSON_Image), ByVal ReportCls As IProgress(Of ReportStatus), ByVal token As CancellationToken, Optional ByVal Fields As Dictionary(Of String, String) = Nothing, Optional ByVal Headers As Dictionary(Of String, String) = Nothing) As Task(Of JSON.JSON_Image)
         If ReportCls IsNot Nothing Then ReportCls.Report(New ReportStatus(, "Verifying Photo..."))
-        Dim TheToUp As Byte() = Nothing
-        If Img IsNot Nothing Then
-            TheToUp = Await ReadByteTo(Img, TheFileType)
-            If TheToUp Is Nothing Then Return New JSON.JSON_Image With {.ErrorMassage = "Nothing to upload: the image could not be read as " & TheFileType.ToString}
-        End If
-
-        Dim theSearcherForm As New MultipartFormDataContent
-        If Fields IsNot Nothing Then
-            For Each f In Fields.Where(Function(x) x.Value IsNot Nothing)
-                theSearcherForm.Add(New StringContent(f.Value), f.Key)
-            Next
-        End If
-        If TheToUp IsNot Nothing Then
-            Dim TheSearcher As New ByteArrayContent(TheToUp)
-            FileName = If(String.IsNullOrEmpty(FileName), "image.png", FileName)
-            TheSearcher.Headers.ContentType = New MediaTypeHeaderValue(MimeMapping.GetMimeMapping(FileName))
-            theSearcherForm.Add(TheSearcher, Field, FileName)
-        End If
-
-        Dim ProgresshH As New ProgressMessageHandler(New Base.HCHandler)
-        AddHandler ProgresshH.HttpSendProgress, Sub(ByVal sender As Object, ByVal e As HttpProgressEventArgs)
-                                                    If ReportCls IsNot Nothing Then ReportCls.Report(New ReportStatus(e.ProgressPercentage, e.BytesTransferred, e.TotalBytes, "Uploading..."))
-                                                End Sub
-        Dim Result As JSON.JSON_Image
-        Using HttpClienth As New Base.HttpClient(ProgresshH)
-            Using request As New HttpRequestMessage(If(Img Is Nothing AndAlso Fields Is Nothing, HttpMethod.Get, HttpMethod.Post), Url)
-                If request.Method = HttpMethod.Post Then request.Content = theSearcherForm
-                If Headers IsNot Nothing Then
-                    For Each h In Headers
-                        request.Headers.TryAddWithoutValidation(h.Key, h.Value)
-                    Next
-                End If
-                Using response As HttpResponseMessage = Await HttpClienth.SendAsync(request, HttpCompletionOption.ResponseContentRead, token).ConfigureAwait(False)
-                    Dim Reply As String = Await response.Content.ReadAsStringAsync
-                    Result = New JSON.JSON_Image
-                    If response.IsSuccessStatusCode Then
-                        Try
-                            Dim Original As T = If(GetType(T) Is GetType(String), CObj(Reply), JsonConvert.DeserializeObject(Of T)(Reply, Base.JSONhandler))
-                            If Original IsNot Nothing Then Result = Read(Original) : Result.Original = Original
-                        Catch ex As JsonException
-                            Result.ErrorMassage = ex.Message & " " & Reply
-                        End Try
-                    End If
-                    Result.StatusCode = response.StatusCode
-                    If Not Result.Success AndAlso String.IsNullOrEmpty(Result.ErrorMassage) Then Result.ErrorMassage = If(String.IsNullOrWhiteSpace(Reply), response.ReasonPhrase, Reply)
-                End Using
-            End Using
-        End Using
-        If ReportCls IsNot Nothing Then ReportCls.Report(New ReportStatus(100, If(Result.Success, "Uploaded", "Failed")) With {.Finished = True, .OperationStatus = Result})
-        Return Result
+        Dim TheToUp As Byte() = Await ReadByteTo(Img, TheFileType)
+        If Img IsNot Nothing AndAlso TheToUp Is Nothing Then Return New JSON.JSON_Image With {.ErrorMassage = "Nothing to upload: the image could not be read as " & TheFileType.ToString}
+        Return Await Sender.Upload(Url, TheToUp, If(String.IsNullOrEmpty(FileName), "image.png", FileName), Field, Read, ReportCls, token, Fields, Headers)
     End Function
 
     ''' <summary>
@@ -92,17 +36,6 @@ Partial Public Class ImgClient
     Private Shared Function Scraped(ByVal Page As String) As JSON.JSON_Image
         Dim m = Regex.Match(Page, "https?://[^\s""'<>]+")
         Return Got(m.Success, If(m.Success, HttpUtility.HtmlDecode(m.Value), Nothing))
-    End Function
-
-    ''' <summary>
-    ''' Name, value, name, value... as the form fields (or headers) Upload sends.
-    ''' </summary>
-    Private Shared Function Fields(ByVal ParamArray NameValue() As String) As Dictionary(Of String, String)
-        Dim d As New Dictionary(Of String, String)
-        For i = 0 To NameValue.Length - 2 Step 2
-            d(NameValue(i)) = NameValue(i + 1)
-        Next
-        Return d
     End Function
 
     ''' <summary>

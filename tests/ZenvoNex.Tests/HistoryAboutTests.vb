@@ -12,27 +12,9 @@ Public Class HistoryAboutTests
     Implements IClassFixture(Of ReleaseFeed)
 
     Private ReadOnly feed As ReleaseFeed
-    Private Const Flags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 
     Public Sub New(f As ReleaseFeed)
         feed = f
-    End Sub
-
-    Private Shared Function Member(o As Object, name As String) As Object
-        Dim p = o.GetType.GetProperty(name, Flags)
-        Return If(p IsNot Nothing, p.GetValue(o), o.GetType.GetField(name, Flags).GetValue(o))
-    End Function
-
-    Private Shared Sub Raise(o As Object, name As String, ParamArray args() As Object)
-        o.GetType.GetMethod(name, Flags).Invoke(o, args)
-    End Sub
-
-    Private Shared Sub PumpUntil(cond As Func(Of Boolean), Optional seconds As Integer = 30)
-        Dim until = Date.Now.AddSeconds(seconds)
-        While Not cond() AndAlso Date.Now < until
-            Application.DoEvents()
-            Thread.Sleep(20)
-        End While
     End Sub
 
     Private Shared Function Settings() As String

@@ -9,24 +9,6 @@ Imports ZenvoNex.VideoThumbnailer
 ''' </summary>
 <Collection(StandIn.Collection)>
 Public Class MainTests
-    Private Const Flags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-
-    Private Shared Function Member(o As Object, name As String) As Object
-        Return o.GetType.GetProperty(name, Flags).GetValue(o)
-    End Function
-
-    Private Shared Sub Raise(o As Object, name As String, ParamArray args() As Object)
-        o.GetType.GetMethod(name, Flags).Invoke(o, args)
-    End Sub
-
-    Private Shared Sub PumpUntil(cond As Func(Of Boolean), Optional seconds As Integer = 60)
-        Dim until = Date.Now.AddSeconds(seconds)
-        While Not cond() AndAlso Date.Now < until
-            Application.DoEvents()
-            Thread.Sleep(20)
-        End While
-    End Sub
-
     ''' <summary>The Settings folder beside the running exe, emptied of the given file.</summary>
     Private Shared Function Fresh(file As String) As String
         Dim d = Directory.CreateDirectory(Path.Combine(Application.StartupPath, "Settings")).FullName
@@ -244,3 +226,28 @@ Public Class MainTests
         End Try
     End Sub
 End Class
+
+''' <summary>
+''' What the ZenvoNex tests share: a form's member (property, else field) or handler by name, and
+''' pumping the form's messages until a condition holds.
+''' </summary>
+Friend Module FormHelpers
+    Private Const Flags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    Function Member(o As Object, name As String) As Object
+        Dim p = o.GetType.GetProperty(name, Flags)
+        Return If(p IsNot Nothing, p.GetValue(o), o.GetType.GetField(name, Flags).GetValue(o))
+    End Function
+
+    Sub Raise(o As Object, name As String, ParamArray args() As Object)
+        o.GetType.GetMethod(name, Flags).Invoke(o, args)
+    End Sub
+
+    Sub PumpUntil(cond As Func(Of Boolean), Optional seconds As Integer = 60)
+        Dim until = Date.Now.AddSeconds(seconds)
+        While Not cond() AndAlso Date.Now < until
+            Application.DoEvents()
+            Thread.Sleep(20)
+        End While
+    End Sub
+End Module
