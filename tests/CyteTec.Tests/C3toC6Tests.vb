@@ -49,6 +49,11 @@ Public Class C3toC6Tests
                 Dim archived = Await web.WaybackArchive(link)
                 Assert.StartsWith("https://web.archive.org/", archived)
                 Assert.Equal(html, Text.Encoding.UTF8.GetString(s.GetBytes(archived)))
+                ' The capture's link serves a PNG of the reported size.
+                Dim shot = (Await web.FullPageScreenCapture(link)).data.Property.liveScreenshot
+                Dim png = s.GetBytes(shot.Image)
+                Assert.Equal("PNG", Text.Encoding.ASCII.GetString(png, 1, 3))
+                Assert.Equal(png.Length, shot.Size)
             End Using
         Finally
             Directory.Delete(folder, True)
