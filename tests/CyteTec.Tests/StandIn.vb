@@ -18,6 +18,8 @@ Public NotInheritable Class StandIn
     Public ReadOnly Property DataDir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath, "standin-test-" & Guid.NewGuid.ToString("N"))).FullName
     Private ReadOnly proc As Process
     Private Shared trusted As Boolean
+    ''' <summary>What the stand-in logged (one line per request).</summary>
+    Public ReadOnly Log As New Text.StringBuilder
 
     Public Shared ReadOnly Property RepoRoot As String
         Get
@@ -29,7 +31,8 @@ Public NotInheritable Class StandIn
         End Get
     End Property
 
-    Sub New()
+    ''' <param name="Releases">The release feed's folder (STANDIN_RELEASES), when the test needs one.</param>
+    Sub New(Optional Releases As String = Nothing)
         Dim web = Path.Combine(RepoRoot, "stubs", "web")
         If Not trusted Then
             Process.Start(New ProcessStartInfo("sh", Quote(Path.Combine(web, "trust-ca.sh"))) With {.UseShellExecute = False}).WaitForExit()
@@ -37,7 +40,15 @@ Public NotInheritable Class StandIn
         End If
         Dim l As New TcpListener(IPAddress.Loopback, 0)
         l.Start() : Port = CType(l.LocalEndpoint, IPEndPoint).Port : l.Stop()
-        proc = Process.Start(New ProcessStartInfo("python3", Quote(Path.Combine(web, "standin.py")) & " --port " & Port) With {.UseShellExecute = False})
+        Dim psi As New ProcessStartInfo("python3", Quote(Path.Combine(web, "standin.py")) & " --port " & Port) With {.UseShellExecute = False, .RedirectStandardError = True}
+        If Releases IsNot Nothing Then psi.EnvironmentVariables("STANDIN_RELEASES") = Releases
+        proc = Process.Start(psi)
+        AddHandler proc.ErrorDataReceived, Sub(s, e)
+                                               SyncLock Log
+                                                   Log.AppendLine(e.Data)
+                                               End SyncLock
+                                           End Sub
+        proc.BeginErrorReadLine()
         Dim until = Date.Now.AddSeconds(30)
         Do
             Try

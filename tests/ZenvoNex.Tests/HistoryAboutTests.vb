@@ -176,59 +176,22 @@ Public NotInheritable Class ReleaseFeed
     Public ReadOnly AssetName As String = "FENLAVIA-Video-Thumbnailer.zip"
     Public ReadOnly AssetBytes As Byte() = Enumerable.Range(0, 300000).Select(Function(i) CByte(i * 7 Mod 251)).ToArray
     Private ReadOnly releases As String = Path.Combine(Path.GetTempPath, "releases-" & Guid.NewGuid.ToString("N"))
-    Private ReadOnly proc As Process
-    Private ReadOnly log As New Text.StringBuilder
+    Private ReadOnly web As New StandIn(releases)
 
-    Public Shared ReadOnly Property RepoRoot As String
-        Get
-            Dim d = New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-            If Not File.Exists(Path.Combine(d.FullName, "ZenvoNex.sln")) Then d = New DirectoryInfo(Path.GetDirectoryName(GetType(ReleaseFeed).Assembly.Location))
-            Do Until d Is Nothing OrElse File.Exists(Path.Combine(d.FullName, "ZenvoNex.sln"))
-                d = d.Parent
-            Loop
-            Return d?.FullName
-        End Get
-    End Property
+    Public Shared ReadOnly Property RepoRoot As String = StandIn.RepoRoot
 
     ''' <summary>Feed requests seen so far.</summary>
     Public ReadOnly Property Requests As Integer
         Get
-            SyncLock log
-                Return Text.RegularExpressions.Regex.Matches(log.ToString, "GET /repos/").Count
+            SyncLock web.Log
+                Return Text.RegularExpressions.Regex.Matches(web.Log.ToString, "GET /repos/").Count
             End SyncLock
         End Get
     End Property
 
     Sub New()
-        Dim web = Path.Combine(RepoRoot, "stubs", "web")
-        Process.Start(New ProcessStartInfo("sh", $"""{Path.Combine(web, "trust-ca.sh")}""") With {.UseShellExecute = False}).WaitForExit()
-        Dim l As New TcpListener(IPAddress.Loopback, 0)
-        l.Start() : Dim port = CType(l.LocalEndpoint, IPEndPoint).Port : l.Stop()
-        Dim psi As New ProcessStartInfo("python3", $"""{Path.Combine(web, "standin.py")}"" --port {port}") With {.UseShellExecute = False, .RedirectStandardError = True, .RedirectStandardOutput = True}
-        psi.EnvironmentVariables("STANDIN_RELEASES") = releases
-        proc = Process.Start(psi)
-        AddHandler proc.ErrorDataReceived, AddressOf Logged
-        AddHandler proc.OutputDataReceived, AddressOf Logged
-        proc.BeginErrorReadLine() : proc.BeginOutputReadLine()
-        Dim until = Date.Now.AddSeconds(30)
-        Do
-            Try
-                Using c As New TcpClient("127.0.0.1", port)
-                End Using
-                Exit Do
-            Catch ex As SocketException
-                If proc.HasExited OrElse Date.Now > until Then Throw New InvalidOperationException("the web stand-in did not start")
-                Thread.Sleep(100)
-            End Try
-        Loop
-        Environment.SetEnvironmentVariable("https_proxy", $"http://127.0.0.1:{port}")
-        Environment.SetEnvironmentVariable("http_proxy", $"http://127.0.0.1:{port}")
-    End Sub
-
-    Private Sub Logged(sender As Object, e As DataReceivedEventArgs)
-        SyncLock log
-            log.AppendLine(e.Data)
-        End SyncLock
+        Environment.SetEnvironmentVariable("https_proxy", $"http://127.0.0.1:{web.Port}")
+        Environment.SetEnvironmentVariable("http_proxy", $"http://127.0.0.1:{web.Port}")
     End Sub
 
     ''' <summary>Lays out sampledev/FENLAVIA-Video-Thumbnailer/&lt;tag&gt;/asset for the given tags only.</summary>
@@ -239,16 +202,15 @@ Public NotInheritable Class ReleaseFeed
             Directory.CreateDirectory(Path.Combine(repo, t))
             File.WriteAllBytes(Path.Combine(repo, t, AssetName), AssetBytes)
         Next
-        SyncLock log
-            log.Clear()
+        SyncLock web.Log
+            web.Log.Clear()
         End SyncLock
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Environment.SetEnvironmentVariable("https_proxy", Nothing)
         Environment.SetEnvironmentVariable("http_proxy", Nothing)
-        If Not proc.HasExited Then proc.Kill()
-        proc.WaitForExit(5000)
+        web.Dispose()
         Directory.Delete(releases, True)
     End Sub
 End Class
