@@ -156,6 +156,8 @@ Public Class MainForm
                     ReadOnlySettings.thumb._id = GetMaxIDinDatabase() + 1
                     ReadOnlySettings.thumb._presentName = g
                     Dim is1 = st.Insert(ReadOnlySettings.thumb)
+                    ' As a loaded profile does, the working settings go back to id 1 for the Update on close.
+                    ReadOnlySettings.thumb._id = 1
                 End Using
             Catch ex As LiteException
                 MsgBox(ex.Message)

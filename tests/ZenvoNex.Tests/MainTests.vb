@@ -162,6 +162,39 @@ Public Class MainTests
     End Sub
 
     <Fact>
+    Public Sub SaveAs_TwoPresetsThenClose_KeepsTheEditInTheSettingsRecord()
+        Fresh("ZenvoNexDB.db")
+        Dim dbFile = Fresh("PresentDB.db")
+        Using f = NewForm()
+            f.CreateDB()
+            f.LoadSaveDB(DBEnum.Load)
+            For Each c In {7, 8}
+                ReadOnlySettings.thumb.Columns = c
+                ' Answers Save As's InputBox once it is open.
+                Dim t As New Windows.Forms.Timer With {.Interval = 100, .Enabled = True}
+                AddHandler t.Tick, Sub()
+                                       Dim box = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o IsNot f)
+                                       If box Is Nothing Then Exit Sub
+                                       t.Stop()
+                                       box.Controls.OfType(Of TextBox).Single.Text = "p" & c
+                                       box.AcceptButton.PerformClick()
+                                   End Sub
+                Raise(f, "B_SaveProfile_Click", f, EventArgs.Empty)
+                t.Dispose()
+            Next
+            ReadOnlySettings.thumb.Columns = 9
+            Raise(f, "B_close_Click", f, EventArgs.Empty)
+        End Using
+        Using db As New LiteDatabase(Application.StartupPath + "\Settings\ZenvoNexDB.db")
+            Assert.Equal(9, db.GetCollection(Of ArgumentSettingsCls)("Arguments").FindById(1).Columns)
+        End Using
+        Using db As New LiteDatabase(dbFile)
+            Assert.Equal({7, 8}, db.GetCollection(Of ArgumentSettingsCls)("Present").FindAll().Select(Function(p) p.Columns))
+        End Using
+        IO.File.Delete(dbFile)
+    End Sub
+
+    <Fact>
     Public Sub Options_OkKeepsChanges_ProxyCarriesTheServerButtonsUpload()
         Using s As New StandIn, f = NewForm()
             ReadOnlySettings.opt = New OptionsTable With {.ImageServers = f.ImageServerDic()}
