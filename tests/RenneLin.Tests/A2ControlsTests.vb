@@ -198,3 +198,54 @@ Public Class A2GroupBoxTests
         End Using
     End Sub
 End Class
+
+Public Class A2TrackBarTests
+    Private Class DraggableTrackBar : Inherits TrackBar.FlatTrackBar
+        Sub Mouse(kind As String, x As Integer)
+            Dim e As New MouseEventArgs(MouseButtons.Left, 1, x, 11, 0)
+            Select Case kind
+                Case "down" : OnMouseDown(e)
+                Case "move" : OnMouseMove(e)
+                Case Else : OnMouseUp(e)
+            End Select
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub FlatTrackBar_DrawsTheHandleAtItsValueAndFollowsADragFromIt()
+        Dim bar As New DraggableTrackBar With {.Width = 118, .Value = 5, .BallUpColor = Color.Red, .BallDownColor = Color.Red}
+        Using bmp = Render(bar)
+            ' The handle's 100 px of travel put Value 5 of 0..10 at x 50..67.
+            Assert.True(SameColor(Color.Red, bmp.GetPixel(59, 11)))
+            Assert.False(SameColor(Color.Red, bmp.GetPixel(100, 11)))
+        End Using
+        bar.Mouse("down", 100)
+        bar.Mouse("move", 20)
+        Assert.Equal(5, bar.Value)
+        bar.Mouse("up", 20)
+        bar.Mouse("down", 59)
+        bar.Mouse("move", 106)
+        bar.Mouse("up", 106)
+        Assert.Equal(9, bar.Value)
+        bar.JumpToMouse = True
+        bar.Mouse("down", 24)
+        Assert.Equal(2, bar.Value)
+    End Sub
+End Class
+
+Public Class A2ListViewTests
+    <Fact>
+    Public Sub ListViewEmbeddedControls_PlacesTheControlOnItsCellAtFirstShow()
+        Using f As New Form With {.ShowInTaskbar = False},
+            list As New ListView.ListViewEmbeddedControls With {.View = View.Details, .Size = New Size(200, 80)}
+            list.Columns.Add("Name", 100) : list.Columns.Add("Progress", 90) : list.Items.Add("item")
+            Dim bar As New RoundFlatProgressBar
+            list.AddEmbeddedControl(bar, 1, 0)
+            f.Controls.Add(list)
+            f.Show()
+            Pump(200)
+            Dim cell = list.Items(0).GetBounds(ItemBoundsPortion.Entire)
+            Assert.Equal(New Rectangle(cell.X + 100, cell.Y, 90, cell.Height), bar.Bounds)
+        End Using
+    End Sub
+End Class

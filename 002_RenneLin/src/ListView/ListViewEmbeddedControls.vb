@@ -237,6 +237,14 @@ Public Class ListViewEmbeddedControls
         MyBase.WndProc(m)
     End Sub
 
+    ''' <summary>
+    ''' Under Mono the first show sends the list no WM_PAINT of its own, so this asks for one.
+    ''' </summary>
+    Protected Overrides Sub OnHandleCreated(e As EventArgs)
+        MyBase.OnHandleCreated(e)
+        Invalidate()
+    End Sub
+
 #End Region
 
 #Region "utility methods"

@@ -293,6 +293,61 @@ Namespace TrackBar
 
 #Region " Events "
 
+        ''' <summary>
+        ''' The 6 px bar runs through the middle of the top 22 px, and the 17 px handle travels along
+        ''' it: ValueDrawer, its left edge, goes from 0 at Minimum to Width - 18 at Maximum. Example:
+        ''' Width 118, Value 5 of 0..10 puts the handle at x 50..67. The value text sits under it.
+        ''' </summary>
+        Protected Overrides Sub OnPaint(e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            Dim G As Graphics = e.Graphics
+            G.SmoothingMode = SmoothingMode.HighQuality
+            G.Clear(BackColor)
+
+            ValueDrawer = CInt((_Value - _Minimum) / (_Maximum - _Minimum) * (Width - 18))
+            TrackBarHandleRect = New Rectangle(ValueDrawer, 2, 17, 17)
+            ValueRect = New Rectangle(0, 8, ValueDrawer + 9, 6)
+            PipeBorder = RoundRect(0, 8, Width - 1, 6, 3)
+            TrackBarHandle = New GraphicsPath
+            TrackBarHandle.AddEllipse(TrackBarHandleRect)
+            VlaueLGB = New LinearGradientBrush(ValueRect, ControlPaint.Light(_FilledTrackColour), _FilledTrackColour, 90.0F)
+            TrackBarHandleLGB = New LinearGradientBrush(TrackBarHandleRect, _BallUpColor, _BallDownColor, 90.0F)
+
+            Using barBrush As New SolidBrush(_BarColor), filled = RoundRect(ValueRect, 3)
+                G.FillPath(barBrush, PipeBorder)
+                G.FillPath(VlaueLGB, filled)
+                If _ShowFilledTrackLine Then
+                    Using linePen As New Pen(_FilledTrackLineColor)
+                        G.DrawPath(linePen, filled)
+                    End Using
+                End If
+            End Using
+
+            G.FillPath(TrackBarHandleLGB, TrackBarHandle)
+            Using ballPen As New Pen(_BallBorderColor)
+                G.DrawPath(ballPen, TrackBarHandle)
+            End Using
+
+            ' The text is ValueToSet, so ValueDivison shows in it: Value 1234 By100 reads 12.34.
+            If _ValueShowString Then
+                Using valueBrush As New SolidBrush(_ValueColor), centre As New StringFormat With {.Alignment = StringAlignment.Center}
+                    G.DrawString(ValueToSet.ToString, Font, valueBrush, New Rectangle(ValueDrawer - 20, 22, 57, 18), centre)
+                End Using
+            End If
+
+            PipeBorder.Dispose() : TrackBarHandle.Dispose() : VlaueLGB.Dispose() : TrackBarHandleLGB.Dispose()
+        End Sub
+
+        ''' <summary>
+        ''' A press on the handle, as last painted, starts a drag. With JumpToMouse a press anywhere
+        ''' does, after moving Value there by the same mapping OnMouseMove uses.
+        ''' </summary>
+        Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+            MyBase.OnMouseDown(e)
+            Cap = TrackBarHandleRect.Contains(e.Location)
+            If _JumpToMouse Then Cap = True : OnMouseMove(e)
+        End Sub
+
         Protected Overrides Sub OnMouseMove(e As MouseEventArgs)
 
             MyBase.OnMouseMove(e)
