@@ -3,8 +3,8 @@
 # hosts, page archive/capture services, ezgif and the GitHub release feed read by GithubAppUpdate.
 # It is an HTTP proxy on 127.0.0.1 (plain http with absolute URLs, https through CONNECT with TLS
 # ended here, using per-host certificates from a local CA it makes under its data folder) and also
-# answers direct requests by their Host header. What each host does comes from rules/*.json (see
-# /work/notes/webcontract.md): uploads are kept and served back at the links it answers with.
+# answers direct requests by their Host header. What each host does comes from rules/*.json:
+# uploads are kept and served back at the links it answers with.
 # It never contacts an outside address: a host without a rule answers 404.
 import argparse, html.parser, json, mimetypes, os, re, secrets, ssl
 import struct, subprocess, sys, tempfile, threading, time, urllib.parse, zlib
@@ -226,30 +226,40 @@ def visible_text(data, ctype):
     return out or ['']
 
 def image_to(data, fmt):
-    p = subprocess.run(['convert', '-', fmt + ':-'], input=data, capture_output=True)
+    p = subprocess.run(['convert', '-', '-depth', '8', fmt + ':-'], input=data, capture_output=True)
     return p.stdout if p.returncode == 0 and p.stdout else None
 
-def to_pdf(data, ctype):
-    """A PDF of the page/text: one Helvetica text page per 60 lines (images through ImageMagick)."""
-    if ctype.startswith('application/pdf'):
-        return data
-    if ctype.startswith('image/'):
-        got = image_to(data, 'pdf')
-        if got:
-            return got
-    lines = visible_text(data, ctype)
-    pages = [lines[i:i + 60] for i in range(0, len(lines), 60)]
+def to_pdf(parts):
+    """A PDF of the parts ((bytes, content type), in order; a PDF alone stays as it is): a picture
+    on a page of its size (pixels through ImageMagick), else the visible text, 60 lines a page."""
+    if len(parts) == 1 and parts[0][1].startswith('application/pdf'):
+        return parts[0][0]
     objs = ['<< /Type /Catalog /Pages 2 0 R >>', None,
             '<< /Type /Font /Subtype /Type1 /BaseFont /Helvetica /Encoding /WinAnsiEncoding >>']
     kids = []
-    for page in pages:
-        esc = [l.encode('cp1252', 'replace').decode('latin-1').replace('\\', '\\\\')
-               .replace('(', '\\(').replace(')', '\\)') for l in page]
-        stream = 'BT /F1 10 Tf 12 TL 40 800 Td ' + ' '.join('(%s) Tj T*' % l for l in esc) + ' ET'
-        objs.append('<< /Length %d >>\nstream\n%s\nendstream' % (len(stream.encode('latin-1')), stream))
-        objs.append('<< /Type /Page /Parent 2 0 R /MediaBox [0 0 595 842] '
-                    '/Resources << /Font << /F1 3 0 R >> >> /Contents %d 0 R >>' % (len(objs)))
+
+    def page(stream, size, resources):  # streams are latin-1 text, so binary data passes unchanged
+        objs.append('<< /Length %d >>\nstream\n%s\nendstream' % (len(stream), stream))
+        objs.append('<< /Type /Page /Parent 2 0 R /MediaBox [0 0 %d %d] /Resources %s /Contents %d 0 R >>'
+                    % (size + (resources, len(objs))))
         kids.append('%d 0 R' % len(objs))
+    for data, ctype in parts:
+        ppm = ctype.startswith('image/') and image_to(data, 'ppm') or b''
+        head = re.match(rb'P6\s+(\d+)\s+(\d+)\s+255\s', ppm)
+        if head:
+            w, h = int(head.group(1)), int(head.group(2))
+            pixels = zlib.compress(ppm[head.end():head.end() + 3 * w * h]).decode('latin-1')
+            objs.append('<< /Type /XObject /Subtype /Image /Width %d /Height %d /ColorSpace /DeviceRGB '
+                        '/BitsPerComponent 8 /Filter /FlateDecode /Length %d >>\nstream\n%s\nendstream'
+                        % (w, h, len(pixels), pixels))
+            page('q %d 0 0 %d 0 0 cm /Im Do Q' % (w, h), (w, h), '<< /XObject << /Im %d 0 R >> >>' % len(objs))
+            continue
+        lines = visible_text(data, ctype)
+        for i in range(0, len(lines), 60):
+            esc = [l.encode('cp1252', 'replace').decode('latin-1').replace('\\', '\\\\')
+                   .replace('(', '\\(').replace(')', '\\)') for l in lines[i:i + 60]]
+            page('BT /F1 10 Tf 12 TL 40 800 Td ' + ' '.join('(%s) Tj T*' % l for l in esc) + ' ET', (595, 842),
+                 '<< /Font << /F1 3 0 R >> >>')
     objs[1] = '<< /Type /Pages /Kids [%s] /Count %d >>' % (' '.join(kids), len(kids))
     out, offs = bytearray(b'%PDF-1.4\n'), []
     for n, o in enumerate(objs, 1):
@@ -406,6 +416,8 @@ def fill(value, ctx):
     if isinstance(value, str):
         if value in ('{size}', '{width}', '{height}'):
             return ctx[value[1:-1]]
+        if value.startswith('{sent:'):  # whether the field was sent (not empty), e.g. a password
+            return bool(ctx['fields'].get(value[6:-1]))
         return re.sub(r'\{(field:[^{}]*|link|id|name|size|ext|host|url|width|height)\}', lambda m: str(
             ctx['fields'].get(m.group(1)[6:], '') if m.group(1).startswith('field:') else ctx.get(m.group(1), '')),
             value)
@@ -435,9 +447,14 @@ def dispatch(scheme, host, method, path, query, headers, body):
     ctype = headers.get('Content-Type', '')
     fields, files, kind = parse_body(ctype, body, query)
     action = rule.get('action', 'store')
+    if action == 'fetch' and rule.get('or_content') \
+            and not re.match(r'\s*https?:/', fields.get(rule.get('field', 'url'), '')):
+        action = 'store'  # not an address: the field holds the content itself (e.g. HTML to make a PDF of)
     if action == 'get':
         want = rule.get('field')
-        iid = fields.get(want, '') if want else path[len(rule.get('path', '/')):].lstrip('/').split('/')[0]
+        ref = fields.get(want, '') if want else path[len(rule.get('path', '/')):].lstrip('/')
+        own = re.search(r'/standin/([A-Za-z0-9_-]+)', ref)  # one of its own links as the id (e.g. a task's)
+        iid = own.group(1) if own else ref.split('/')[0]
         if 'body' not in rule:
             return serve_item(iid)
         meta, data = load_item(iid)  # with a body: a reply about the stored item (e.g. a task's status)
@@ -451,25 +468,31 @@ def dispatch(scheme, host, method, path, query, headers, body):
             url = fields.get(rule.get('field', 'url'), '')
             found = re.search(r'https?:/+[^\s"\'<>\\]+', url)  # the first address in the value (e.g. a query)
             url = found.group(0) if found else url
-        st, fct, data, _ = fetch_local(url)
+        st, sct, data, _ = fetch_local(url)
         if st != 200:
             return 404, 'text/plain', ('stand-in: cannot fetch %r (only what it serves itself)\n' % url).encode(), {}
-        src = os.path.basename(urllib.parse.urlsplit(url).path) or 'page.html'
-        conv = rule.get('convert')
-        if conv == 'pdf':
-            data, name, sct = to_pdf(data, fct), os.path.splitext(src)[0] + '.pdf', 'application/pdf'
-        elif conv == 'png':
-            data, name, sct = to_png(data, fct), os.path.splitext(src)[0] + '.png', 'image/png'
-        elif conv == 'cut':
-            data, name, sct = to_cut(data, src, fields.get(rule.get('from_field', 'new-start'), '0'),
-                                     fields.get(rule.get('to_field', 'new-end'), '')), src, fct
-        else:
-            name, sct = src, fct
-        meta = store_item(data, rule.get('name') or name, sct)
+        name = os.path.basename(urllib.parse.urlsplit(url).path) or 'page.html'
         fields.setdefault('url', url)
+    elif action == 'join':  # one PDF, a page per part: the files sent in the field, or the stored items it lists
+        want = rule.get('field')
+        parts = [(d, ct or guess_type(fn, d)) for f, fn, ct, d in files if f == want] or [
+            (d, meta['content_type']) for meta, d in map(load_item, json.loads(fields.get(want) or '[]')) if meta]
+        if not parts:
+            return 400, 'text/plain', b'stand-in: nothing to join\n', {}
+        data, name, sct = to_pdf(parts), 'joined.pdf', 'application/pdf'
     else:
         data, name, sct = pick_upload(rule, fields, files, kind, body, ctype)
-        meta = store_item(data, rule.get('name') or name or 'upload.bin', sct)
+        name = name or 'upload.bin'
+    if action != 'get':
+        conv, sent = rule.get('convert'), sct or guess_type(name, data)
+        if conv == 'pdf':
+            data, name, sct = to_pdf([(data, sent)]), os.path.splitext(name)[0] + '.pdf', 'application/pdf'
+        elif conv == 'png':
+            data, name, sct = to_png(data, sent), os.path.splitext(name)[0] + '.png', 'image/png'
+        elif conv == 'cut':
+            data = to_cut(data, name, fields.get(rule.get('from_field', 'new-start'), '0'),
+                          fields.get(rule.get('to_field', 'new-end'), ''))
+        meta = store_item(data, rule.get('name') or name, sct)
     port = '' if (scheme, headers.get('_port')) in (('https', 443), ('http', 80)) else ':%s' % headers.get('_port')
     ctx = {'id': meta['id'], 'name': meta['name'], 'size': meta['size'], 'host': host, 'fields': fields,
            'ext': os.path.splitext(meta['name'])[1].lstrip('.'), 'url': fields.get('url', ''), 'width': 0, 'height': 0}

@@ -15,6 +15,8 @@ Public Class C3toC6Tests
             Assert.Equal("pasted text", Text.Encoding.UTF8.GetString(s.GetBytes(haste.URL)))
             Dim ubuntu = Await txt.PasteUbuntuUpload("ubuntu text", TxtClient.HTMLSentType.string, "me", TxtClient.ExpiresInEnum.week)
             Assert.Equal("ubuntu text", Text.Encoding.UTF8.GetString(s.GetBytes(ubuntu)))
+            Assert.True((Await txt.FedoraProjectUpload("locked", TxtClient.HTMLSentType.string, "pw")).is_password_protected)
+            Assert.False((Await txt.FedoraProjectUpload("open", TxtClient.HTMLSentType.string)).is_password_protected)
         End Using
     End Function
 
@@ -27,6 +29,74 @@ Public Class C3toC6Tests
             Dim body = Text.Encoding.ASCII.GetString(pdf)
             Assert.StartsWith("%PDF", body)
             Assert.Contains("Invoice 42", body)
+        End Using
+    End Function
+
+    <Fact>
+    Public Async Function C4_SejdaImagesToPdf() As Task
+        ' SejdaCreatePDF shows the task's reply in a MsgBox: it is closed here once shown. Under Mono the box
+        ' gives its pool thread a WinForms context that the call's later awaits would wait on for ever.
+        WindowsFormsSynchronizationContext.AutoInstall = False
+        Using s As New StandIn, sent As New Threading.CancellationTokenSource
+            Task.Run(Sub()
+                         Do Until sent.IsCancellationRequested
+                             Dim box = Application.OpenForms.OfType(Of Form).FirstOrDefault(Function(f) f.Visible)
+                             If box IsNot Nothing Then box.BeginInvoke(Sub() box.DialogResult = DialogResult.OK) : Return
+                             Threading.Thread.Sleep(100)
+                         Loop
+                     End Sub)
+            Try
+                AssertPictures(s.GetBytes(Await s.Client.Pdf.SejdaUpload_ImgsToPDF(Pictures(), ImgClient.SentType.memorystream, "in", "out.pdf")))
+            Finally
+                sent.Cancel()
+                WindowsFormsSynchronizationContext.AutoInstall = True
+            End Try
+        End Using
+    End Function
+
+    <Fact>
+    Public Async Function C4_PdfResizerImagesToPdf() As Task
+        Using s As New StandIn
+            AssertPictures(s.GetBytes(Await s.Client.Pdf.PDFResizerUpload_ImgsToPDF(Pictures(), ImgClient.SentType.memorystream, "out.pdf")))
+        End Using
+    End Function
+
+    Private Shared Function Pictures() As List(Of Object)
+        Return New List(Of Object) From {ImgFileTests.Png(20), ImgFileTests.Png(30)}
+    End Function
+
+    ''' <summary>The PDF has one page per picture, in the order sent.</summary>
+    Private Shared Sub AssertPictures(pdf As Byte())
+        Dim body = Text.Encoding.ASCII.GetString(pdf)
+        Assert.StartsWith("%PDF", body)
+        Assert.Contains("/Count 2 ", body)
+        Assert.InRange(body.IndexOf("/Width 20 "), 1, body.IndexOf("/Width 30 "))
+    End Sub
+
+    <Fact>
+    Public Async Function C4_PdfHostServesUpload() As Task
+        Using s As New StandIn
+            Dim pdf = Text.Encoding.ASCII.GetBytes("%PDF-1.4" & vbLf & Guid.NewGuid.ToString & vbLf & "%%EOF" & vbLf)
+            Dim host = Await s.Client.Pdf.PDFHostUpload(pdf, PdfClient.PDFSentType.memorystream, "doc.pdf")
+            Assert.Equal(pdf, s.GetBytes(host.DirectUrl))
+        End Using
+    End Function
+
+    <Fact>
+    Public Async Function C4_Html2PdfRocket() As Task
+        Using s As New StandIn
+            Dim pdf = Await s.Client.Pdf.html2pdfrocket_HTML2PDF("<p>Rocket 7</p>", WebpageClient.HTMLSentType.string, "key")
+            Assert.Matches("^%PDF[\s\S]*\(Rocket 7\)", New StreamReader(pdf, Text.Encoding.ASCII).ReadToEnd)
+        End Using
+    End Function
+
+    <Fact>
+    Public Async Function C4_PdfShiftLocalHtml() As Task
+        Using s As New StandIn
+            Dim html = Path.Combine(s.DataDir, "page.html")
+            File.WriteAllText(html, "<html><body><p>Shift 8</p><a href=""https://example.com/"">out</a></body></html>")
+            Dim pdf = Await s.Client.Pdf.PDFShiftUploadLocal_HTML2PDF(html, WebpageClient.HTMLSentType.file, "key")
+            Assert.Matches("^%PDF[\s\S]*\(Shift 8\)", New StreamReader(pdf, Text.Encoding.ASCII).ReadToEnd)
         End Using
     End Function
 

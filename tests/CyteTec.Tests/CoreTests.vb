@@ -30,8 +30,8 @@ Public Class CoreTests
     <Fact>
     Public Async Function ErrorStatus_ThrowsSharingSDKException() As Task
         Using s As New StandIn
-            ' The stand-in has no rule for pdfhost.io, so it answers 404.
-            Dim ex = Await Assert.ThrowsAsync(Of SharingSDKException)(Function() s.Client.Pdf.PDFHostUpload(New Byte() {1, 2}, PdfClient.PDFSentType.memorystream, "a.pdf"))
+            ' The stand-in cannot fetch the address sent as the source, so it answers 404.
+            Dim ex = Await Assert.ThrowsAsync(Of SharingSDKException)(Function() s.Client.Pdf.PDFShiftUploadLocal_HTML2PDF("https://example.com/", WebpageClient.HTMLSentType.string, "key"))
             Assert.Contains("NotFound", ex.Message)
         End Using
     End Function

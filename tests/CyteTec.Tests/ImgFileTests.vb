@@ -19,8 +19,8 @@ Public Class ImgFileTests
         End Sub
     End Class
 
-    Private Shared Function Png() As Byte()
-        Using b As New Bitmap(40, 30), ms As New MemoryStream
+    Friend Shared Function Png(Optional Width As Integer = 40) As Byte()
+        Using b As New Bitmap(Width, 30), ms As New MemoryStream
             Using g = Graphics.FromImage(b)
                 g.Clear(Color.SteelBlue)
             End Using
