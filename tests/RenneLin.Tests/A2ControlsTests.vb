@@ -28,14 +28,6 @@ Friend Module A2Paint
         Next
         Return sb.ToString
     End Function
-
-    Sub Pump(ms As Integer)
-        Dim until = DateTime.Now.AddMilliseconds(ms)
-        While DateTime.Now < until
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        End While
-    End Sub
 End Module
 
 Public Class A2ProgressBarTests
@@ -85,13 +77,13 @@ Public Class A2IndicatorTests
 
             ind.Start()
             Dim first = Pixels(Render(ind))
-            Pump(350)
+            RunLoop(350)
             Assert.NotEqual(first, Pixels(Render(ind)))
 
             ind.Stop()
             Dim stopped = Pixels(Render(ind))
             Assert.Equal(idle, stopped)
-            Pump(300)
+            RunLoop(300)
             Assert.Equal(stopped, Pixels(Render(ind)))
         End Using
     End Sub
@@ -164,7 +156,7 @@ Public Class A2TextBoxTests
             f.Show()
             Dim redPixels = Function() As Integer
                                 tb.Refresh()
-                                Pump(200)
+                                RunLoop(200)
                                 Dim r = tb.RectangleToScreen(tb.ClientRectangle)
                                 Using bmp As New Bitmap(r.Width, r.Height), g = Graphics.FromImage(bmp)
                                     g.CopyFromScreen(r.Location, Point.Empty, r.Size)
@@ -236,14 +228,11 @@ End Class
 Public Class A2ListViewTests
     <Fact>
     Public Sub ListViewEmbeddedControls_PlacesTheControlOnItsCellAtFirstShow()
-        Using f As New Form With {.ShowInTaskbar = False},
-            list As New ListView.ListViewEmbeddedControls With {.View = View.Details, .Size = New Size(200, 80)}
-            list.Columns.Add("Name", 100) : list.Columns.Add("Progress", 90) : list.Items.Add("item")
-            Dim bar As New RoundFlatProgressBar
-            list.AddEmbeddedControl(bar, 1, 0)
-            f.Controls.Add(list)
-            f.Show()
-            Pump(200)
+        Dim list As New ListView.ListViewEmbeddedControls With {.View = View.Details, .Size = New Size(200, 80)}
+        list.Columns.Add("Name", 100) : list.Columns.Add("Progress", 90) : list.Items.Add("item")
+        Dim bar As New RoundFlatProgressBar
+        list.AddEmbeddedControl(bar, 1, 0)
+        Using ShownForm(list)
             Dim cell = list.Items(0).GetBounds(ItemBoundsPortion.Entire)
             Assert.Equal(New Rectangle(cell.X + 100, cell.Y, 90, cell.Height), bar.Bounds)
         End Using
