@@ -34,9 +34,8 @@ Public Class C3toC6Tests
 
     <Fact>
     Public Async Function C4_SejdaImagesToPdf() As Task
-        ' SejdaCreatePDF shows the task's reply in a MsgBox: it is closed here once shown. Under Mono the box
-        ' gives its pool thread a WinForms context that the call's later awaits would wait on for ever.
-        WindowsFormsSynchronizationContext.AutoInstall = False
+        ' SejdaCreatePDF shows the task's reply in a MsgBox: it is closed here once shown. The call must
+        ' then finish; the wait is bounded so that a call left waiting fails instead of hanging.
         Using s As New StandIn, sent As New Threading.CancellationTokenSource
             Task.Run(Sub()
                          Do Until sent.IsCancellationRequested
@@ -46,10 +45,11 @@ Public Class C3toC6Tests
                          Loop
                      End Sub)
             Try
-                AssertPictures(s.GetBytes(Await s.Client.Pdf.SejdaUpload_ImgsToPDF(Pictures(), ImgClient.SentType.memorystream, "in", "out.pdf")))
+                Dim sejda = s.Client.Pdf.SejdaUpload_ImgsToPDF(Pictures(), ImgClient.SentType.memorystream, "in", "out.pdf")
+                Assert.Same(sejda, Await Task.WhenAny(sejda, Task.Delay(60000)))
+                AssertPictures(s.GetBytes(Await sejda))
             Finally
                 sent.Cancel()
-                WindowsFormsSynchronizationContext.AutoInstall = True
             End Try
         End Using
     End Function
