@@ -5,7 +5,7 @@ Imports System.IO
 Imports Newtonsoft.Json
 Public Class utilitiez
 
-    Shared Async Function GetFileSize(ByVal url As String) As Task(Of Integer)
+    Shared Async Function GetFileSize(ByVal url As String) As Task(Of Long)
         Using client As HttpClient = New HttpClient(New HCHandler())
             Dim msg As HttpRequestMessage = New HttpRequestMessage()
 
@@ -14,7 +14,8 @@ Public Class utilitiez
             msg.RequestUri = New Uri(url)
 
             Using objR As HttpResponseMessage = Await client.SendAsync(msg, HttpCompletionOption.ResponseHeadersRead).ConfigureAwait(False)
-                Return objR.Content.Headers.ContentLength
+                ' -1 when the server gives no length.
+                Return If(objR.Content.Headers.ContentLength, -1)
             End Using
         End Using
     End Function
@@ -36,7 +37,12 @@ Public Class utilitiez
                     ' VB array bounds are inclusive, so this holds intMaxSize + 1 bytes (10241 by
                     ' default), matching the inclusive Range header.
                     Dim baSalida(0 To intMaxSize) As Byte
-                    Leidos = s.Read(baSalida, 0, baSalida.Length)
+                    ' The body may come in several pieces: read until the buffer is full or it ends.
+                    Dim n As Integer
+                    Do
+                        n = s.Read(baSalida, Leidos, baSalida.Length - Leidos)
+                        Leidos += n
+                    Loop While n > 0 AndAlso Leidos < baSalida.Length
                     Return System.Text.Encoding.UTF8.GetString(baSalida, 0, Leidos)
                 End Using
             End Using

@@ -37,6 +37,40 @@ Public Class CoreTests
     End Function
 
     <Fact>
+    Public Async Function Utilitiez_ReadABodySentInPiecesAndASizeNotGiven() As Task
+        ' A server that answers HEAD with no length and GET with its body in two pieces.
+        Dim server As New TcpListener(IPAddress.Loopback, 0)
+        server.Start()
+        Dim serving = Task.Run(Sub()
+                                   For i = 1 To 2
+                                       Using c = server.AcceptTcpClient(), st = c.GetStream(), r As New StreamReader(st)
+                                           Dim head = r.ReadLine()
+                                           Do Until r.ReadLine() = ""
+                                           Loop
+                                           Dim w = Sub(t As String)
+                                                       Dim b = Text.Encoding.ASCII.GetBytes(t)
+                                                       st.Write(b, 0, b.Length)
+                                                       st.Flush()
+                                                   End Sub
+                                           If head.StartsWith("HEAD") Then w("HTTP/1.1 200 OK" & vbCrLf & "Connection: close" & vbCrLf & vbCrLf) : Continue For
+                                           w("HTTP/1.1 200 OK" & vbCrLf & "Content-Length: 12" & vbCrLf & "Connection: close" & vbCrLf & vbCrLf & "first ")
+                                           Threading.Thread.Sleep(300)
+                                           w("second")
+                                       End Using
+                                   Next
+                               End Sub)
+        Try
+            Dim hc As New HClient(New ConnectionSettings With {.TimeOut = TimeSpan.FromSeconds(20)})
+            Dim url = $"http://127.0.0.1:{CType(server.LocalEndpoint, IPEndPoint).Port}/page"
+            Assert.Equal(-1, Await utilitiez.GetFileSize(url))
+            Assert.Equal("first second", Await New utilitiez().LeerArchivoDeRemoteURL(url))
+            Await serving
+        Finally
+            server.Stop()
+        End Try
+    End Function
+
+    <Fact>
     Public Async Function C7_TimeOutEndsASilentConnection_ProxyCarriesTheUpload() As Task
         Dim silent As New TcpListener(IPAddress.Loopback, 0)
         silent.Start()

@@ -61,9 +61,9 @@ Namespace JSON
         Public Property height As Integer
         Public Property hash As String
         ''' <summary>
-        ''' Not in the reply; FullPageScreenCapture looks it up from Image.
+        ''' Not in the reply; FullPageScreenCapture looks it up from Image (-1 when the host gives no length).
         ''' </summary>
-        Public Property Size As Integer
+        Public Property Size As Long
         Public ReadOnly Property Image As String
             Get
                 Return String.Format("https://fullpagescreencapture.com/screen/{0}.jpg", hash)
