@@ -13,7 +13,8 @@ Partial Public Class WebpageClient : Implements IWebpage
             Using res As Net.Http.HttpResponseMessage = Await hc1.GetAsync(request).ConfigureAwait(False)
                 If res.StatusCode = Net.HttpStatusCode.OK OrElse res.StatusCode = Net.HttpStatusCode.Found Then
                     ' Content-Location carries only a path, so the archive host is prefixed to
-                    ' form an absolute address.
+                    ' form an absolute address; a redirect without it gives the address in Location.
+                    If res.Content.Headers.ContentLocation Is Nothing Then Return New Uri(New Uri("https://web.archive.org"), res.Headers.Location).ToString()
                     Return $"https://web.archive.org{res.Content.Headers.ContentLocation.ToString()}"
                 Else
                     Throw ExceptionCls.CreateException(res.StatusCode, res.StatusCode)
