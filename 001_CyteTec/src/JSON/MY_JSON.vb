@@ -107,13 +107,13 @@ Namespace JSON
         Public Property current_api_version As String
         ''' <summary>
         ''' Derived from result and status together. The status text is mapped only when result is
-        ''' Success.
+        ''' Success; any other result or status text gives Unknown.
         ''' </summary>
         Public ReadOnly Property FileStatus As StatusEnum
             Get
                 If Me.result = ResultEnum.Success Then
                     ' Only the three lowercase values listed below reach an enum member. Any other
-                    ' text matches no Case.
+                    ' text matches no Case and gives Unknown below.
                     Select Case Me.status
                         Case "dead"
                             Return StatusEnum.Dead
@@ -124,6 +124,7 @@ Namespace JSON
                     End Select
                 Else
                 End If
+                Return StatusEnum.Unknown
             End Get
         End Property
     End Class
