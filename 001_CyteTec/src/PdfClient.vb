@@ -18,9 +18,7 @@ Partial Public Class PdfClient
     Private Async Function GetPDFConvertByUrlPageToPdfNetApiKey(url As String, apikey As String) As Task(Of Byte())
         Dim dict As New Dictionary(Of String, String)
 
-        ' The address is escaped here and encoded again by FormUrlEncodedContent. A space becomes
-        ' %20, then %2520 in the body.
-        dict.Add("url", System.Uri.EscapeUriString(url))
+        dict.Add("url", url)
         dict.Add("paperSize", "A4")
         dict.Add("orientation", "Portrait")
         ' The dictionary holds strings, so 1 and 0 are sent as "1" and "0".
@@ -53,7 +51,7 @@ Partial Public Class PdfClient
     Private Async Function GetPDFConvertByUrlPdfShiftIo(url As String, apikey As String) As Task(Of Byte())
         Dim dict As New Dictionary(Of String, String)
 
-        dict.Add("source", System.Uri.EscapeUriString(url))
+        dict.Add("source", url)
         ' False is converted to the text "False" before it is sent.
         dict.Add("landscape", False)
         dict.Add("use_print", False)

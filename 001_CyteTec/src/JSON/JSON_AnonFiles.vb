@@ -24,6 +24,7 @@ End Class
 
 Public Class JSON_AnonFilesUrl
     Property full As String
+    <JsonProperty("short")>
     Property _short As String
 
 End Class

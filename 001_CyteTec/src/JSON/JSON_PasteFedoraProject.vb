@@ -13,14 +13,15 @@ Public Class JSON_PasteFedoraProject
     Public Property title As String
     Public Property views As Integer
     ''' <summary>
-    ''' Private, so Json.NET leaves it alone by default; the url key binds through the public
-    ''' setter.
+    ''' The url key binds here, and is written from here, so a round trip keeps it as the reply
+    ''' gave it; url adds "/raw" when there is one.
     ''' </summary>
+    <Newtonsoft.Json.JsonProperty("url")>
     Private Property _url As String
+    <Newtonsoft.Json.JsonIgnore>
     Public Property url As String
         Get
-            ' Reading url and writing it back appends "/raw" a second time.
-            Return _url & "/raw"
+            Return If(_url Is Nothing, Nothing, _url & "/raw")
         End Get
         Set(value As String)
             _url = value
