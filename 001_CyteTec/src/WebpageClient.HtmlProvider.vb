@@ -61,15 +61,19 @@ Partial Public Class WebpageClient
                                                     If ReportCls IsNot Nothing Then ReportCls.Report(New ReportStatus(e.ProgressPercentage, e.BytesTransferred, e.TotalBytes, "Uploading..."))
                                                 End Sub
 
-        Dim HttpClienth = New HttpClient(ProgresshH)
-        Dim ResultUploadh As HttpResponseMessage = Await HttpClienth.PostAsync("http://html5.cloudapp.net", theSearcherForm, token)
-        Dim Result = Await ResultUploadh.Content.ReadAsStringAsync
+        Dim Result As String
+        Try
+            Using HttpClienth = New HttpClient(ProgresshH), ResultUploadh As HttpResponseMessage = Await HttpClienth.PostAsync("http://html5.cloudapp.net", theSearcherForm, token)
+                Result = Await ResultUploadh.Content.ReadAsStringAsync
+            End Using
+        Finally
+            If File.Exists(zipfilepath) Then File.Delete(zipfilepath)
+        End Try
 
         Dim Html5 As New JSON.JSON_html5CloudApp
         Html5 = JsonConvert.DeserializeObject(Of JSON.JSON_html5CloudApp)(Result)
         If Html5 Is Nothing Then Return Nothing
 
-        If File.Exists(zipfilepath) Then File.Delete(zipfilepath)
         Return "http://" & Html5.result.url
 
     End Function

@@ -60,19 +60,22 @@ Partial Public Class WebpageClient
                                                     If ReportCls IsNot Nothing Then ReportCls.Report(New ReportStatus(e.ProgressPercentage, e.BytesTransferred, e.TotalBytes, "Uploading..."))
                                                 End Sub
 
-        Dim HttpClienth = New HttpClient(ProgresshH)
-        ' PostAsync throws when token is cancelled but not on an error status, so the body is
-        ' parsed either way.
-        Dim ResultUploadh As HttpResponseMessage = Await HttpClienth.PostAsync("http://api.simplesilo.com/upload", theSearcherForm, token)
-        Dim Result = Await ResultUploadh.Content.ReadAsStringAsync
+        Dim Result As String
+        Try
+            ' PostAsync throws when token is cancelled but not on an error status, so the body is
+            ' parsed either way.
+            Using HttpClienth = New HttpClient(ProgresshH), ResultUploadh As HttpResponseMessage = Await HttpClienth.PostAsync("http://api.simplesilo.com/upload", theSearcherForm, token)
+                Result = Await ResultUploadh.Content.ReadAsStringAsync
+            End Using
+        Finally
+            If File.Exists(zipfilepath) Then File.Delete(zipfilepath)
+        End Try
 
         Dim Iminent As New JSON.JSON_SimpleSilo
         ' An empty body deserializes to Nothing, while malformed JSON throws instead of returning
         ' Nothing.
         Iminent = JsonConvert.DeserializeObject(Of JSON.JSON_SimpleSilo)(Result)
         If Iminent Is Nothing Then Return Nothing
-
-        If File.Exists(zipfilepath) Then File.Delete(zipfilepath)
 
         ' The whole service answer is returned, not a link, so callers read the URL from
         ' JSON_SimpleSilo.
