@@ -96,6 +96,8 @@ Public Class ImgFileTests
             Dim up = Await fc.FileIOUpload(New Byte() {1, 2, 3}, FileClient.FileSentType.memorystream, "three.bin")
             Dim check = Await fc.FileSharingChecker(up.FileUrl, FileClient.InputTypeEnum.url, "key")
             Assert.Equal(JSON.JSON_UrlChecker.StatusEnum.Working, check.FileStatus)
+            ' a reply whose result is Error is not reported working
+            Assert.Equal(JSON.JSON_UrlChecker.StatusEnum.Unknown, Newtonsoft.Json.JsonConvert.DeserializeObject(Of JSON.JSON_UrlChecker)("{""result"":""Error"",""status"":""working""}").FileStatus)
         End Using
     End Function
 
