@@ -126,6 +126,29 @@ Public Class A2CheckBoxTests
         Assert.Equal(2, raised)
     End Sub
 
+    Private Class ClickableRadio : Inherits ascRadioBox
+        Sub ClickIt()
+            OnMouseUp(New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub ascRadioBox_ClickSelectsItAloneAndRaisesCheckedChangedOnSelecting()
+        Dim a As New ClickableRadio, b As New ClickableRadio
+        Dim host As New Windows.Forms.Panel
+        host.Controls.AddRange({a, b})
+        Dim raised As New List(Of Object)
+        AddHandler a.CheckedChanged, Sub(s) raised.Add(s)
+        AddHandler b.CheckedChanged, Sub(s) raised.Add(s)
+
+        a.ClickIt()
+        b.ClickIt()
+        b.ClickIt()
+        Assert.False(a.Checked)
+        Assert.True(b.Checked)
+        Assert.Equal(New Object() {a, b}, raised)
+    End Sub
+
     <Fact>
     Public Sub RoundFlatCheckbox_DrawsTheBase64CheckImageOnlyWhenChecked()
         Dim png As String

@@ -68,18 +68,24 @@ Public Class ascCheckBox
         Height = 17
         'Draw Checkbox
         Dim rect As New Rectangle(1, 1, Height - 3, Height - 3)
-        G.DrawEllipse(New Pen(CheckboxBoardColor, 2.0F), rect)
+        Using BoardPen As New Pen(CheckboxBoardColor, 2.0F)
+            G.DrawEllipse(BoardPen, rect)
+        End Using
 
         'Draw Text
         Dim StrPoint As Integer = CInt((((Height - 1) / 2) - (G.MeasureString(Text, Font).Height / 2)))
         ' Text starts at x 20 (16 + 4), right of the ring. Its top is centred on 8; a 15-high text
         ' gives CInt(0.5), which rounds to 0.
-        G.DrawString(Text, Font, New SolidBrush(ForeColor), New Point(Height - 1 + 4, StrPoint))
+        Using TextBrush As New SolidBrush(ForeColor)
+            G.DrawString(Text, Font, TextBrush, New Point(Height - 1 + 4, StrPoint))
+        End Using
 
         ' The glyph offset (-3,-5) aligns the 17-point mark over the ring.
         If _checked Then
             'Draw Checkmark
-            G.DrawString("a", New Font("Marlett", 17), New SolidBrush(CheckColor), New Point(-3, -5))
+            Using CheckFont As New Font("Marlett", 17), CheckBrush As New SolidBrush(CheckColor)
+                G.DrawString("a", CheckFont, CheckBrush, New Point(-3, -5))
+            End Using
         End If
     End Sub
 

@@ -65,21 +65,28 @@ Public Class ascRadioBox
             Height = 17
 
             Dim checkBox As New Rectangle(1, 1, Height - 3, Height - 3)
-            .DrawEllipse(New Pen(CheckboxBoardColor, 2), checkBox)
+            Using BoardPen As New Pen(CheckboxBoardColor, 2)
+                .DrawEllipse(BoardPen, checkBox)
+            End Using
 
             ' Centres the caption on row 8; a 15-pixel text height gives 8 - 7.5, rounded to an
             ' Integer.
             Dim textPosition As Integer = (((Height - 1) / 2) - (.MeasureString(Text, Font).Height / 2))
-            .DrawString(Text, Font, New SolidBrush(ForeColor), New Point((Height - 1) + 4, textPosition))
+            Using TextBrush As New SolidBrush(ForeColor)
+                .DrawString(Text, Font, TextBrush, New Point((Height - 1) + 4, textPosition))
+            End Using
 
             If _checked Then
-                .DrawString("a", New Font("Marlett", 17), New SolidBrush(CheckColor), New Point(-3, -5))
+                Using CheckFont As New Font("Marlett", 17), CheckBrush As New SolidBrush(CheckColor)
+                    .DrawString("a", CheckFont, CheckBrush, New Point(-3, -5))
+                End Using
             End If
         End With
     End Sub
     Protected Overrides Sub OnMouseUp(e As MouseEventArgs)
         MyBase.OnMouseUp(e)
         If Enabled Then
+            Dim wasChecked As Boolean = _checked
             ' Only buttons in the same parent container are cleared, and this control is among
             ' them.
             For Each _ctl As Control In Parent.Controls
@@ -91,6 +98,8 @@ Public Class ascRadioBox
             ' True; clicking a checked button leaves it checked. Setting the field skips the
             ' setter, hence the explicit Invalidate below.
             _checked = Not Checked
+            ' Only a click that selects this button changes the selection.
+            If Not wasChecked Then RaiseEvent CheckedChanged(Me)
         End If
         Call Invalidate()
     End Sub
