@@ -65,6 +65,28 @@ Public Class A2ProgressBarTests
             Assert.False(SameColor(Color.Red, bmp.GetPixel(42, 2)))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub RoundFlatProgressBar_FillsTheShareOfValueWithinItsRangeAndNoFurther()
+        Dim bar As New RoundFlatProgressBar With {.Size = New Size(200, 20), .ProgressColor = Color.Red,
+                                                  .ProgressBackgroundColor = Color.Red, .MinimumValue = 50, .Value = 60}
+        Using bmp = Render(bar)
+            ' 60 of 50..100 fills a fifth of the bar.
+            Assert.True(SameColor(Color.Red, bmp.GetPixel(20, 10)))
+            Assert.False(SameColor(Color.Red, bmp.GetPixel(60, 10)))
+        End Using
+        bar.MinimumValue = 0
+        bar.Value = 150
+        Using bmp = Render(bar)
+            ' Past the maximum the fill ends at the bar's rounded right end.
+            Assert.True(SameColor(Color.Red, bmp.GetPixel(190, 10)))
+            Assert.False(SameColor(Color.Red, bmp.GetPixel(199, 1)))
+        End Using
+        bar.MaximumValue = 0
+        Using bmp = Render(bar)
+            Assert.False(SameColor(Color.Red, bmp.GetPixel(20, 10)))
+        End Using
+    End Sub
 End Class
 
 Public Class A2IndicatorTests

@@ -4,8 +4,8 @@ Imports System.Drawing.Text
 
 Namespace ProgressBar
 ''' <summary>
-''' Rounded, bordered bar whose width is filled with a hatch in proportion to Value over
-''' MaximumValue.
+''' Rounded, bordered bar whose width is filled with a hatch in proportion to Value within
+''' MinimumValue to MaximumValue.
 ''' </summary>
 Public Class RoundFlatProgressBar : Inherits Control
 
@@ -41,6 +41,7 @@ Public Class RoundFlatProgressBar : Inherits Control
         End Get
         Set(value As Color)
             _ProgressColor = value
+            Invalidate()
         End Set
     End Property
 
@@ -52,6 +53,7 @@ Public Class RoundFlatProgressBar : Inherits Control
         End Get
         Set(value As Color)
             _ProgressBackgroundColor = value
+            Invalidate()
         End Set
     End Property
 
@@ -146,14 +148,16 @@ Public Class RoundFlatProgressBar : Inherits Control
             End Using
 
 #Region " Draw Filling "
-            ' With nothing to fill, only the background and the border are drawn.
-            If Value = 0 Then Exit Sub
+            ' The fill stops at MaximumValue. With nothing to fill (Value at or below
+            ' MinimumValue, or an empty range), only the background and the border are drawn.
+            Dim Filled As Integer = Math.Min(Value, MaximumValue)
+            If Filled <= MinimumValue Then Exit Sub
             Using FillingBrush As New HatchBrush(HatchStyle.LightUpwardDiagonal, ProgressColor, ProgressBackgroundColor)
                 ' VB "/" divides as Double, so the ratio is not truncated. For example, Value 40,
-                ' MaximumValue 100 and Width 200 give 0.4 * 200 - 1 = 79 pixels.
+                ' range 0 to 100 and Width 200 give 0.4 * 200 - 1 = 79 pixels.
                 .FillPath(FillingBrush, RoundRect(
                           New Rectangle(0, 0,
-                          CInt(((Value / MaximumValue) * Width) - 1),
+                          CInt((((Filled - MinimumValue) / (MaximumValue - MinimumValue)) * Width) - 1),
                           Height - 1), 6))
             End Using
 #End Region
