@@ -192,6 +192,16 @@ Public Class PanelTests
             Assert.Equal(2, changes)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub CollapsesToTheDefaultHeaderWhenNoHeaderSettingIsMade()
+        Dim p As New ClickablePanel With {.Size = New Size(200, 120)}
+        Using f = ShownForm(p)
+            p.ClickAt(200 - 5 - 8, 5)
+            Assert.False(p.Expanded)
+            Assert.Equal(25, p.Height)
+        End Using
+    End Sub
 End Class
 
 Public Class PropertyGridExTests

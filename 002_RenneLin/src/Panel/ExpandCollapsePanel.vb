@@ -496,8 +496,8 @@ Partial Public Class ExpandCollapsePanel
     Private Const headerMargin As Integer = 5
 
     ''' <summary>
-    ''' headerHeight is written only by updateHeaderHeight. It stays 0 until one of the text, font,
-    ''' icon or Expander setters runs.
+    ''' headerHeight is written only by updateHeaderHeight: by the constructor for the defaults,
+    ''' then by the text, font, icon and Expander setters.
     ''' </summary>
     Private headerHeight As Integer = 0
 #End Region 'Calculated
@@ -516,6 +516,7 @@ Partial Public Class ExpandCollapsePanel
         Me.SetStyle(ControlStyles.SupportsTransparentBackColor, True)
         Me.DoubleBuffered = True
         UpdateStyles()
+        updateHeaderHeight()
     End Sub
 
 #End Region 'Constructor
@@ -635,6 +636,7 @@ Partial Public Class ExpandCollapsePanel
             headerHeight = Math.Max(headerHeight, _
         IconExpand.Height)
         End If
+        g.Dispose()
 
     End Sub
 
@@ -702,15 +704,18 @@ Partial Public Class ExpandCollapsePanel
                         Me.BackgroundGradientColor1, Me.BackgroundGradientColor2, Me.BackgroundGradientStyle)
 
             g.FillPath(backBrush, graphPath)
+            backBrush.Dispose()
 
         ElseIf (Me.FillStyle = ExpandCollapsePanel.FillStyles.Solid) Then
             Dim backBrush As New SolidBrush(Me.BackgroundGradientColor1)
             g.FillPath(backBrush, graphPath)
+            backBrush.Dispose()
 
         Else
             ' use ControlColor
             Dim backBrush As New SolidBrush(Me.BackColor)
             g.FillPath(backBrush, graphPath)
+            backBrush.Dispose()
 
         End If
 
@@ -766,6 +771,7 @@ Partial Public Class ExpandCollapsePanel
             g.FillPath(shadowBrush, shadowPath)
 
         End Using
+        shadowPath.Dispose()
 
     End Sub
 
@@ -801,9 +807,11 @@ Partial Public Class ExpandCollapsePanel
         If DrawBorder Then
             ' main border path is drawn with slight transparency,
             ' making it blend well with the background
-            e.Graphics.DrawPath( _
-                                New Pen(Color.FromArgb(180, _borderColor), _borderWidth), bodyPath)
+            Using borderPen As New Pen(Color.FromArgb(180, _borderColor), _borderWidth)
+                e.Graphics.DrawPath(borderPen, bodyPath)
+            End Using
         End If
+        bodyPath.Dispose()
 
         ' update collapse/expand toggle rectangle
         TrackHeaderClick = New YourObject With {.Location = New Point(0, 0), .Size = New Size(105, headerHeight)}
@@ -855,6 +863,7 @@ Partial Public Class ExpandCollapsePanel
 
         Dim textBackBrush As New SolidBrush(HeaderBackColor)
         graphics.FillPath(textBackBrush, topPath)
+        textBackBrush.Dispose() : topPath.Dispose()
         ' by passing the top path, we basically make the header look as 
         ' if it has round corner on to of the body
 
@@ -897,7 +906,9 @@ Partial Public Class ExpandCollapsePanel
         ' Draw Icon
         '
         If hasIcon Then
-            graphics.DrawImage(New Bitmap(getIconImage()), iconPos)
+            Using iconBitmap As New Bitmap(getIconImage())
+                graphics.DrawImage(iconBitmap, iconPos)
+            End Using
         End If
         '
         ' Draw Expander
@@ -905,6 +916,7 @@ Partial Public Class ExpandCollapsePanel
         If hasExpander Then
             Dim expanderBitmap As Bitmap = getExpanderBitmap()
             graphics.DrawImage(expanderBitmap, expanderPos)
+            expanderBitmap.Dispose()
         End If
 
         paintSeprator(graphics, shadowOffset)
