@@ -151,6 +151,7 @@ Namespace TabControl
             _TabBounds = New Rectangle(_TabBounds.X, _TabBounds.Y + 4, _TabBounds.Width, _TabBounds.Height - 4)
 
             e.Graphics.DrawString(_TabName, _TabFont, _TabTextBrush, _TabBounds, sft)
+            _TabBackBrush.Dispose() : _TabTextBrush.Dispose() : sft.Dispose()
 
             '//Optional sets a background fill color for tab space not covered by tabs
             Dim LastTabRect As Rectangle = GetTabRect(TabPages.Count - 1)
@@ -160,6 +161,7 @@ Namespace TabControl
             Dim ClientBack As New RectangleF(LastTabRect.X + LastTabRect.Width, LastTabRect.Y - 5, Width - (LastTabRect.X + LastTabRect.Width) + 5, LastTabRect.Height + 5)
             Dim ClientBackBrush As New SolidBrush(IScontrlBackSelected)
             e.Graphics.FillRectangle(ClientBackBrush, ClientBack)
+            ClientBackBrush.Dispose()
         End Sub
     End Class
 End Namespace

@@ -122,8 +122,10 @@ Public Class ImageTabControl
 
             ' With left alignment, the strip is ItemSize.Height wide. For a height of 43, the fill
             ' runs from -5 across 47 px, ending at column 42, where the separator is drawn.
-            .FillRectangle(New SolidBrush(Color.FromArgb(255, 255, 255)), New Rectangle(-5, 0, Me.ItemSize.Height + 4, Me.Height))
-            .DrawLine(New Pen(Color.FromArgb(192, 192, 192)), Me.ItemSize.Height - 1, 0, Me.ItemSize.Height - 1, Me.Height)
+            Using StripBrush As New SolidBrush(Color.FromArgb(255, 255, 255)), SeparatorPen As New Pen(Color.FromArgb(192, 192, 192))
+                .FillRectangle(StripBrush, New Rectangle(-5, 0, Me.ItemSize.Height + 4, Me.Height))
+                .DrawLine(SeparatorPen, Me.ItemSize.Height - 1, 0, Me.ItemSize.Height - 1, Me.Height)
+            End Using
 
             For i As Integer = 0 To Me.TabCount - 1
 
@@ -136,19 +138,24 @@ Public Class ImageTabControl
                     ' R is 2 px up and left of the tab rect, 3 px wider and 8 px shorter.
                     R = New Rectangle(zLoc, New Size(Me.GetTabRect(i).Width + 3, Me.GetTabRect(i).Height - 8))
 
-                    .FillRectangle(New SolidBrush(SelectedBackColor), R.X, R.Y, R.Width - 4, R.Height + 3)
+                    Using BackBrush As New SolidBrush(SelectedBackColor)
+                        .FillRectangle(BackBrush, R.X, R.Y, R.Width - 4, R.Height + 3)
+                    End Using
 
                     Dim yLoc As New Point(Me.GetTabRect(i).X - 2, Me.GetTabRect(i).Location.Y - IIf(i = 0, 1, 1))
 
                     ' The accent bar is 4 px wide on the left edge of the selected tab.
                     R2 = New Rectangle(yLoc, New Size(4, Me.GetTabRect(i).Height - 7))
 
-                    .FillRectangle(New SolidBrush(LineColor), R2)
+                    Using LineBrush As New SolidBrush(LineColor)
+                        .FillRectangle(LineBrush, R2)
+                    End Using
 
                     ' The caption starts 40 px in, which clears the 24 px icon drawn at +9 (9 + 24
                     ' = 33).
-                    .DrawString(Me.TabPages(i).Text, New Drawing.Font(Me.Font.FontFamily, Me.Font.Size, System.Drawing.FontStyle.Bold),
-                                New SolidBrush(SelectedTextForeColor), New Rectangle(R.Left + 40, R.Top + 12, R.Width - 40, R.Height), New StringFormat() With {.Alignment = StringAlignment.Near})
+                    Using BoldFont As New Drawing.Font(Me.Font.FontFamily, Me.Font.Size, System.Drawing.FontStyle.Bold), TextBrush As New SolidBrush(SelectedTextForeColor), SF As New StringFormat() With {.Alignment = StringAlignment.Near}
+                        .DrawString(Me.TabPages(i).Text, BoldFont, TextBrush, New Rectangle(R.Left + 40, R.Top + 12, R.Width - 40, R.Height), SF)
+                    End Using
 
                     If Me.ImageList IsNot Nothing Then
                         ' An ImageIndex of -1 means the page has no icon.
@@ -164,8 +171,9 @@ Public Class ImageTabControl
                     Dim bLoc As New Point(Me.GetTabRect(i).Location.X - 2, Me.GetTabRect(i).Location.Y - 2)
                     R = New Rectangle(bLoc, New Size(Me.GetTabRect(i).Width + 3, Me.GetTabRect(i).Height - 8))
 
-                    .DrawString(Me.TabPages(i).Text, New Drawing.Font(Me.Font.FontFamily, Me.Font.Size, System.Drawing.FontStyle.Bold),
-                                New SolidBrush(UnSelectedTextForeColor), New Rectangle(R.Left + 40, R.Top + 12, R.Width - 40, R.Height), New StringFormat() With {.Alignment = StringAlignment.Near})
+                    Using BoldFont As New Drawing.Font(Me.Font.FontFamily, Me.Font.Size, System.Drawing.FontStyle.Bold), TextBrush As New SolidBrush(UnSelectedTextForeColor), SF As New StringFormat() With {.Alignment = StringAlignment.Near}
+                        .DrawString(Me.TabPages(i).Text, BoldFont, TextBrush, New Rectangle(R.Left + 40, R.Top + 12, R.Width - 40, R.Height), SF)
+                    End Using
 
                     If Me.ImageList IsNot Nothing Then
                         If Me.TabPages(i).ImageIndex <> -1 Then
@@ -180,7 +188,7 @@ Public Class ImageTabControl
             e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
             e.Graphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
             e.Graphics.CompositingQuality = Drawing2D.CompositingQuality.HighQuality
-            e.Graphics.DrawImage(B.Clone, 0, 0)
+            e.Graphics.DrawImage(B, 0, 0)
 
             'dispose
             .Dispose()
