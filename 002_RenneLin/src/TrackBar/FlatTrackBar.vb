@@ -85,9 +85,9 @@ Namespace TrackBar
                 Return _Value
             End Get
             Set(ByVal v As Integer)
-                ' The incoming value is compared before clamping. An equal value neither repaints
+                ' The incoming value is compared as clamped below. An equal value neither repaints
                 ' nor raises the event.
-                If _Value = v Then Exit Property
+                If _Value = Math.Min(Math.Max(v, _Minimum), _Maximum) Then Exit Property
 
                 If v < _Minimum Then
                     _Value = _Minimum
