@@ -197,19 +197,27 @@ Public Class RoundedButton
             Case MouseState.None
                 ' The fill is inset one pixel. For a 100x30 control it is (1,1,97,28), covering x
                 ' 1 to 98 and y 1 to 29, inside the 0 to 99 by 0 to 29 bitmap.
-                G.FillPath(New SolidBrush(BackgroungColor), RoundRect(New Rectangle(1, 1, Width - 3, B_Rect.Height - 1), BorderRoundCornerRadius))
+                Using BackBrush As New SolidBrush(BackgroungColor), BackPath As GraphicsPath = RoundRect(New Rectangle(1, 1, Width - 3, B_Rect.Height - 1), BorderRoundCornerRadius)
+                    G.FillPath(BackBrush, BackPath)
+                End Using
 
             Case MouseState.Hover
-                G.FillPath(New SolidBrush(HoverBackgroungColor), RoundRect(New Rectangle(1, 1, Width - 3, B_Rect.Height - 1), BorderRoundCornerRadius))
+                Using BackBrush As New SolidBrush(HoverBackgroungColor), BackPath As GraphicsPath = RoundRect(New Rectangle(1, 1, Width - 3, B_Rect.Height - 1), BorderRoundCornerRadius)
+                    G.FillPath(BackBrush, BackPath)
+                End Using
 
             Case MouseState.Down
-                G.FillPath(New SolidBrush(DownBackgroungColor), RoundRect(New Rectangle(1, 1, Width - 3, B_Rect.Height - 1), BorderRoundCornerRadius))
+                Using BackBrush As New SolidBrush(DownBackgroungColor), BackPath As GraphicsPath = RoundRect(New Rectangle(1, 1, Width - 3, B_Rect.Height - 1), BorderRoundCornerRadius)
+                    G.FillPath(BackBrush, BackPath)
+                End Using
 
         End Select
 
-        G.DrawPath(New Pen(BorderColor), RoundRect(New Rectangle(1, 1, Width - 3, Height - 2), BorderRoundCornerRadius))
+        Using BorderPen As New Pen(BorderColor), BorderPath As GraphicsPath = RoundRect(New Rectangle(1, 1, Width - 3, Height - 2), BorderRoundCornerRadius)
+            G.DrawPath(BorderPen, BorderPath)
+        End Using
 
-        e.Graphics.DrawImage(B.Clone, 0, 0)
+        e.Graphics.DrawImage(B, 0, 0)
         G.Dispose() : B.Dispose()
 
     End Sub

@@ -232,32 +232,41 @@ Namespace Toggle
         g.SmoothingMode = SmoothingMode.HighQuality
         g.InterpolationMode = InterpolationMode.HighQualityBicubic
 
-        g.FillPath(New SolidBrush(ToggleOutColor), RoundRect(Gradient, ToggleRoundedCorners))
-        g.DrawPath(New Pen(OutBoardColor), RoundRect(Gradient, ToggleRoundedCorners))
+        Using OutPath As GraphicsPath = RoundRect(Gradient, ToggleRoundedCorners), OutBrush As New SolidBrush(ToggleOutColor), OutPen As New Pen(OutBoardColor)
+            g.FillPath(OutBrush, OutPath)
+            g.DrawPath(OutPen, OutPath)
+        End Using
 
         ' The track keeps a fixed radius of 3. ToggleRoundedCorners only affects the outer shape.
-        g.FillPath(New SolidBrush(ToggleInColor), RoundRect(button, 3))
-        g.DrawPath(New Pen(InBoardColor), RoundRect(button, 3))
+        Using InPath As GraphicsPath = RoundRect(button, 3), InBrush As New SolidBrush(ToggleInColor), InPen As New Pen(InBoardColor)
+            g.FillPath(InBrush, InPath)
+            g.DrawPath(InPen, InPath)
+        End Using
         ' Width / 2 is floating division in VB and is rounded when the Rectangle is built. At
         ' width 80 the knob is (3,3,37,18) when checked and (37,3,37,18) when not.
         If Checked = True Then
-            g.FillPath(Button_Gradient, RoundRect(New Rectangle(3, 3, (Width / 2) - 3, Height - 7), 7))
-            g.DrawString(ONText, ONTextFont, New SolidBrush(ONTextForeColor), New Rectangle(2, 2, (Width / 2) - 1, Height - 5), New StringFormat With {
+            Using Knob As GraphicsPath = RoundRect(New Rectangle(3, 3, (Width / 2) - 3, Height - 7), 7), TextBrush As New SolidBrush(ONTextForeColor), SF As New StringFormat With {
             .Alignment = StringAlignment.Center,
             .LineAlignment = StringAlignment.Center
-            })
+            }
+                g.FillPath(Button_Gradient, Knob)
+                g.DrawString(ONText, ONTextFont, TextBrush, New Rectangle(2, 2, (Width / 2) - 1, Height - 5), SF)
+            End Using
         Else
             ' The off knob starts 3 px left of centre, so the two knob positions overlap by a few
             ' pixels rather than meeting exactly.
-            g.FillPath(Button_Gradient, RoundRect(New Rectangle(Width / 2 - 3, 3, (Width / 2) - 3, Height - 7), 7))
-            g.DrawString(OFFText, OFFTextFont, New SolidBrush(OFFTextForeColor), New Rectangle(Width / 2 - 2, 2, (Width / 2) - 1, Height - 5), New StringFormat With {
+            Using Knob As GraphicsPath = RoundRect(New Rectangle(Width / 2 - 3, 3, (Width / 2) - 3, Height - 7), 7), TextBrush As New SolidBrush(OFFTextForeColor), SF As New StringFormat With {
                .Alignment = StringAlignment.Center,
                .LineAlignment = StringAlignment.Center
-               })
+               }
+                g.FillPath(Button_Gradient, Knob)
+                g.DrawString(OFFText, OFFTextFont, TextBrush, New Rectangle(Width / 2 - 2, 2, (Width / 2) - 1, Height - 5), SF)
+            End Using
         End If
 
         e.Graphics.DrawImage(b, New Point(0, 0))
 
+        Button_Gradient.Dispose()
         g.Dispose()
         b.Dispose()
 
