@@ -141,10 +141,10 @@ Public Class RoundFlatProgressBar : Inherits Control
 
         With e.Graphics
             .Clear(BackgroundColor)
-            Using P As New Pen(BoardColor)
+            Using P As New Pen(BoardColor), Outline As GraphicsPath = RoundRect(FullRectangle(Size, True), 6)
                 ' The outline uses a rectangle one pixel smaller, so its right and bottom edges
                 ' stay inside the client area (200x20 becomes 199x19).
-                .DrawPath(P, RoundRect(FullRectangle(Size, True), 6))
+                .DrawPath(P, Outline)
             End Using
 
 #Region " Draw Filling "
@@ -152,13 +152,13 @@ Public Class RoundFlatProgressBar : Inherits Control
             ' MinimumValue, or an empty range), only the background and the border are drawn.
             Dim Filled As Integer = Math.Min(Value, MaximumValue)
             If Filled <= MinimumValue Then Exit Sub
-            Using FillingBrush As New HatchBrush(HatchStyle.LightUpwardDiagonal, ProgressColor, ProgressBackgroundColor)
-                ' VB "/" divides as Double, so the ratio is not truncated. For example, Value 40,
-                ' range 0 to 100 and Width 200 give 0.4 * 200 - 1 = 79 pixels.
-                .FillPath(FillingBrush, RoundRect(
+            ' VB "/" divides as Double, so the ratio is not truncated. For example, Value 40,
+            ' range 0 to 100 and Width 200 give 0.4 * 200 - 1 = 79 pixels.
+            Using FillingBrush As New HatchBrush(HatchStyle.LightUpwardDiagonal, ProgressColor, ProgressBackgroundColor), Filling As GraphicsPath = RoundRect(
                           New Rectangle(0, 0,
                           CInt((((Filled - MinimumValue) / (MaximumValue - MinimumValue)) * Width) - 1),
-                          Height - 1), 6))
+                          Height - 1), 6)
+                .FillPath(FillingBrush, Filling)
             End Using
 #End Region
 
