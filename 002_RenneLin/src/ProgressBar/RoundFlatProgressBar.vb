@@ -4,8 +4,8 @@ Imports System.Drawing.Text
 
 Namespace ProgressBar
 ''' <summary>
-''' Rounded, bordered bar whose width is filled with a hatch in proportion to Value over
-''' MaximumValue.
+''' Rounded, bordered bar whose width is filled with a hatch in proportion to Value within
+''' MinimumValue to MaximumValue.
 ''' </summary>
 Public Class RoundFlatProgressBar : Inherits Control
 
@@ -41,6 +41,7 @@ Public Class RoundFlatProgressBar : Inherits Control
         End Get
         Set(value As Color)
             _ProgressColor = value
+            Invalidate()
         End Set
     End Property
 
@@ -52,6 +53,7 @@ Public Class RoundFlatProgressBar : Inherits Control
         End Get
         Set(value As Color)
             _ProgressBackgroundColor = value
+            Invalidate()
         End Set
     End Property
 
@@ -139,22 +141,24 @@ Public Class RoundFlatProgressBar : Inherits Control
 
         With e.Graphics
             .Clear(BackgroundColor)
-            Using P As New Pen(BoardColor)
+            Using P As New Pen(BoardColor), Outline As GraphicsPath = RoundRect(FullRectangle(Size, True), 6)
                 ' The outline uses a rectangle one pixel smaller, so its right and bottom edges
                 ' stay inside the client area (200x20 becomes 199x19).
-                .DrawPath(P, RoundRect(FullRectangle(Size, True), 6))
+                .DrawPath(P, Outline)
             End Using
 
 #Region " Draw Filling "
-            ' With nothing to fill, only the background and the border are drawn.
-            If Value = 0 Then Exit Sub
-            Using FillingBrush As New HatchBrush(HatchStyle.LightUpwardDiagonal, ProgressColor, ProgressBackgroundColor)
-                ' VB "/" divides as Double, so the ratio is not truncated. For example, Value 40,
-                ' MaximumValue 100 and Width 200 give 0.4 * 200 - 1 = 79 pixels.
-                .FillPath(FillingBrush, RoundRect(
+            ' The fill stops at MaximumValue. With nothing to fill (Value at or below
+            ' MinimumValue, or an empty range), only the background and the border are drawn.
+            Dim Filled As Integer = Math.Min(Value, MaximumValue)
+            If Filled <= MinimumValue Then Exit Sub
+            ' VB "/" divides as Double, so the ratio is not truncated. For example, Value 40,
+            ' range 0 to 100 and Width 200 give 0.4 * 200 - 1 = 79 pixels.
+            Using FillingBrush As New HatchBrush(HatchStyle.LightUpwardDiagonal, ProgressColor, ProgressBackgroundColor), Filling As GraphicsPath = RoundRect(
                           New Rectangle(0, 0,
-                          CInt(((Value / MaximumValue) * Width) - 1),
-                          Height - 1), 6))
+                          CInt((((Filled - MinimumValue) / (MaximumValue - MinimumValue)) * Width) - 1),
+                          Height - 1), 6)
+                .FillPath(FillingBrush, Filling)
             End Using
 #End Region
 
