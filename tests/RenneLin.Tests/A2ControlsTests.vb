@@ -171,6 +171,17 @@ Public Class A2TextBoxTests
             Assert.True(redPixels() > 20)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub TextBoxWrappers_DisabledAlsoDisableTheBoxTypedInto()
+        Dim rounded As New RoundedTextbox With {.Enabled = False}
+        Dim token As New TextboxAccessToken With {.Enabled = False}
+        Dim withButton As New TextboxButton With {.Enabled = False}
+        For Each wrapper As Control In {rounded, token, withButton}
+            Dim inner = wrapper.Controls.OfType(Of Windows.Forms.TextBox)().Single()
+            Assert.False(inner.Enabled, wrapper.GetType().Name)
+        Next
+    End Sub
 End Class
 
 Public Class A2GroupBoxTests

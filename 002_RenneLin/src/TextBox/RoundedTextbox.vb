@@ -44,7 +44,6 @@ Namespace TextBox
 
             Dim _waterMarkColor As Color = Color.Gray
             Dim _waterMarkText As String = "Water Mark"
-            Public Overloads Property Enabled As Boolean
 
 
             Private Sub JoinEvents(join As Boolean)

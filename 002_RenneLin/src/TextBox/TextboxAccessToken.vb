@@ -583,8 +583,6 @@ Partial Public Class TextboxAccessToken
         Private oldFont As Font = Nothing
         Private waterMarkTextEnabled As Boolean = False
 
-        Public Shadows Property Enabled As Boolean
-
         Private Sub JoinEvents(ByVal join As Boolean)
             If join = True Then
                 AddHandler Me.TextChanged, New EventHandler(AddressOf WaterMark_Toggle)

@@ -63,7 +63,6 @@ Public Class TextboxButton : Inherits Control
         Sub New()
             JoinEvents(True)
         End Sub
-        Public Property Enabled As Boolean
         Private Sub JoinEvents(ByVal join As Boolean)
             If join = True Then
                 AddHandler Me.TextChanged, AddressOf WaterMark_Toggle
