@@ -226,6 +226,19 @@ Public Class ContextMenuTests
 End Class
 
 Public Class TextboxButtonTests
+    Private Class TextReadsCounter : Inherits TextBox.TextboxButton
+        Public TextReads As Integer
+        Public Overrides Property Text As String
+            Get
+                TextReads += 1
+                Return MyBase.Text
+            End Get
+            Set(value As String)
+                MyBase.Text = value
+            End Set
+        End Property
+    End Class
+
     <Fact>
     Public Sub ButtonStaysInsideTheBoxAfterFormScalingAndItsClickIsRaised()
         Dim t As New TextBox.TextboxButton With {.Size = New Size(200, 29)}
@@ -238,6 +251,18 @@ Public Class TextboxButtonTests
             Assert.True(t.ClientRectangle.Contains(r), r.ToString())
             t.BTN.PerformClick()
             Assert.Equal(1, clicks)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RepaintsAddNoFurtherHandlersToTheButton()
+        Dim t As New TextReadsCounter With {.Size = New Size(200, 29)}
+        Using ShownForm(t)
+            t.Refresh() : t.Refresh() : t.Refresh()
+            t.TextReads = 0
+            ' The mouse-leave handler reads Text once to pick the button's image.
+            GetType(Control).GetMethod("OnMouseLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(t.BTN, {EventArgs.Empty})
+            Assert.Equal(1, t.TextReads)
         End Using
     End Sub
 End Class

@@ -567,14 +567,19 @@ Public Class TextboxButton : Inherits Control
             .FlatAppearance.MouseDownBackColor = ButtonMouseDownBackColor
             .FlatAppearance.BorderColor = ButtonBorderColor
             .BackColor = Me.BackColor
-            ' Shows the hover image while the mouse is over the button.
-            AddHandler .MouseMove, Sub(s, e)
-                                       BTN.Image = HoverButtonImage
-                                   End Sub
-            ' Restores the image that matches the text state once the mouse leaves.
-            AddHandler .MouseLeave, Sub(s, e)
-                                        BTN.Image = If(String.IsNullOrEmpty(Text), UnFilledButtonImage, FilledButtonImage)
-                                    End Sub
+            ' NewButton runs on every paint; the two handlers below are added on the first run only.
+            Static handlersAdded As Boolean
+            If Not handlersAdded Then
+                handlersAdded = True
+                ' Shows the hover image while the mouse is over the button.
+                AddHandler .MouseMove, Sub(s, e)
+                                           BTN.Image = HoverButtonImage
+                                       End Sub
+                ' Restores the image that matches the text state once the mouse leaves.
+                AddHandler .MouseLeave, Sub(s, e)
+                                            BTN.Image = If(String.IsNullOrEmpty(Text), UnFilledButtonImage, FilledButtonImage)
+                                        End Sub
+            End If
         End With
         ' Sends EM_SETMARGINS with EC_RIGHTMARGIN (2). The right margin sits in the high word of
         ' lParam, so a 25 px button gives 25 << 16. This keeps typed text from running under the
