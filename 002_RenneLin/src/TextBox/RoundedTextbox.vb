@@ -86,7 +86,7 @@ Namespace TextBox
             Private Sub DisableWaterMark()
                 waterMarkTextEnabled = False
                 SetStyle(ControlStyles.UserPaint, False)
-                If oldFont IsNot Nothing Then Font = New Font(Font.FontFamily, Font.Size, Font.Style, Font.Unit)
+                If oldFont IsNot Nothing Then Font = New Font(Font.FontFamily, Font.Size, Font.Style, Font.Unit) : oldFont = Nothing
             End Sub
 
 
@@ -116,6 +116,7 @@ Namespace TextBox
                 ' Draws the watermark when enabled, otherwise the current Text. Either way it uses
                 ' WaterMarkColor at the origin.
                 e.Graphics.DrawString(IIf(waterMarkTextEnabled, WaterMarkText, Text).ToString, mFont, mFontBrush, New Point(0, 0))
+                mFont.Dispose() : mFontBrush.Dispose()
                 MyBase.OnPaint(e)
             End Sub
 
@@ -216,7 +217,7 @@ Namespace TextBox
                 Return _allowpassword
             End Get
             Set(value As Boolean)
-                TB.UseSystemPasswordChar = UseSystemPasswordChar
+                TB.UseSystemPasswordChar = value
                 _allowpassword = value
                 Invalidate()
             End Set
@@ -280,7 +281,7 @@ Namespace TextBox
                 _ToolTipTextbox = value
                 ' Delays are in milliseconds: 1000 before the first show, 5000 visible, 500
                 ' between tips.
-                Dim tips As New ToolTip()
+                Static tips As New ToolTip()
                 tips.AutoPopDelay = 5000
                 tips.InitialDelay = 1000
                 tips.ReshowDelay = 500
@@ -432,12 +433,12 @@ Namespace TextBox
                 ' Down is set by OnEnter and cleared by OnLeave. The border colour therefore
                 ' follows focus, not mouse buttons.
                 If State = MouseState.Down Then
-                    Using BoardPen As New Pen(FocusedBoardColor)
-                        G.DrawPath(BoardPen, RoundRect(FullRectangle(Size, True), BoardRoundCornerRadius, RoundingStyle.All))
+                    Using BoardPen As New Pen(FocusedBoardColor), BoardPath = RoundRect(FullRectangle(Size, True), BoardRoundCornerRadius, RoundingStyle.All)
+                        G.DrawPath(BoardPen, BoardPath)
                     End Using
                 Else
-                    Using NormalBoardPen As New Pen(unFocusedBoardColor)
-                        G.DrawPath(NormalBoardPen, RoundRect(FullRectangle(Size, True), BoardRoundCornerRadius, RoundingStyle.All))
+                    Using NormalBoardPen As New Pen(unFocusedBoardColor), BoardPath = RoundRect(FullRectangle(Size, True), BoardRoundCornerRadius, RoundingStyle.All)
+                        G.DrawPath(NormalBoardPen, BoardPath)
                     End Using
                 End If
 
@@ -445,8 +446,8 @@ Namespace TextBox
             Else
                 TB.ForeColor = unEnabledTextForeColor
 
-                Using disabledBoardPen As New Pen(unEnabledBoardColor)
-                    G.DrawPath(disabledBoardPen, RoundRect(FullRectangle(Size, True), BoardRoundCornerRadius, RoundingStyle.All))
+                Using disabledBoardPen As New Pen(unEnabledBoardColor), BoardPath = RoundRect(FullRectangle(Size, True), BoardRoundCornerRadius, RoundingStyle.All)
+                    G.DrawPath(disabledBoardPen, BoardPath)
                 End Using
 
             End If

@@ -44,26 +44,25 @@ Partial Public Class TextboxAccessToken
 
         G.Clear(Color.White)
         If Enabled = True Then
-            ' Both branches reset the inner box to this grey on every paint, so a ForeColor copied
-            ' in by OnForeColorChanged lasts only until the next repaint.
-            TB.ForeColor = Color.FromArgb(124, 133, 142)
+            ' Enabled, the inner box takes this control's ForeColor; disabled, the fixed grey below.
+            TB.ForeColor = ForeColor
             ' State is Down while focus is inside this control or its inner box (set in OnEnter),
             ' not while a mouse button is pressed.
             If State = MouseState.Down Then
-                Using p As New Pen(Color.FromArgb(120, 183, 230))
+                Using p As New Pen(Color.FromArgb(120, 183, 230)), path = RoundRect(FullRectangle(Size, True), 12)
                     ' FullRectangle subtracts one pixel so the 1px outline stays inside the client
                     ' area. A 130 x 29 control gives a 129 x 28 rectangle with 24px corner arcs.
-                    G.DrawPath(p, RoundRect(FullRectangle(Size, True), 12))
+                    G.DrawPath(p, path)
                 End Using
             Else
-                Using p As New Pen(Color.FromArgb(208, 213, 217))
-                    G.DrawPath(p, RoundRect(FullRectangle(Size, True), 12))
+                Using p As New Pen(Color.FromArgb(208, 213, 217)), path = RoundRect(FullRectangle(Size, True), 12)
+                    G.DrawPath(p, path)
                 End Using
             End If
         Else
             TB.ForeColor = Color.FromArgb(124, 133, 142)
-            Using p As New Pen(Color.FromArgb(225, 225, 226))
-                G.DrawPath(p, RoundRect(FullRectangle(Size, True), 12))
+            Using p As New Pen(Color.FromArgb(225, 225, 226)), path = RoundRect(FullRectangle(Size, True), 12)
+                G.DrawPath(p, path)
             End Using
         End If
         TB.TextAlign = Me.TextAlign
@@ -171,7 +170,7 @@ Partial Public Class TextboxAccessToken
             Return _allowpassword
         End Get
         Set(ByVal value As Boolean)
-            TB.UseSystemPasswordChar = UseSystemPasswordChar
+            TB.UseSystemPasswordChar = value
             _allowpassword = value
             Invalidate()
         End Set
@@ -284,10 +283,10 @@ Partial Public Class TextboxAccessToken
         End Get
         Set(value As String)
             _ToolTipTextbox = value
-            ' Each assignment builds another ToolTip. Delays are in milliseconds: visible for 5 s,
+            ' One ToolTip, built at the first assignment. Delays are in milliseconds: visible for 5 s,
             ' shown after 1 s, 0.5 s between tips. ShowAlways shows the tip even when the form is
             ' inactive.
-            Dim toolTip1 As New ToolTip()
+            Static toolTip1 As New ToolTip()
 
             ' Set up the delays for the ToolTip.
             toolTip1.AutoPopDelay = 5000
@@ -443,7 +442,7 @@ Partial Public Class TextboxAccessToken
         Set(value As String)
             _ToolTipButton = value
             ' Same delays as the text box tip, attached to the embedded button instead.
-            Dim toolTip1 As New ToolTip()
+            Static toolTip1 As New ToolTip()
 
             ' Set up the delays for the ToolTip.
             toolTip1.AutoPopDelay = 5000
@@ -622,6 +621,7 @@ Partial Public Class TextboxAccessToken
             Me.SetStyle(ControlStyles.UserPaint, False)
             If Not Me.oldFont Is Nothing Then
                 Me.Font = New Font(Me.Font.FontFamily, Me.Font.Size, Me.Font.Style, Me.Font.Unit)
+                Me.oldFont = Nothing
             End If
         End Sub
 
@@ -679,6 +679,7 @@ Partial Public Class TextboxAccessToken
             ' IIf evaluates both arguments and returns Object, hence ToString. The string is drawn
             ' at (0, 0) in WaterMarkColor.
             e.Graphics.DrawString(IIf(waterMarkTextEnabled, WaterMarkText, Me.Text).ToString, newFont, newBrush, New Point(0, 0))
+            newFont.Dispose() : newBrush.Dispose()
             MyBase.OnPaint(e)
         End Sub
 

@@ -46,6 +46,7 @@ Public Class TextboxButton : Inherits Control
             End Get
             Set(ByVal value As Color)
                 _TBackColor = value
+                If waterMarkTextEnabled Then Me.BackColor = value
                 Me.Invalidate()
             End Set
         End Property
@@ -109,6 +110,7 @@ Public Class TextboxButton : Inherits Control
             If oldFont IsNot Nothing Then
                 ' Reassigns a copy of the current font after UserPaint is switched off again.
                 Me.Font = New Font(Me.Font.FontFamily, Me.Font.Size, Me.Font.Style, Me.Font.Unit)
+                oldFont = Nothing
             End If
         End Sub
         Protected Overrides Sub OnCreateControl()
@@ -142,6 +144,7 @@ Public Class TextboxButton : Inherits Control
             ' IIf returns Object, hence ToString. Text is drawn at the top-left corner in
             ' WaterMarkColor.
             e.Graphics.DrawString(IIf(waterMarkTextEnabled, WaterMarkText, Me.Text).ToString(), f, b, New Point(0, 0))
+            f.Dispose() : b.Dispose()
             MyBase.OnPaint(e)
         End Sub
     End Class
@@ -236,7 +239,7 @@ Public Class TextboxButton : Inherits Control
             Return _allowpassword
         End Get
         Set(v As Boolean)
-            TB.UseSystemPasswordChar = UseSystemPasswordChar
+            TB.UseSystemPasswordChar = v
             _allowpassword = v
             Invalidate()
         End Set
@@ -355,7 +358,7 @@ Public Class TextboxButton : Inherits Control
         End Get
         Set(ByVal value As String)
             _ToolTipTextbox = value
-            Dim TOTP As New ToolTip
+            Static TOTP As New ToolTip
             With TOTP
                 ' The tip appears after 1 s, stays for 5 s, and reappears after 0.5 s between
                 ' targets. ShowAlways shows it even when the form is inactive.
@@ -534,7 +537,7 @@ Public Class TextboxButton : Inherits Control
         End Get
         Set(ByVal value As String)
             _ToolTipButton = value
-            Dim TOTP As New ToolTip
+            Static TOTP As New ToolTip
             With TOTP
                 ' Same timings as the text box tooltip.
                 .AutoPopDelay = 5000
@@ -626,22 +629,22 @@ Public Class TextboxButton : Inherits Control
         If Enabled = True Then
             TB.ForeColor = ForeColor
             If State = MouseState.Down Then
-                Using outline As New Pen(Color.FromArgb(120, 183, 230))
+                Using outline As New Pen(Color.FromArgb(120, 183, 230)), path = RoundRect(FullRectangle(Size, True), 12)
                     ' Focused border. State is Down only between OnEnter and OnLeave.
-                    G.DrawPath(outline, RoundRect(FullRectangle(Size, True), 12))
+                    G.DrawPath(outline, path)
                 End Using
             Else
-                Using outline As New Pen(Color.FromArgb(208, 213, 217))
+                Using outline As New Pen(Color.FromArgb(208, 213, 217)), path = RoundRect(FullRectangle(Size, True), 12)
                     ' Border for enabled, unfocused state.
-                    G.DrawPath(outline, RoundRect(FullRectangle(Size, True), 12))
+                    G.DrawPath(outline, path)
                 End Using
             End If
 
         Else
             TB.ForeColor = ForeColor
             ' Border for disabled state.
-            Using outline As New Pen(Color.FromArgb(225, 225, 226))
-                G.DrawPath(outline, RoundRect(FullRectangle(Size, True), 12))
+            Using outline As New Pen(Color.FromArgb(225, 225, 226)), path = RoundRect(FullRectangle(Size, True), 12)
+                G.DrawPath(outline, path)
             End Using
         End If
 
