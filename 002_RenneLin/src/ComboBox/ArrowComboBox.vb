@@ -56,14 +56,18 @@ Namespace ComboBox
 				   ' The Selected flag marks the item under the mouse in the open list, so it is
 				   ' drawn with the hover colours.
 				   If (e.State And System.Windows.Forms.DrawItemState.Selected) = System.Windows.Forms.DrawItemState.Selected Then
-					   .FillRectangle(New SolidBrush(ItemHoverColor), e.Bounds)
-					   .DrawRectangle(New Pen(ItemsLineColor, 1), e.Bounds)
+					   Using HoverBrush As New SolidBrush(ItemHoverColor), LinePen As New Pen(ItemsLineColor, 1)
+						   .FillRectangle(HoverBrush, e.Bounds)
+						   .DrawRectangle(LinePen, e.Bounds)
+					   End Using
 					   ' When there is no item, e.Index is -1. Items(e.Index) then throws, and the
 					   ' empty Catch skips drawing it.
 					   .DrawString(GetItemText(Items(e.Index)), Font, (Brushes.White), 1, e.Bounds.Y + 3)
 				   Else
 					   .FillRectangle(Brushes.White, e.Bounds)
-					   .DrawString(GetItemText(Items(e.Index)), Font, New SolidBrush(ItemsForeColor), 1, e.Bounds.Y + 3)
+					   Using ItemsBrush As New SolidBrush(ItemsForeColor)
+						   .DrawString(GetItemText(Items(e.Index)), Font, ItemsBrush, 1, e.Bounds.Y + 3)
+					   End Using
 				   End If
 			   End With
 		   Catch
@@ -93,14 +97,16 @@ Namespace ComboBox
 					   ' the strokes run (100,12)-(104,16), (104,16)-(108,12) and
 					   ' (104,17)-(104,16).
 					   DrawTriangle(G, ArrowColor, 2, New Point(Width - 20, 12), New Point(Width - 16, 16), New Point(Width - 16, 16), New Point(Width - 12, 12), New Point(Width - 16, 17), New Point(Width - 16, 16))
-					   .DrawString(Text, Font, New SolidBrush(TextForeColor), New Rectangle(7, 2, Width - 1, Height), New StringFormat With {.LineAlignment = StringAlignment.Near, .Alignment = StringAlignment.Near})
+					   Using TextBrush As New SolidBrush(TextForeColor), TextFormat As New StringFormat With {.LineAlignment = StringAlignment.Near, .Alignment = StringAlignment.Near}
+						   .DrawString(Text, Font, TextBrush, New Rectangle(7, 2, Width - 1, Height), TextFormat)
+					   End Using
 				   End With
 				   e.Graphics.DrawImage(B, 0, 0) : G.Dispose() : B.Dispose()
 			   End Using
 		   End Using
 	   End Sub
 
-	   <DefaultValue("Color.Gray")>
+	   <DefaultValue(GetType(Color), "217, 217, 217")>
 	   <Category("Base")>
 	   Public Property BoarderColor() As Color
 		   Get
@@ -112,7 +118,7 @@ Namespace ComboBox
 		   End Set
 	   End Property
 	   <Category("Base")>
-	   <DefaultValue("Color.Gray")>
+	   <DefaultValue(GetType(Color), "93, 181, 233")>
 	   Public Property ArrowBackgroundColor() As Color
 		   Get
 			   Return _ArrowBackgroundColor
@@ -122,7 +128,7 @@ Namespace ComboBox
 			   Invalidate()
 		   End Set
 	   End Property
-	   <DefaultValue("Color.Gray")>
+	   <DefaultValue(GetType(Color), "76, 166, 219")>
 	   <Category("Base")>
 	   Public Property ArrowBoarderColor() As Color
 		   Get
@@ -134,7 +140,7 @@ Namespace ComboBox
 		   End Set
 	   End Property
 	   <Category("Base")>
-	   <DefaultValue("Color.Gray")>
+	   <DefaultValue(GetType(Color), "165, 165, 165")>
 	   Public Property TextForeColor() As Color
 		   Get
 			   Return _TextForeColor
@@ -144,7 +150,7 @@ Namespace ComboBox
 			   Invalidate()
 		   End Set
 	   End Property
-	   <DefaultValue("Color.Gray")>
+	   <DefaultValue(GetType(Color), "93, 181, 233")>
 	   <Category("Base")>
 	   Public Property ItemHoverColor() As Color
 		   Get
@@ -156,7 +162,7 @@ Namespace ComboBox
 		   End Set
 	   End Property
 	   <Category("Base")>
-	   <DefaultValue("Color.Gray")>
+	   <DefaultValue(GetType(Color), "93, 181, 233")>
 	   Public Property ItemsLineColor() As Color
 		   Get
 			   Return _ItemsLineColor
@@ -166,7 +172,7 @@ Namespace ComboBox
 			   Invalidate()
 		   End Set
 	   End Property
-	   <DefaultValue("Color.Gray")>
+	   <DefaultValue(GetType(Color), "165, 165, 165")>
 	   <Category("Base")>
 	   Public Property ItemsForeColor() As Color
 		   Get
@@ -177,7 +183,7 @@ Namespace ComboBox
 			   Invalidate()
 		   End Set
 	   End Property
-	   <DefaultValue("Color.White")>
+	   <DefaultValue(GetType(Color), "255, 255, 255")>
 	   <Category("Base")>
 	   Public Property ArrowColor() As Color
 		   Get
@@ -198,20 +204,28 @@ Namespace ComboBox
 	   End Sub
 
 	   Sub FillRoundedPath(G As Graphics, C As Color, Rect As Rectangle, Curve As Integer, Optional TopLeft As Boolean = True, Optional TopRight As Boolean = True, Optional BottomLeft As Boolean = True, Optional BottomRight As Boolean = True)
-		   With G : .FillPath(New SolidBrush(C), RoundRec(Rect, Curve, TopLeft, TopRight, BottomLeft, BottomRight)) : End With
+		   Using B As New SolidBrush(C), P As GraphicsPath = RoundRec(Rect, Curve, TopLeft, TopRight, BottomLeft, BottomRight)
+			   With G : .FillPath(B, P) : End With
+		   End Using
 	   End Sub
 	   Sub FillRoundedPath(G As Graphics, B As Brush, Rect As Rectangle, Curve As Integer, Optional TopLeft As Boolean = True, Optional TopRight As Boolean = True, Optional BottomLeft As Boolean = True, Optional BottomRight As Boolean = True)
-		   With G : .FillPath(B, RoundRec(Rect, Curve, TopLeft, TopRight, BottomLeft, BottomRight)) : End With
+		   Using P As GraphicsPath = RoundRec(Rect, Curve, TopLeft, TopRight, BottomLeft, BottomRight)
+			   With G : .FillPath(B, P) : End With
+		   End Using
 	   End Sub
 	   Sub DrawRoundedPath(G As Graphics, C As Color, Size As Single, Rect As Rectangle, Curve As Integer, Optional TopLeft As Boolean = True, Optional TopRight As Boolean = True, Optional BottomLeft As Boolean = True, Optional BottomRight As Boolean = True)
-		   With G : .DrawPath(New Pen(C, Size), RoundRec(Rect, Curve, TopLeft, TopRight, BottomLeft, BottomRight)) : End With
+		   Using Pn As New Pen(C, Size), P As GraphicsPath = RoundRec(Rect, Curve, TopLeft, TopRight, BottomLeft, BottomRight)
+			   With G : .DrawPath(Pn, P) : End With
+		   End Using
 	   End Sub
 	   Sub DrawTriangle(G As Graphics, C As Color, Size As Integer, P1_0 As Point, P1_1 As Point, P2_0 As Point, P2_1 As Point, P3_0 As Point, P3_1 As Point)
-		   With G
-			   .DrawLine(New Pen(C, Size), P1_0, P1_1)
-			   .DrawLine(New Pen(C, Size), P2_0, P2_1)
-			   .DrawLine(New Pen(C, Size), P3_0, P3_1)
-		   End With
+		   Using Pn As New Pen(C, Size)
+			   With G
+				   .DrawLine(Pn, P1_0, P1_1)
+				   .DrawLine(Pn, P2_0, P2_1)
+				   .DrawLine(Pn, P3_0, P3_1)
+			   End With
+		   End Using
 	   End Sub
 	   Function Triangle(Clr As Color, P1 As Point, P2 As Point, P3 As Point) As Point()
 		   Dim p As Point() = New Point(2) {}
@@ -234,7 +248,7 @@ Namespace ComboBox
 		   If TopRight Then
 			   GP.AddArc(r.Right - Curve, r.Y, Curve, Curve, 270, 90)
 		   Else
-			   GP.AddLine(r.Right - r.Width, r.Y, r.Width, r.Y)
+			   GP.AddLine(r.Right, r.Y, r.Right, r.Y)
 		   End If
 		   If BottomRight Then
 			   GP.AddArc(r.Right - Curve, r.Bottom - Curve, Curve, Curve, 0, 90)

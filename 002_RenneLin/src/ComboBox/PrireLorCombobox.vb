@@ -239,21 +239,29 @@ Public Class PrireLorCombobox
         ' row.
         Dim ItemBackUpBrush As LinearGradientBrush = New LinearGradientBrush(New Rectangle(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height), HoverItemUpColor, HoverItemDownColor, 90.0F)
         Dim ItemBackBrush As LinearGradientBrush = New LinearGradientBrush(New Rectangle(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height), ItemUpColor, ItemDownColor, 90.0F)
+        Dim ItemBoardPen As Pen = New Pen(ItemBoardColor)
         ' When the list is empty, DrawItem can arrive with Index -1, and Items(-1) throws. The
         ' catch skips the row text in that case.
         Try
             ' State is a combination of flags, so the Selected bit is masked out rather than
             ' compared directly.
             If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then
-                e.Graphics.FillPath(ItemBackUpBrush, RoundRect(New Rectangle(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height), HoverItemRoundCornerRadius))
-                e.Graphics.DrawPath(New Pen(New SolidBrush(ItemBoardColor)), RoundRect(New Rectangle(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height), HoverItemRoundCornerRadius))
+                Using ItemPath As GraphicsPath = RoundRect(New Rectangle(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height), HoverItemRoundCornerRadius)
+                    e.Graphics.FillPath(ItemBackUpBrush, ItemPath)
+                    e.Graphics.DrawPath(ItemBoardPen, ItemPath)
+                End Using
             Else
-                e.Graphics.FillPath(ItemBackBrush, RoundRect(New Rectangle(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height), ListItemRoundCornerRadius))
-                e.Graphics.DrawPath(New Pen(New SolidBrush(ItemBoardColor)), RoundRect(New Rectangle(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height), ListItemRoundCornerRadius))
+                Using ItemPath As GraphicsPath = RoundRect(New Rectangle(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height), ListItemRoundCornerRadius)
+                    e.Graphics.FillPath(ItemBackBrush, ItemPath)
+                    e.Graphics.DrawPath(ItemBoardPen, ItemPath)
+                End Using
             End If
-            e.Graphics.DrawString(Me.GetItemText(Items(e.Index)), e.Font, New SolidBrush(ListItemForeColor), New Rectangle(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height), New StringFormat With {.Alignment = ListItemTextAlignment, .LineAlignment = StringAlignment.Center})
+            Using ItemTextBrush As New SolidBrush(ListItemForeColor), ItemTextFormat As New StringFormat With {.Alignment = ListItemTextAlignment, .LineAlignment = StringAlignment.Center}
+                e.Graphics.DrawString(Me.GetItemText(Items(e.Index)), e.Font, ItemTextBrush, New Rectangle(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height), ItemTextFormat)
+            End Using
         Catch
         End Try
+        ItemBackUpBrush.Dispose() : ItemBackBrush.Dispose() : ItemBoardPen.Dispose()
         ' Mono draws the closed box itself through DrawItem (ComboBoxEdit); repainting then would never end.
         If (e.State And DrawItemState.ComboBoxEdit) = 0 Then Invalidate()
     End Sub
@@ -289,39 +297,46 @@ Public Class PrireLorCombobox
         ' 20 this gives 199 x 19, and RecText becomes a 195 x 15 inset at (2, 2).
         Dim RecLinear As Rectangle = New Rectangle(0, 0, Width - 1, Height - 1)
         Dim RecText As Rectangle = New Rectangle(2, 2, Width - 5, Height - 5)
+        Dim PathLinear As GraphicsPath = RoundRect(RecLinear, BaseRoundCornerRadius), PathText As GraphicsPath = RoundRect(RecText, BaseRoundCornerRadius)
         MyBase.OnPaint(e)
         G.Clear(BackColor)
         G.SmoothingMode = SmoothingMode.HighQuality
-        G.FillPath(New SolidBrush(BaseBoardColor), RoundRect(RecLinear, BaseRoundCornerRadius))
-        G.DrawPath(New Pen(New SolidBrush(BaseBoardOutColor)), RoundRect(RecLinear, BaseRoundCornerRadius))
+        Dim BrushBoard As SolidBrush = New SolidBrush(BaseBoardColor)
+        G.FillPath(BrushBoard, PathLinear)
+        Dim PenBoard As Pen = New Pen(BaseBoardOutColor)
+        G.DrawPath(PenBoard, PathLinear)
         Dim LinearBrush As LinearGradientBrush = New LinearGradientBrush(RecText, BaseUpColor, BaseDownColor, 90.0!)
-        G.FillPath(LinearBrush, RoundRect(RecText, BaseRoundCornerRadius))
+        G.FillPath(LinearBrush, PathText)
         Dim BrushBorder As SolidBrush = New SolidBrush(_BaseBoardOutColor)
-        G.DrawPath(New Pen(BrushBorder), RoundRect(RecText, BaseRoundCornerRadius))
-        G.SetClip(RoundRect(RecText, BaseRoundCornerRadius))
-        G.FillPath(LinearBrush, RoundRect(RecText, BaseRoundCornerRadius))
-        G.DrawPath(New Pen(BrushBorder), RoundRect(RecText, BaseRoundCornerRadius))
+        Dim PenBorder As Pen = New Pen(BrushBorder)
+        G.DrawPath(PenBorder, PathText)
+        G.SetClip(PathText)
+        G.FillPath(LinearBrush, PathText)
+        G.DrawPath(PenBorder, PathText)
         G.ResetClip()
-        ' Three bars, each 2 px thick, sit at y 10/11, 15/16 and 20/21. They span from Width - 22
+        ' Three bars, each 2 px thick, sit at y 5/6, 10/11 and 15/16. They span from Width - 22
         ' to Width - 9, which is x 178 to 191 at the default width of 200.
-        G.DrawLine(New Pen(ArrowLinesColor), Width - 9, 10, Width - 22, 10)
-        G.DrawLine(New Pen(ArrowLinesColor), Width - 9, 11, Width - 22, 11)
-        G.DrawLine(New Pen(ArrowLinesColor), Width - 9, 15, Width - 22, 15)
-        G.DrawLine(New Pen(ArrowLinesColor), Width - 9, 16, Width - 22, 16)
-        G.DrawLine(New Pen(ArrowLinesColor), Width - 9, 20, Width - 22, 20)
-        G.DrawLine(New Pen(ArrowLinesColor), Width - 9, 21, Width - 22, 21)
+        Dim PenArrow As Pen = New Pen(ArrowLinesColor)
+        G.DrawLine(PenArrow, Width - 9, 5, Width - 22, 5)
+        G.DrawLine(PenArrow, Width - 9, 6, Width - 22, 6)
+        G.DrawLine(PenArrow, Width - 9, 10, Width - 22, 10)
+        G.DrawLine(PenArrow, Width - 9, 11, Width - 22, 11)
+        G.DrawLine(PenArrow, Width - 9, 15, Width - 22, 15)
+        G.DrawLine(PenArrow, Width - 9, 16, Width - 22, 16)
         ' A 2 px vertical divider sits at x Width - 30 and Width - 29 (170 and 171 at width 200).
         ' It runs from y 7 to Height - 7, which is 13 at height 20.
-        G.DrawLine(New Pen(ArrowLinesColor), New Point(Width - 29, 7), New Point(Width - 29, Height - 7))
-        G.DrawLine(New Pen(ArrowLinesColor), New Point(Width - 30, 7), New Point(Width - 30, Height - 7))
+        G.DrawLine(PenArrow, New Point(Width - 29, 7), New Point(Width - 29, Height - 7))
+        G.DrawLine(PenArrow, New Point(Width - 30, 7), New Point(Width - 30, Height - 7))
+        Dim BrushText As SolidBrush = New SolidBrush(BaseTextColor), FormatText As StringFormat = New StringFormat With {.Alignment = BaseTextAlignment, .LineAlignment = StringAlignment.Center}
         ' If BaseTextFont is Nothing, DrawString throws. The catch lets the already drawn box
         ' still reach the screen without text.
         Try
-            G.DrawString(Me.Text, BaseTextFont, New SolidBrush(BaseTextColor), RecText, New StringFormat With {.Alignment = BaseTextAlignment, .LineAlignment = StringAlignment.Center})
+            G.DrawString(Me.Text, BaseTextFont, BrushText, RecText, FormatText)
         Catch
         End Try
         e.Graphics.DrawImage(B, New Point(0, 0))
         G.Dispose() : B.Dispose()
+        PathLinear.Dispose() : PathText.Dispose() : BrushBoard.Dispose() : PenBoard.Dispose() : LinearBrush.Dispose() : BrushBorder.Dispose() : PenBorder.Dispose() : PenArrow.Dispose() : BrushText.Dispose() : FormatText.Dispose()
     End Sub
     ''' <summary>
     ''' Builds a closed rounded outline clockwise from the top-left corner. Each corner is a

@@ -451,13 +451,16 @@ Public Class ListViewEmbeddedControls
                 End If
             End If
         End If
+        If brush IsNot Nothing Then brush.Dispose()
 
         ' Draw standard SubItem text
         e.DrawText()
 
         If _gridLines Then
             ' Each cell outlines its own bounds, so neighbouring cells share edges.
-            e.Graphics.DrawRectangle(New Pen(_gridLineColor), e.Bounds)
+            Using gridPen As New Pen(_gridLineColor)
+                e.Graphics.DrawRectangle(gridPen, e.Bounds)
+            End Using
         End If
 
         If Me.FullRowSelect Then
