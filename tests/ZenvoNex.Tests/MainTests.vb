@@ -116,14 +116,23 @@ Public Class MainTests
         Dim a As New ArgumentSettingsCls With {.BlankScreenDetection = BlankScreenDetectionEnum.Medium, .InfoTextLocation = TextLocationEnum.LowerLeft}
         Dim s = FormatArguments(a)
         Assert.Contains(" -b 0.50 ", s)
-        Assert.Contains(" -F FFFF00:12 -B 0 -E 0 -h 0 -w 1024 -c 3 -r 20 -g 0 -j 80 -s 120 -L 1:2 -k 000000 ", s)
+        Assert.Contains(" -F ""FFFF00:12"" -B 0 -E 0 -h 0 -w 1024 -c 3 -r 20 -g 0 -j 80 -s 120 -L 1:2 -k 000000 ", s)
         Assert.DoesNotContain("-O", s)
         Assert.EndsWith(" -o ""_s.jpg""", s)
         a.TimmingApplyEffects = True
+        a.TimmingFontFilePath = "/tmp/my fonts/Time Font.ttf"
         a.OutputDir = "/tmp/o d"
-        s = FormatArguments(a)
-        Assert.Contains(" -F FFFF00:12:./VideoThumbnailerLib/Fonts/Roboto_Regular.ttf:FF0000:00FF00:10 ", s)
-        Assert.Contains(" -O ""/tmp/o d"" ", s)
+        a.LogoText = "My holiday clip"
+        a.InputVideoPath = "/tmp/clip one.mp4"
+        ' A named colour, as the grid's colour editor gives for 255, 0, 0.
+        a.BackgroundColor = Color.Red
+        ' The words each option gets, as a started process reads the command line.
+        Dim p = Process.Start(New ProcessStartInfo("python3", "-c ""import sys; print(*sys.argv[1:], sep=chr(10))"" " & FormatArguments(a)) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim argv = p.StandardOutput.ReadToEnd.TrimEnd(ControlChars.Lf).Split(ControlChars.Lf)
+        p.WaitForExit()
+        Assert.Equal({"-P", "-T", "add text above", "-b", "0.50", "-O", "/tmp/o d", "-F", "FFFF00:12:/tmp/my fonts/Time Font.ttf:FF0000:00FF00:10",
+                      "-B", "0", "-E", "0", "-h", "0", "-w", "1024", "-c", "3", "-r", "20", "-g", "0", "-j", "80", "-s", "120", "-L", "1:2", "-k", "FF0000",
+                      "-f", "./VideoThumbnailerLib/Fonts/Roboto_Regular.ttf", "-T", "My holiday clip", "/tmp/clip one.mp4", "-o", "_s.jpg"}, argv)
     End Sub
 
     <Fact>

@@ -3,7 +3,7 @@ Module Extensions
     Public Function FormatArguments(Argu As ArgumentSettingsCls) As String
         Dim SBArgs As New List(Of String)
         SBArgs.Add("-P")
-        SBArgs.Add("-T add text above")
+        SBArgs.Add("-T ""add text above""")
         ' The enum value becomes the decimal digits, so 5 gives "-b 0.5".
         If Not Argu.BlankScreenDetection = BlankScreenDetectionEnum.None Then SBArgs.Add(String.Format("-b 0.{0}", CInt(Argu.BlankScreenDetection)))
         If Not Argu.BlurDetection = BlurDetectionEnum.None Then SBArgs.Add(String.Format("-D {0}", CInt(Argu.BlurDetection)))
@@ -13,7 +13,7 @@ Module Extensions
         If Argu.SaveUsedInfo Then SBArgs.Add("-N")
         If Not String.IsNullOrEmpty(Argu.OutputDir) Then SBArgs.Add(String.Format("-O {0}", QuoteArgument(Argu.OutputDir)))
         ' The timing font, fore, shadow and size fields are appended only when effects are on.
-        SBArgs.Add(String.Format("-F {0}:{1}{2}", HTML(Argu.MediaInfoForeColor), Argu.MediaInfoFontSize, If(Argu.TimmingApplyEffects = True, String.Format(":{0}:{1}:{2}:{3}", Argu.TimmingFontFilePath, HTML(Argu.TimmingForeColor), HTML(Argu.TimmingShadowColor), Argu.TimmingFontSize), String.Empty)))
+        SBArgs.Add(String.Format("-F {0}", QuoteArgument(String.Format("{0}:{1}{2}", HTML(Argu.MediaInfoForeColor), Argu.MediaInfoFontSize, If(Argu.TimmingApplyEffects = True, String.Format(":{0}:{1}:{2}:{3}", Argu.TimmingFontFilePath, HTML(Argu.TimmingForeColor), HTML(Argu.TimmingShadowColor), Argu.TimmingFontSize), String.Empty)))))
         SBArgs.Add(String.Format("-B {0}", Argu.IgnoreSecondsFromBeginning))
         SBArgs.Add(String.Format("-E {0}", Argu.IgnoreSecondsFromEnd))
         SBArgs.Add(String.Format("-h {0}", Argu.ShotHeight))
@@ -24,7 +24,7 @@ Module Extensions
         SBArgs.Add(String.Format("-j {0}", Argu.OutputQuality))
         SBArgs.Add(String.Format("-s {0}", Argu.TimeBetweenEachShot))
         SBArgs.Add(String.Format("-L {0}:{1}", CInt(Argu.InfoTextLocation), CInt(Argu.TimmingTextLocation)))
-        SBArgs.Add(String.Format("-k {0}", ColorTranslator.ToHtml(Argu.BackgroundColor).Remove(0, 1)))
+        SBArgs.Add(String.Format("-k {0}", HTML(Argu.BackgroundColor)))
         SBArgs.Add(String.Format("-f {0}", QuoteArgument(Argu.MediaInfoFontFilePath)))
         SBArgs.Add(String.Format("-T {0}", QuoteArgument(Argu.LogoText)))
         SBArgs.Add(QuoteArgument(Argu.InputVideoPath))
