@@ -19,11 +19,12 @@ Public Class _About
         '###### CHECK FOR UPDATES ######
         Dim GET_LATEST = Await GetLatestRelease(auth, app)
 
-        ' Len returns 0 for Nothing, so a missing or empty tag skips the update check.
-        If Len(GET_LATEST.tag_name) > 0 Then
-            ' New Version throws unless the tag is in dotted numeric form, such as "1.2.3".
+        ' Len returns 0 for Nothing, so a missing or empty tag skips the update check. A leading "v",
+        ' as in "v1.2.3", is dropped; a tag that is still not in dotted numeric form skips it too.
+        Dim LATEST As Version = Nothing
+        If Len(GET_LATEST.tag_name) > 0 AndAlso Version.TryParse(GET_LATEST.tag_name.TrimStart("v"c, "V"c), LATEST) Then
             ' CompareTo is positive only when the release is newer.
-            Dim COMPARE As String = New Version(GET_LATEST.tag_name).CompareTo(My.Application.Info.Version)
+            Dim COMPARE As String = LATEST.CompareTo(My.Application.Info.Version)
 
             If COMPARE = 1 Then
                 L_GetLatestVersion.Visible = True
@@ -34,7 +35,10 @@ Public Class _About
                 ' "{app}.zip", the same name StartDownload requests.
                 If Not FindSetupAsset Is Nothing Then
                     AddHandler L_GetLatestVersion.Click, Async Sub(x As Object, arg As EventArgs)
+                                                             ' Disabled while the download runs, so a second click starts no second one.
+                                                             L_GetLatestVersion.Enabled = False
                                                              Await StartDownload(GET_LATEST)
+                                                             L_GetLatestVersion.Enabled = True
                                                          End Sub
                 End If
             End If

@@ -78,7 +78,8 @@ Public Class HistoryAboutTests
 
     <Fact>
     Public Sub About_NewerReleaseShowsLinkThatDownloadsTheAsset()
-        feed.SetReleases("0.5.0", "99.0.0")
+        ' Release tags often carry a leading "v".
+        feed.SetReleases("0.5.0", "v99.0.0")
         Dim target = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Updates", feed.AssetName)
         File.Delete(target)
         Dim ctx = SynchronizationContext.Current
