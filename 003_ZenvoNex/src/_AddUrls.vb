@@ -12,8 +12,8 @@ Public Class _AddUrls
             Dim d As Dictionary(Of String, String) = New Dictionary(Of String, String)
             ' Every control in the panel must be a UrlComponent, because the loop casts each one.
             For Each uu As UrlComponent In FlowLayoutPanel1.Controls
-                ' Keys are the short names, so two urls with the same short name make Add throw.
-                d.Add(uu.TheFileName, uu.TheFileUrl)
+                ' Keys are the short names; a url whose short name is already taken is keyed by itself.
+                d(If(d.ContainsKey(uu.TheFileName), uu.TheFileUrl, uu.TheFileName)) = uu.TheFileUrl
             Next
             Return d
         End Get

@@ -5,8 +5,8 @@ Imports System.Threading
 Imports LiteDB
 
 ''' <summary>
-''' History (_Cache, FuncCore, the LMDB thumb store), About's update check, Multiple's open column
-''' and the log sorting rules.
+''' History (_Cache, FuncCore, the LMDB thumb store), About's update check, Multiple's open column,
+''' the links AddUrls returns and the log sorting rules.
 ''' </summary>
 Public Class HistoryAboutTests
     Implements IClassFixture(Of ReleaseFeed)
@@ -146,6 +146,14 @@ Public Class HistoryAboutTests
             File.Delete(video)
             File.Delete(log)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub AddUrls_TwoLinksWithTheSameFileNameAreBothReturned()
+        Using frm As New _AddUrls
+            Member(frm, "T_UrlsLines").Text = "https://a.example/one/clip.mp4" & vbCrLf & "https://b.example/two/clip.mp4"
+            Assert.Equal({"https://a.example/one/clip.mp4", "https://b.example/two/clip.mp4"}, frm.GetLines.Values)
+        End Using
     End Sub
 
     <Fact>
