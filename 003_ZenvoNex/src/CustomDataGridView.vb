@@ -1,7 +1,7 @@
 Public Class CustomDataGridView : Inherits DataGridView
 
     Protected Overrides Sub OnCellClick(ByVal e As DataGridViewCellEventArgs)
-        If e.RowIndex > -1 Then
+        If e.RowIndex > -1 AndAlso e.ColumnIndex > -1 Then
             Dim cell As DataGridViewCell = Me(e.ColumnIndex, e.RowIndex)
             If TypeOf cell.OwningColumn Is DataGridViewRadioButtonColumn Then
                 ' An empty formatted value means unselected; clicking an already selected cell

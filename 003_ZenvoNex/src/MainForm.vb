@@ -124,7 +124,7 @@ Public Class MainForm
     Private Sub DataGridView1_CellMouseMove(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseMove
         ' Indexes 2 and 3 are Col_Copy and Col_delete, following the AddRange order. The hand
         ' cursor marks the clickable columns.
-        If DataGridView1.Columns.Item(e.ColumnIndex).Index = 2 OrElse DataGridView1.Columns.Item(e.ColumnIndex).Index = 3 Then
+        If e.ColumnIndex = 2 OrElse e.ColumnIndex = 3 Then
             DataGridView1.Cursor = Cursors.Hand
         Else
             DataGridView1.Cursor = Cursors.Default

@@ -3,7 +3,7 @@ Imports System.IO
 Public Class _Multiple
   Private Sub DataGridView1_CellMouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseMove
 
-    If Me.DataGridView1.Columns(e.ColumnIndex).Index = Col_Open.Index Then
+    If e.ColumnIndex = Col_Open.Index Then
       Me.DataGridView1.Cursor = Cursors.Hand
     Else
       Me.DataGridView1.Cursor = Cursors.Default
