@@ -115,10 +115,11 @@ Public Class MainForm
     End Sub
 
     Private Sub TSB_Opations_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TSB_Opations.Click
-        Dim n = New _opations
-        If n.ShowDialog = DialogResult.OK Then
-            ReadOnlySettings.ApplyProxy()
-        End If
+        Using n = New _opations
+            If n.ShowDialog = DialogResult.OK Then
+                ReadOnlySettings.ApplyProxy()
+            End If
+        End Using
     End Sub
 
     Private Sub DataGridView1_CellMouseMove(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseMove
@@ -221,6 +222,7 @@ Public Class MainForm
         Catch ex As LiteException
             MsgBox(ex.Message)
         End Try
+        Return st
     End Function
 
     Private Sub B_DB_Click(sender As Object, e As EventArgs) Handles B_DB.Click
@@ -303,17 +305,19 @@ Public Class MainForm
     End Sub
 
     Private Sub B_Cache_Click(sender As Object, e As EventArgs) Handles B_Cache.Click
-        Dim frm As New _Cache
-        If frm.ShowDialog = DialogResult.OK Then
+        Using frm As New _Cache
+            If frm.ShowDialog = DialogResult.OK Then
 
-        End If
+            End If
+        End Using
     End Sub
 
     Private Sub B_Multiple_Click(sender As Object, e As EventArgs) Handles B_Multiple.Click
-        Dim frm As New _Multiple
-        If frm.ShowDialog = DialogResult.OK Then
+        Using frm As New _Multiple
+            If frm.ShowDialog = DialogResult.OK Then
 
-        End If
+            End If
+        End Using
     End Sub
 
     ''' <summary>

@@ -37,6 +37,7 @@ Module NotepadHelper
                 ' &HC is WM_SETTEXT; it replaces the whole text of the edit control.
                 SendMessage(editorWindowHandle, &HC, 0, message)
             End If
+            notepad.Dispose()
         End If
     End Sub
 End Module

@@ -30,6 +30,7 @@ Public Class _Cache
                         ' same way. Putting a name that already exists replaces its image.
                         tx.Put(db, System.Text.Encoding.UTF8.GetBytes(PosterName), PosterByteArray)
                         tx.Commit()
+                        Return True
                     End Using
                 End Using
             End Using
