@@ -60,6 +60,7 @@ Public Class CoreTests
                                    Next
                                End Sub)
         Try
+            ' HClient's settings are process-wide: this one, with no proxy, is what utilitiez connects with.
             Dim hc As New HClient(New ConnectionSettings With {.TimeOut = TimeSpan.FromSeconds(20)})
             Dim url = $"http://127.0.0.1:{CType(server.LocalEndpoint, IPEndPoint).Port}/page"
             Assert.Equal(-1, Await utilitiez.GetFileSize(url))
