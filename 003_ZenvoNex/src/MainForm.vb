@@ -21,7 +21,7 @@ Public Class MainForm
     Private Sub MainForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         ' The form has FormBorderStyle None, so dragging and double-click maximise come from
         ' P_TITLE through DragControl.
-        Dim del = New DragControl With {.TargetControl = P_TITLE, .MaximiseOnDoubleClick = True}
+        Dim drag = New DragControl With {.TargetControl = P_TITLE, .MaximiseOnDoubleClick = True}
         ' This splitter's ControlToHide is P_UploadOutput, the panel holding the link grid, so
         ' this flips that panel's shown state once at startup.
         AnimatorSplitter1.ToggleState()
@@ -62,9 +62,9 @@ Public Class MainForm
             End Using
 
             Using db2 = New LiteDatabase(Application.StartupPath + "\Settings\ZenvoNexDB.db")
-                Dim str = db2.GetCollection(Of ArgumentSettingsCls)("Arguments")
+                Dim args = db2.GetCollection(Of ArgumentSettingsCls)("Arguments")
                 If db2.CollectionExists("Arguments") = False Then
-                    str.Insert(New ArgumentSettingsCls)
+                    args.Insert(New ArgumentSettingsCls)
                 End If
             End Using
         Catch ex As LiteException
@@ -101,12 +101,12 @@ Public Class MainForm
             End Using
 
             Using db = New LiteDatabase(Application.StartupPath + "\Settings\ZenvoNexDB.db")
-                Dim str = db.GetCollection(Of ArgumentSettingsCls)("Arguments")
+                Dim args = db.GetCollection(Of ArgumentSettingsCls)("Arguments")
                 Select Case Action
                     Case DBEnum.Load
-                        ReadOnlySettings.thumb = str.FindById(1)
+                        ReadOnlySettings.thumb = args.FindById(1)
                     Case DBEnum.Save
-                        str.Update(ReadOnlySettings.thumb)
+                        args.Update(ReadOnlySettings.thumb)
                 End Select
             End Using
         Catch ex As LiteException
@@ -146,17 +146,17 @@ Public Class MainForm
 
     Private Sub B_SaveProfile_Click(sender As Object, e As EventArgs) Handles B_SaveProfile.Click
         ' InputBox returns an empty string on cancel, so cancelling saves nothing.
-        Dim g As String = InputBox("Present Name:", "Save as...")
-        If String.IsNullOrEmpty(g) Then
+        Dim presetName As String = InputBox("Present Name:", "Save as...")
+        If String.IsNullOrEmpty(presetName) Then
         Else
             Try
                 ' Profiles are kept in PresentDB.db, apart from the main settings file. Each one
                 ' takes the next id after the current maximum.
                 Using db = New LiteDB.LiteDatabase(Application.StartupPath + "\Settings\PresentDB.db")
-                    Dim st As LiteDB.ILiteCollection(Of ArgumentSettingsCls) = db.GetCollection(Of ArgumentSettingsCls)("Present")
+                    Dim col As LiteDB.ILiteCollection(Of ArgumentSettingsCls) = db.GetCollection(Of ArgumentSettingsCls)("Present")
                     ReadOnlySettings.thumb._id = GetMaxIDinDatabase() + 1
-                    ReadOnlySettings.thumb._presentName = g
-                    Dim is1 = st.Insert(ReadOnlySettings.thumb)
+                    ReadOnlySettings.thumb._presentName = presetName
+                    Dim is1 = col.Insert(ReadOnlySettings.thumb)
                     ' As a loaded profile does, the working settings go back to id 1 for the Update on close.
                     ReadOnlySettings.thumb._id = 1
                 End Using
@@ -175,54 +175,54 @@ Public Class MainForm
     End Sub
 
     Function Present_defultButton() As ToolStripItem
-        Dim de As New ToolStripMenuItem
-        de.Text = "Default"
-        de.ForeColor = Color.FromArgb(0, 97, 213)
-        AddHandler de.Click, Sub()
-                                 ' Default means a fresh ArgumentSettingsCls with its own initial
-                                 ' values, not a stored record.
-                                 ReadOnlySettings.thumb = New ArgumentSettingsCls
-                                 LoadSettings()
-                             End Sub
-        Return de
+        Dim item As New ToolStripMenuItem
+        item.Text = "Default"
+        item.ForeColor = Color.FromArgb(0, 97, 213)
+        AddHandler item.Click, Sub()
+                                   ' Default means a fresh ArgumentSettingsCls with its own initial
+                                   ' values, not a stored record.
+                                   ReadOnlySettings.thumb = New ArgumentSettingsCls
+                                   LoadSettings()
+                               End Sub
+        Return item
     End Function
 
     Function Present_profilesButton() As List(Of ToolStripItem)
-        Dim st As New List(Of ToolStripItem)
+        Dim items As New List(Of ToolStripItem)
         Try
             Using db = New LiteDatabase(Application.StartupPath + "\Settings\PresentDB.db")
-                Dim xt = db.GetCollection(Of ArgumentSettingsCls)("Present")
-                For Each i In xt.FindAll()
-                    Dim de As New ToolStripMenuItem
-                    de.Text = i._presentName
+                Dim col = db.GetCollection(Of ArgumentSettingsCls)("Present")
+                For Each i In col.FindAll()
+                    Dim item As New ToolStripMenuItem
+                    item.Text = i._presentName
                     ' The profile id rides in Tag. The click handler opens its own database
                     ' because the outer one is disposed by then.
-                    de.Tag = i._id
-                    de.ForeColor = Color.FromArgb(0, 97, 213)
-                    de.BackColor = Color.White
-                    AddHandler de.Click, Sub()
-                                             Try
-                                                 Using db2 = New LiteDatabase(Application.StartupPath + "\Settings\PresentDB.db")
-                                                     Dim st2 = db2.GetCollection(Of ArgumentSettingsCls)("Present")
-                                                     ReadOnlySettings.thumb = st2.FindById(CInt(de.Tag))
-                                                     LoadSettings()
-                                                     ' The loaded profile takes id 1, so the Update on
-                                                     ' close overwrites the Arguments record rather than
-                                                     ' looking for the profile's id.
-                                                     ReadOnlySettings.thumb._id = 1
-                                                 End Using
-                                             Catch ex As LiteException
-                                                 MsgBox(ex.Message)
-                                             End Try
-                                         End Sub
-                    st.Add(de)
+                    item.Tag = i._id
+                    item.ForeColor = Color.FromArgb(0, 97, 213)
+                    item.BackColor = Color.White
+                    AddHandler item.Click, Sub()
+                                               Try
+                                                   Using db2 = New LiteDatabase(Application.StartupPath + "\Settings\PresentDB.db")
+                                                       Dim col2 = db2.GetCollection(Of ArgumentSettingsCls)("Present")
+                                                       ReadOnlySettings.thumb = col2.FindById(CInt(item.Tag))
+                                                       LoadSettings()
+                                                       ' The loaded profile takes id 1, so the Update on
+                                                       ' close overwrites the Arguments record rather than
+                                                       ' looking for the profile's id.
+                                                       ReadOnlySettings.thumb._id = 1
+                                                   End Using
+                                               Catch ex As LiteException
+                                                   MsgBox(ex.Message)
+                                               End Try
+                                           End Sub
+                    items.Add(item)
                 Next
             End Using
-            Return st
+            Return items
         Catch ex As LiteException
             MsgBox(ex.Message)
         End Try
-        Return st
+        Return items
     End Function
 
     Private Sub B_DB_Click(sender As Object, e As EventArgs) Handles B_DB.Click
@@ -233,8 +233,8 @@ Public Class MainForm
     End Sub
 
     Private Async Sub B_StartCreating_Click(ByVal sender As Object, ByVal e As EventArgs) Handles B_StartCreating.Click
-        Dim L = Await StartGenerating()
-        MsgBox(L.Value)
+        Dim result = Await StartGenerating()
+        MsgBox(result.Value)
     End Sub
 
     Private Sub T_input_BTNButtonClicked(sender As Object, e As EventArgs) Handles T_input.BTNButtonClicked
