@@ -156,7 +156,7 @@ Public Class MainForm
                     Dim col As LiteDB.ILiteCollection(Of ArgumentSettingsCls) = db.GetCollection(Of ArgumentSettingsCls)("Present")
                     ReadOnlySettings.thumb._id = GetMaxIDinDatabase() + 1
                     ReadOnlySettings.thumb._presentName = presetName
-                    Dim is1 = col.Insert(ReadOnlySettings.thumb)
+                    col.Insert(ReadOnlySettings.thumb)
                     ' As a loaded profile does, the working settings go back to id 1 for the Update on close.
                     ReadOnlySettings.thumb._id = 1
                 End Using
