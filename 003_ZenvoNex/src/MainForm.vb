@@ -125,7 +125,7 @@ Public Class MainForm
     Private Sub DataGridView1_CellMouseMove(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseMove
         ' Indexes 2 and 3 are Col_Copy and Col_delete, following the AddRange order. The hand
         ' cursor marks the clickable columns.
-        If e.ColumnIndex = 2 OrElse e.ColumnIndex = 3 Then
+        If e.ColumnIndex = Col_Copy.Index OrElse e.ColumnIndex = Col_delete.Index Then
             DataGridView1.Cursor = Cursors.Hand
         Else
             DataGridView1.Cursor = Cursors.Default
