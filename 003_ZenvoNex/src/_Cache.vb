@@ -89,8 +89,7 @@ Public Class _Cache
 
     Private Sub B_HistoryList_Click(sender As Object, e As EventArgs) Handles B_HistoryList.Click
         ListView1.Items.Clear()
-        Dim his = FuncCore.GetAllHistoriesMetadata()
-        SetListView(his)
+        SetListView(FuncCore.GetAllHistoriesMetadata())
     End Sub
 
     ''' <summary>
@@ -119,8 +118,7 @@ Public Class _Cache
                 Dim histb As HistoryTable = DirectCast(item.Tag, HistoryTable)
                 PropertyGridEx1.SelectedObject = histb.generateBy
                 ' A missing thumb gives Nothing, which blanks the preview.
-                Dim im As Image = GetThumbFromDB(histb.thumbName)
-                PictureBox1.Picture = im
+                PictureBox1.Picture = GetThumbFromDB(histb.thumbName)
             End If
         End If
 
@@ -128,8 +126,7 @@ Public Class _Cache
 
     Private Sub T_Search_BTNButtonClicked(sender As Object, e As EventArgs) Handles T_Search.BTNButtonClicked
         ListView1.Items.Clear()
-        Dim his = SearchThumbsTitle(T_Search.Text)
-        SetListView(his)
+        SetListView(SearchThumbsTitle(T_Search.Text))
     End Sub
 
     Private Sub T_Search_TextboxKeyDown(sender As Object, e As KeyEventArgs) Handles T_Search.TextBoxKeyDown
@@ -140,8 +137,7 @@ Public Class _Cache
         End If
         If e.KeyCode = Keys.Enter Then
             ListView1.Items.Clear()
-            Dim his = SearchThumbsTitle(T_Search.Text)
-            SetListView(his)
+            SetListView(SearchThumbsTitle(T_Search.Text))
         End If
     End Sub
 
