@@ -38,8 +38,8 @@ Public Class _Logging
 
             Dim Targets As List(Of LoggingTable) = Table.FindAll().ToList
 
-            For Each data_ As LoggingTable In Targets
-                DataGridView1.Rows.Add(New DataGridViewLogRow(data_))
+            For Each record As LoggingTable In Targets
+                DataGridView1.Rows.Add(New DataGridViewLogRow(record))
             Next
 
         End Using
@@ -63,8 +63,8 @@ Public Class _Logging
             ' Both indices are -1 until the user picks an item in that box.
             Targets = SortingDatabase(Targets, CmB_SortBy.SelectedIndex, CmB_SortAZ.SelectedIndex)
 
-            For Each data_ As LoggingTable In Targets
-                DataGridView1.Rows.Add(New DataGridViewLogRow(data_))
+            For Each record As LoggingTable In Targets
+                DataGridView1.Rows.Add(New DataGridViewLogRow(record))
             Next
 
         End Using
@@ -85,12 +85,12 @@ Public Class _Logging
 
             Dim Targets As IEnumerable(Of LoggingTable) = Table.FindAll()
 
-            For Each data_ As LoggingTable In Targets
+            For Each record As LoggingTable In Targets
 
                 ' The selected index stands for the enum value, which holds only while LoggingEnum
                 ' values run 0, 1, 2… in order, as listed at load.
-                If data_.Task = CmB_Filter.SelectedIndex Then
-                    DataGridView1.Rows.Add(New DataGridViewLogRow(data_))
+                If record.Task = CmB_Filter.SelectedIndex Then
+                    DataGridView1.Rows.Add(New DataGridViewLogRow(record))
                 End If
 
             Next
