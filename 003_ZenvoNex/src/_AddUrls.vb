@@ -11,9 +11,9 @@ Public Class _AddUrls
         Get
             Dim d As Dictionary(Of String, String) = New Dictionary(Of String, String)
             ' Every control in the panel must be a UrlComponent, because the loop casts each one.
-            For Each uu As UrlComponent In FlowLayoutPanel1.Controls
+            For Each entry As UrlComponent In FlowLayoutPanel1.Controls
                 ' Keys are the short names; a url whose short name is already taken is keyed by itself.
-                d(If(d.ContainsKey(uu.TheFileName), uu.TheFileUrl, uu.TheFileName)) = uu.TheFileUrl
+                d(If(d.ContainsKey(entry.TheFileName), entry.TheFileUrl, entry.TheFileName)) = entry.TheFileUrl
             Next
             Return d
         End Get
