@@ -30,7 +30,7 @@ Module NotepadHelper
             If Not String.IsNullOrEmpty(message) Then
                 ' Looks up the first child window of class Edit to receive the text.
                 Dim editorWindowHandle = FindWindowEx(notepad.MainWindowHandle,
-                                     New IntPtr(0),
+                                     IntPtr.Zero,
                                      "Edit",
                                      Nothing)
 

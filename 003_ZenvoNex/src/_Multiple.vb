@@ -76,7 +76,7 @@ Public Class _Multiple
         If pathfull Is Nothing OrElse Not IO.File.Exists(pathfull) Then Exit Sub
         ' The /select switch opens the containing folder with the file highlighted; the quotes
         ' keep paths with spaces intact.
-        DirecPath = "/select, " & Chr(34) & pathfull & Chr(34)
+        DirecPath = "/select, " & ControlChars.Quote & pathfull & ControlChars.Quote
         Process.Start("explorer.exe", DirecPath)
 
     End Select
