@@ -43,8 +43,8 @@ Public Class Arguments
                 If Not String.IsNullOrEmpty(_TimeFontFilePath) Then
                     ' Hyphens become underscores in the copied name, so "My-Font.ttf" is stored as
                     ' "My_Font.ttf". The returned path below must use the same name.
-                    Dim S = Path.Combine(Application.StartupPath, "VideoThumbnailerLib", "Fonts", Path.GetFileName(_TimeFontFilePath).Replace("-", "_"))
-                    File.Copy(_TimeFontFilePath, S, True)
+                    Dim fontCopy = Path.Combine(Application.StartupPath, "VideoThumbnailerLib", "Fonts", Path.GetFileName(_TimeFontFilePath).Replace("-", "_"))
+                    File.Copy(_TimeFontFilePath, fontCopy, True)
                     ' Returns a path relative to the current directory, not the absolute path
                     ' built above.
                     Return "./VideoThumbnailerLib/Fonts/" & Path.GetFileName(_TimeFontFilePath).Replace("-", "_")
