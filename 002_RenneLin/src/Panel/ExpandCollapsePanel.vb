@@ -814,12 +814,12 @@ Partial Public Class ExpandCollapsePanel
         bodyPath.Dispose()
 
         ' update collapse/expand toggle rectangle
-        TrackHeaderClick = New YourObject With {.Location = New Point(0, 0), .Size = New Size(105, headerHeight)}
+        TrackHeaderClick = New HeaderHitArea With {.Location = New Point(0, 0), .Size = New Size(105, headerHeight)}
     End Sub
     ''' <summary>
     ''' A location and size pair used only for hit testing header presses.
     ''' </summary>
-    Private Class YourObject
+    Private Class HeaderHitArea
         Public Property Location() As Point
             Get
                 Return _Location
@@ -1031,7 +1031,7 @@ Partial Public Class ExpandCollapsePanel
 
     Event HeaderClick(sender As Object, e As MouseEventArgs)
 
-    Private TrackHeaderClick As YourObject
+    Private TrackHeaderClick As HeaderHitArea
     Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
         ' The hit area is the one recorded by the last paint: 105 pixels wide and headerHeight
         ' tall from the top-left corner. MyBase.OnMouseDown is not called here, so the base
