@@ -622,11 +622,11 @@ Partial Public Class ExpandCollapsePanel
         End If
         If Not _headerIcon Is Nothing Then
             headerHeight = Math.Max(headerHeight, _
-                CInt(_headerIcon.Height))
+                _headerIcon.Height)
         End If
         If Not _headerHotIcon Is Nothing Then
             headerHeight = Math.Max(headerHeight, _
-                CInt(_headerHotIcon.Height))
+                _headerHotIcon.Height)
         End If
         ' Both expander icons are read without a null check, so they must be set while Expander is
         ' True.
