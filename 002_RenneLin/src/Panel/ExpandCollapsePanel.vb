@@ -983,15 +983,15 @@ Partial Public Class ExpandCollapsePanel
                         rightX = expanderRectangle.Left
                     End If
 
-                    leftX = leftX + 5
-                    rightX = rightX - 5
+                    leftX = leftX + headerMargin
+                    rightX = rightX - headerMargin
 
                     ' Centered text splits the line into two segments, each kept 5 pixels away
                     ' from the text.
                     If _headerTextAlign = Alignments.Center Then
                         graphics.DrawLine(separatorPen, leftX, lineY, _
-                                          textRectangle.Left - 5, lineY)
-                        graphics.DrawLine(separatorPen, textRectangle.Right + 5, lineY, rightX, lineY)
+                                          textRectangle.Left - headerMargin, lineY)
+                        graphics.DrawLine(separatorPen, textRectangle.Right + headerMargin, lineY, rightX, lineY)
                     Else
                         graphics.DrawLine(separatorPen, leftX, lineY, _
                                           rightX, lineY)
