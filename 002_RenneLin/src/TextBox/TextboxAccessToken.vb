@@ -458,10 +458,7 @@ Partial Public Class TextboxAccessToken
     End Property
     Private _ToolTipButton As String = "_ToolTipButton"
     Public Sub NewButton()
-        Dim NewB As RoundedFlashingButton = BTN
-
-
-        With NewB
+        With BTN
             ' The button is two pixels taller than the inner box's client area and starts at y =
             ' -1, overhanging it by a pixel at top and bottom. With a 110 x 16 client area it is
             ' 25 x 18 at (84, -1), since x = 110 - 25 - 1.
