@@ -358,8 +358,8 @@ Public Class TextboxButton : Inherits Control
         End Get
         Set(ByVal value As String)
             _ToolTipTextbox = value
-            Static TOTP As New ToolTip
-            With TOTP
+            Static tips As New ToolTip
+            With tips
                 ' The tip appears after 1 s, stays for 5 s, and reappears after 0.5 s between
                 ' targets. ShowAlways shows it even when the form is inactive.
                 .AutoPopDelay = 5000
@@ -537,8 +537,8 @@ Public Class TextboxButton : Inherits Control
         End Get
         Set(ByVal value As String)
             _ToolTipButton = value
-            Static TOTP As New ToolTip
-            With TOTP
+            Static tips As New ToolTip
+            With tips
                 ' Same timings as the text box tooltip.
                 .AutoPopDelay = 5000
                 .InitialDelay = 1000
