@@ -172,8 +172,7 @@ Public Class TextboxButton : Inherits Control
             Dim tblines As List(Of String) = TB.Lines.ToList
             ' Drops empty lines and repeated lines. Whitespace-only lines are kept, because only
             ' null or empty strings are filtered out.
-            Dim TBArray = (From t In tblines Where Not String.IsNullOrEmpty(t.ToString) Distinct).ToList
-            Return TBArray
+            Return (From t In tblines Where Not String.IsNullOrEmpty(t.ToString) Distinct).ToList
         End Get
     End Property
 #End Region
