@@ -18,7 +18,7 @@ Namespace TrackBar
         'Rectangle Positions
         Private TrackBarHandleRect, ValueRect As Rectangle
 
-        Private VlaueLGB, TrackBarHandleLGB As LinearGradientBrush
+        Private ValueLGB, TrackBarHandleLGB As LinearGradientBrush
 
         ''' <summary>
         ''' While this is True, mouse moves set Value. OnMouseUp clears it.
@@ -310,12 +310,12 @@ Namespace TrackBar
             PipeBorder = RoundRect(0, 8, Width - 1, 6, 3)
             TrackBarHandle = New GraphicsPath
             TrackBarHandle.AddEllipse(TrackBarHandleRect)
-            VlaueLGB = New LinearGradientBrush(ValueRect, ControlPaint.Light(_FilledTrackColour), _FilledTrackColour, 90.0F)
+            ValueLGB = New LinearGradientBrush(ValueRect, ControlPaint.Light(_FilledTrackColour), _FilledTrackColour, 90.0F)
             TrackBarHandleLGB = New LinearGradientBrush(TrackBarHandleRect, _BallUpColor, _BallDownColor, 90.0F)
 
             Using barBrush As New SolidBrush(_BarColor), filled = RoundRect(ValueRect, 3)
                 G.FillPath(barBrush, PipeBorder)
-                G.FillPath(VlaueLGB, filled)
+                G.FillPath(ValueLGB, filled)
                 If _ShowFilledTrackLine Then
                     Using linePen As New Pen(_FilledTrackLineColor)
                         G.DrawPath(linePen, filled)
@@ -335,7 +335,7 @@ Namespace TrackBar
                 End Using
             End If
 
-            PipeBorder.Dispose() : TrackBarHandle.Dispose() : VlaueLGB.Dispose() : TrackBarHandleLGB.Dispose()
+            PipeBorder.Dispose() : TrackBarHandle.Dispose() : ValueLGB.Dispose() : TrackBarHandleLGB.Dispose()
         End Sub
 
         ''' <summary>
