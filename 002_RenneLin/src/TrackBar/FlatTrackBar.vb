@@ -33,7 +33,7 @@ Namespace TrackBar
         Private _Maximum As Integer = 10
         Public Event ValueChanged()
         Private _Value As Integer = 0
-        Private DividedValue As ValueDivisor = ValueDivisor.By1
+        Private _ValueDivisor As ValueDivisor = ValueDivisor.By1
 #End Region
 #End Region
 
@@ -108,10 +108,10 @@ Namespace TrackBar
         <Category("Base")>
         Public Property ValueDivison As ValueDivisor
             Get
-                Return DividedValue
+                Return _ValueDivisor
             End Get
             Set(ByVal v As ValueDivisor)
-                DividedValue = v
+                _ValueDivisor = v
                 Invalidate()
             End Set
         End Property
@@ -130,14 +130,14 @@ Namespace TrackBar
         Public Property ValueToSet As Single
             Get
                 ' Example: Value 1234 with By100 gives 12.34. By1 returns Value unchanged.
-                Dim valueToDb As Single = (CDbl(_Value) / DividedValue)
+                Dim valueToDb As Single = (CDbl(_Value) / _ValueDivisor)
                 Return valueToDb
             End Get
 
             Set(ByVal v As Single)
                 ' This goes through Value, so the result is converted to Integer (rounded) and
                 ' clamped. Example: 12.34 with By100 sets 1234.
-                Value = v * DividedValue
+                Value = v * _ValueDivisor
             End Set
         End Property
 
