@@ -130,8 +130,7 @@ Namespace TrackBar
         Public Property ValueToSet As Single
             Get
                 ' Example: Value 1234 with By100 gives 12.34. By1 returns Value unchanged.
-                Dim valueToDb As Single = (CDbl(_Value) / _ValueDivisor)
-                Return valueToDb
+                Return CDbl(_Value) / _ValueDivisor
             End Get
 
             Set(ByVal v As Single)
