@@ -195,10 +195,10 @@ Namespace RadioBox
 
                 End Using
                 If Checked Then
-                    Using CheckColor As New SolidBrush(CheckedColor)
+                    Using checkBrush As New SolidBrush(CheckedColor)
                         ' The 8 px dot at (4,4) is centred in the 16 px circle: both have their
                         ' centre at (8,8).
-                        G.FillEllipse(CheckColor, New Rectangle(4, 4, 8, 8))
+                        G.FillEllipse(checkBrush, New Rectangle(4, 4, 8, 8))
                     End Using
                 End If
             Else
@@ -213,8 +213,8 @@ Namespace RadioBox
 
                 End Using
                 If Checked Then
-                    Using CheckColor As New SolidBrush(unEnabledCheckedColor)
-                        G.FillEllipse(CheckColor, New Rectangle(4, 4, 8, 8))
+                    Using checkBrush As New SolidBrush(unEnabledCheckedColor)
+                        G.FillEllipse(checkBrush, New Rectangle(4, 4, 8, 8))
                     End Using
                 End If
             End If
