@@ -109,11 +109,8 @@ Public Class ListViewEmbeddedControls
             End If
         Next
 
-        Dim r As New Rectangle
         ' Calculate the bounds of the subitem
-        r = New Rectangle(ColOffset, ColBounds.Top, Columns(Subitems(i)).Width, ColBounds.Height)
-
-        Return r
+        Return New Rectangle(ColOffset, ColBounds.Top, Columns(Subitems(i)).Width, ColBounds.Height)
     End Function
 
     Public Sub AddEmbeddedControl(ByVal c As Control, ByVal col As Integer, ByVal row As Integer)
