@@ -134,18 +134,18 @@ Public Class ImageTabControl
                     Dim R As Rectangle
                     Dim R2 As Rectangle
 
-                    Dim zLoc As New Point(Me.GetTabRect(i).Location.X - 2, Me.GetTabRect(i).Location.Y - 2)
+                    Dim tabLoc As New Point(Me.GetTabRect(i).Location.X - 2, Me.GetTabRect(i).Location.Y - 2)
                     ' R is 2 px up and left of the tab rect, 3 px wider and 8 px shorter.
-                    R = New Rectangle(zLoc, New Size(Me.GetTabRect(i).Width + 3, Me.GetTabRect(i).Height - 8))
+                    R = New Rectangle(tabLoc, New Size(Me.GetTabRect(i).Width + 3, Me.GetTabRect(i).Height - 8))
 
                     Using BackBrush As New SolidBrush(SelectedBackColor)
                         .FillRectangle(BackBrush, R.X, R.Y, R.Width - 4, R.Height + 3)
                     End Using
 
-                    Dim yLoc As New Point(Me.GetTabRect(i).X - 2, Me.GetTabRect(i).Location.Y - IIf(i = 0, 1, 1))
+                    Dim barLoc As New Point(Me.GetTabRect(i).X - 2, Me.GetTabRect(i).Location.Y - IIf(i = 0, 1, 1))
 
                     ' The accent bar is 4 px wide on the left edge of the selected tab.
-                    R2 = New Rectangle(yLoc, New Size(4, Me.GetTabRect(i).Height - 7))
+                    R2 = New Rectangle(barLoc, New Size(4, Me.GetTabRect(i).Height - 7))
 
                     Using LineBrush As New SolidBrush(LineColor)
                         .FillRectangle(LineBrush, R2)
@@ -168,8 +168,8 @@ Public Class ImageTabControl
 
                     Dim R As Rectangle
 
-                    Dim bLoc As New Point(Me.GetTabRect(i).Location.X - 2, Me.GetTabRect(i).Location.Y - 2)
-                    R = New Rectangle(bLoc, New Size(Me.GetTabRect(i).Width + 3, Me.GetTabRect(i).Height - 8))
+                    Dim tabLoc As New Point(Me.GetTabRect(i).Location.X - 2, Me.GetTabRect(i).Location.Y - 2)
+                    R = New Rectangle(tabLoc, New Size(Me.GetTabRect(i).Width + 3, Me.GetTabRect(i).Height - 8))
 
                     Using BoldFont As New Drawing.Font(Me.Font.FontFamily, Me.Font.Size, System.Drawing.FontStyle.Bold), TextBrush As New SolidBrush(UnSelectedTextForeColor), SF As New StringFormat() With {.Alignment = StringAlignment.Near}
                         .DrawString(Me.TabPages(i).Text, BoldFont, TextBrush, New Rectangle(R.Left + 40, R.Top + 12, R.Width - 40, R.Height), SF)
