@@ -80,12 +80,12 @@ Partial Public Class TextboxAccessToken
         MyBase.OnResize(e)
 
         If MultiLine = False Then
-            Dim i As Integer = TB.Height
+            Dim tbHeight As Integer = TB.Height
             ' Single-line mode keeps the inner box's own font-driven height and centres it. With
             ' Height 29 and an inner height of 16, CInt(6.5) rounds to even and gives y = 6. Width
             ' minus 20 leaves 10px on each side, so 130 becomes 110.
-            TB.Location = New Point(10, CInt(Height / 2 - i / 2 - 0))
-            TB.Size = New Size(Width - 20, i)
+            TB.Location = New Point(10, CInt(Height / 2 - tbHeight / 2 - 0))
+            TB.Size = New Size(Width - 20, tbHeight)
         Else
             TB.Location = New Point(10, 10)
             TB.Size = New Size(Width - 20, Height - 20)
