@@ -622,11 +622,11 @@ Partial Public Class ExpandCollapsePanel
         End If
         If Not _headerIcon Is Nothing Then
             headerHeight = Math.Max(headerHeight, _
-                CInt(_headerIcon.Height))
+                _headerIcon.Height)
         End If
         If Not _headerHotIcon Is Nothing Then
             headerHeight = Math.Max(headerHeight, _
-                CInt(_headerHotIcon.Height))
+                _headerHotIcon.Height)
         End If
         ' Both expander icons are read without a null check, so they must be set while Expander is
         ' True.
@@ -814,12 +814,12 @@ Partial Public Class ExpandCollapsePanel
         bodyPath.Dispose()
 
         ' update collapse/expand toggle rectangle
-        TrackHeaderClick = New YourObject With {.Location = New Point(0, 0), .Size = New Size(105, headerHeight)}
+        TrackHeaderClick = New HeaderHitArea With {.Location = New Point(0, 0), .Size = New Size(105, headerHeight)}
     End Sub
     ''' <summary>
     ''' A location and size pair used only for hit testing header presses.
     ''' </summary>
-    Private Class YourObject
+    Private Class HeaderHitArea
         Public Property Location() As Point
             Get
                 Return _Location
@@ -983,15 +983,15 @@ Partial Public Class ExpandCollapsePanel
                         rightX = expanderRectangle.Left
                     End If
 
-                    leftX = leftX + 5
-                    rightX = rightX - 5
+                    leftX = leftX + headerMargin
+                    rightX = rightX - headerMargin
 
                     ' Centered text splits the line into two segments, each kept 5 pixels away
                     ' from the text.
                     If _headerTextAlign = Alignments.Center Then
                         graphics.DrawLine(separatorPen, leftX, lineY, _
-                                          textRectangle.Left - 5, lineY)
-                        graphics.DrawLine(separatorPen, textRectangle.Right + 5, lineY, rightX, lineY)
+                                          textRectangle.Left - headerMargin, lineY)
+                        graphics.DrawLine(separatorPen, textRectangle.Right + headerMargin, lineY, rightX, lineY)
                     Else
                         graphics.DrawLine(separatorPen, leftX, lineY, _
                                           rightX, lineY)
@@ -1031,7 +1031,7 @@ Partial Public Class ExpandCollapsePanel
 
     Event HeaderClick(sender As Object, e As MouseEventArgs)
 
-    Private TrackHeaderClick As YourObject
+    Private TrackHeaderClick As HeaderHitArea
     Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
         ' The hit area is the one recorded by the last paint: 105 pixels wide and headerHeight
         ' tall from the top-left corner. MyBase.OnMouseDown is not called here, so the base

@@ -172,8 +172,7 @@ Public Class TextboxButton : Inherits Control
             Dim tblines As List(Of String) = TB.Lines.ToList
             ' Drops empty lines and repeated lines. Whitespace-only lines are kept, because only
             ' null or empty strings are filtered out.
-            Dim TBArray = (From t In tblines Where Not String.IsNullOrEmpty(t.ToString) Distinct).ToList
-            Return TBArray
+            Return (From t In tblines Where Not String.IsNullOrEmpty(t.ToString) Distinct).ToList
         End Get
     End Property
 #End Region
@@ -358,8 +357,8 @@ Public Class TextboxButton : Inherits Control
         End Get
         Set(ByVal value As String)
             _ToolTipTextbox = value
-            Static TOTP As New ToolTip
-            With TOTP
+            Static tips As New ToolTip
+            With tips
                 ' The tip appears after 1 s, stays for 5 s, and reappears after 0.5 s between
                 ' targets. ShowAlways shows it even when the form is inactive.
                 .AutoPopDelay = 5000
@@ -537,8 +536,8 @@ Public Class TextboxButton : Inherits Control
         End Get
         Set(ByVal value As String)
             _ToolTipButton = value
-            Static TOTP As New ToolTip
-            With TOTP
+            Static tips As New ToolTip
+            With tips
                 ' Same timings as the text box tooltip.
                 .AutoPopDelay = 5000
                 .InitialDelay = 1000

@@ -18,7 +18,7 @@ Namespace TrackBar
         'Rectangle Positions
         Private TrackBarHandleRect, ValueRect As Rectangle
 
-        Private VlaueLGB, TrackBarHandleLGB As LinearGradientBrush
+        Private ValueLGB, TrackBarHandleLGB As LinearGradientBrush
 
         ''' <summary>
         ''' While this is True, mouse moves set Value. OnMouseUp clears it.
@@ -33,7 +33,7 @@ Namespace TrackBar
         Private _Maximum As Integer = 10
         Public Event ValueChanged()
         Private _Value As Integer = 0
-        Private DividedValue As ValueDivisor = ValueDivisor.By1
+        Private _ValueDivisor As ValueDivisor = ValueDivisor.By1
 #End Region
 #End Region
 
@@ -108,10 +108,10 @@ Namespace TrackBar
         <Category("Base")>
         Public Property ValueDivison As ValueDivisor
             Get
-                Return DividedValue
+                Return _ValueDivisor
             End Get
             Set(ByVal v As ValueDivisor)
-                DividedValue = v
+                _ValueDivisor = v
                 Invalidate()
             End Set
         End Property
@@ -130,14 +130,13 @@ Namespace TrackBar
         Public Property ValueToSet As Single
             Get
                 ' Example: Value 1234 with By100 gives 12.34. By1 returns Value unchanged.
-                Dim valueToDb As Single = (CDbl(_Value) / DividedValue)
-                Return valueToDb
+                Return CDbl(_Value) / _ValueDivisor
             End Get
 
             Set(ByVal v As Single)
                 ' This goes through Value, so the result is converted to Integer (rounded) and
                 ' clamped. Example: 12.34 with By100 sets 1234.
-                Value = v * DividedValue
+                Value = v * _ValueDivisor
             End Set
         End Property
 
@@ -310,12 +309,12 @@ Namespace TrackBar
             PipeBorder = RoundRect(0, 8, Width - 1, 6, 3)
             TrackBarHandle = New GraphicsPath
             TrackBarHandle.AddEllipse(TrackBarHandleRect)
-            VlaueLGB = New LinearGradientBrush(ValueRect, ControlPaint.Light(_FilledTrackColour), _FilledTrackColour, 90.0F)
+            ValueLGB = New LinearGradientBrush(ValueRect, ControlPaint.Light(_FilledTrackColour), _FilledTrackColour, 90.0F)
             TrackBarHandleLGB = New LinearGradientBrush(TrackBarHandleRect, _BallUpColor, _BallDownColor, 90.0F)
 
             Using barBrush As New SolidBrush(_BarColor), filled = RoundRect(ValueRect, 3)
                 G.FillPath(barBrush, PipeBorder)
-                G.FillPath(VlaueLGB, filled)
+                G.FillPath(ValueLGB, filled)
                 If _ShowFilledTrackLine Then
                     Using linePen As New Pen(_FilledTrackLineColor)
                         G.DrawPath(linePen, filled)
@@ -335,7 +334,7 @@ Namespace TrackBar
                 End Using
             End If
 
-            PipeBorder.Dispose() : TrackBarHandle.Dispose() : VlaueLGB.Dispose() : TrackBarHandleLGB.Dispose()
+            PipeBorder.Dispose() : TrackBarHandle.Dispose() : ValueLGB.Dispose() : TrackBarHandleLGB.Dispose()
         End Sub
 
         ''' <summary>
