@@ -49,22 +49,22 @@ Partial Public Class WebpageClient
         End If
 
 
-        Dim theSearcherForm As MultipartFormDataContent = New MultipartFormDataContent
+        Dim UploadForm As MultipartFormDataContent = New MultipartFormDataContent
 
-        Dim TheSearcher As ByteArrayContent = New ByteArrayContent(TheToUp)
-        theSearcherForm.Add(TheSearcher, "files", IO.Path.GetFileName(zipfilepath))
+        Dim ZipContent As ByteArrayContent = New ByteArrayContent(TheToUp)
+        UploadForm.Add(ZipContent, "files", IO.Path.GetFileName(zipfilepath))
 
-        Dim CustmH = New Base.HCHandler
-        Dim ProgresshH = New ProgressMessageHandler(CustmH)
+        Dim Handler = New Base.HCHandler
+        Dim ProgressHandler = New ProgressMessageHandler(Handler)
 
-        AddHandler ProgresshH.HttpSendProgress, Sub(ByVal sender As Object, ByVal e As HttpProgressEventArgs)
+        AddHandler ProgressHandler.HttpSendProgress, Sub(ByVal sender As Object, ByVal e As HttpProgressEventArgs)
                                                     If ReportCls IsNot Nothing Then ReportCls.Report(New ReportStatus(e.ProgressPercentage, e.BytesTransferred, e.TotalBytes, "Uploading..."))
                                                 End Sub
 
         Dim Result As String
         Try
-            Using HttpClienth = New HttpClient(ProgresshH), ResultUploadh As HttpResponseMessage = Await HttpClienth.PostAsync("http://html5.cloudapp.net", theSearcherForm, token)
-                Result = Await ResultUploadh.Content.ReadAsStringAsync
+            Using Client = New HttpClient(ProgressHandler), Response As HttpResponseMessage = Await Client.PostAsync("http://html5.cloudapp.net", UploadForm, token)
+                Result = Await Response.Content.ReadAsStringAsync
             End Using
         Finally
             If File.Exists(zipfilepath) Then File.Delete(zipfilepath)

@@ -43,20 +43,20 @@ Partial Public Class WebpageClient
             IO.File.WriteAllBytes(zipfilepath, TheToUp)
         End If
 
-        Dim theSearcherForm As MultipartFormDataContent = New MultipartFormDataContent
+        Dim UploadForm As MultipartFormDataContent = New MultipartFormDataContent
 
-        Dim TheSearcher As ByteArrayContent = New ByteArrayContent(TheToUp)
+        Dim ZipContent As ByteArrayContent = New ByteArrayContent(TheToUp)
         ' The field is named file here, and filetype zip is sent beside it; the HTML5 upload uses
         ' files and sends no type field.
-        theSearcherForm.Add(TheSearcher, "file", IO.Path.GetFileName(zipfilepath))
-        theSearcherForm.Add(New StringContent("zip"), "filetype")
+        UploadForm.Add(ZipContent, "file", IO.Path.GetFileName(zipfilepath))
+        UploadForm.Add(New StringContent("zip"), "filetype")
 
-        Dim CustmH = New Base.HCHandler
-        Dim ProgresshH = New ProgressMessageHandler(CustmH)
+        Dim Handler = New Base.HCHandler
+        Dim ProgressHandler = New ProgressMessageHandler(Handler)
 
         ' Progress covers the request body only; the handler checks ReportCls on each event
         ' because it is optional.
-        AddHandler ProgresshH.HttpSendProgress, Sub(ByVal sender As Object, ByVal e As HttpProgressEventArgs)
+        AddHandler ProgressHandler.HttpSendProgress, Sub(ByVal sender As Object, ByVal e As HttpProgressEventArgs)
                                                     If ReportCls IsNot Nothing Then ReportCls.Report(New ReportStatus(e.ProgressPercentage, e.BytesTransferred, e.TotalBytes, "Uploading..."))
                                                 End Sub
 
@@ -64,21 +64,21 @@ Partial Public Class WebpageClient
         Try
             ' PostAsync throws when token is cancelled but not on an error status, so the body is
             ' parsed either way.
-            Using HttpClienth = New HttpClient(ProgresshH), ResultUploadh As HttpResponseMessage = Await HttpClienth.PostAsync("http://api.simplesilo.com/upload", theSearcherForm, token)
-                Result = Await ResultUploadh.Content.ReadAsStringAsync
+            Using Client = New HttpClient(ProgressHandler), Response As HttpResponseMessage = Await Client.PostAsync("http://api.simplesilo.com/upload", UploadForm, token)
+                Result = Await Response.Content.ReadAsStringAsync
             End Using
         Finally
             If File.Exists(zipfilepath) Then File.Delete(zipfilepath)
         End Try
 
-        Dim Iminent As New JSON.JSON_SimpleSilo
+        Dim SimpleSilo As New JSON.JSON_SimpleSilo
         ' An empty body deserializes to Nothing, while malformed JSON throws instead of returning
         ' Nothing.
-        Iminent = JsonConvert.DeserializeObject(Of JSON.JSON_SimpleSilo)(Result)
-        If Iminent Is Nothing Then Return Nothing
+        SimpleSilo = JsonConvert.DeserializeObject(Of JSON.JSON_SimpleSilo)(Result)
+        If SimpleSilo Is Nothing Then Return Nothing
 
         ' The whole service answer is returned, not a link, so callers read the URL from
         ' JSON_SimpleSilo.
-        Return Iminent
+        Return SimpleSilo
     End Function
 End Class
