@@ -32,15 +32,13 @@ Partial Public Class PdfClient
             Using request As New HttpRequestMessage()
                 request.RequestUri = New Uri("https://pdf-ace.com/")
                 request.Method = HttpMethod.Post
-                Dim d As New Net.Http.FormUrlEncodedContent(dict)
-                request.Content = d
+                request.Content = New Net.Http.FormUrlEncodedContent(dict)
                 ' ResponseContentRead buffers the whole body before SendAsync completes.
                 Using response As HttpResponseMessage = Await httpClient.SendAsync(request, HttpCompletionOption.ResponseContentRead).ConfigureAwait(False)
                     ' On any other status the function ends without a value and returns Nothing
                     ' rather than throwing.
                     If response.IsSuccessStatusCode = True Then
-                        Dim ts = Await response.Content.ReadAsByteArrayAsync
-                        Return ts
+                        Return Await response.Content.ReadAsByteArrayAsync
                     End If
                 End Using
             End Using
@@ -65,14 +63,12 @@ Partial Public Class PdfClient
             Using request As New HttpRequestMessage()
                 request.RequestUri = New Uri("https://api.pdfshift.io/v2/convert/")
                 request.Method = HttpMethod.Post
-                Dim d As New Net.Http.FormUrlEncodedContent(dict)
-                request.Content = d
+                request.Content = New Net.Http.FormUrlEncodedContent(dict)
                 Using response As HttpResponseMessage = Await httpClient.SendAsync(request, HttpCompletionOption.ResponseContentRead).ConfigureAwait(False)
                     ' A failed status returns Nothing, while the lookup methods below throw
                     ' instead.
                     If response.IsSuccessStatusCode = True Then
-                        Dim ts = Await response.Content.ReadAsByteArrayAsync
-                        Return ts
+                        Return Await response.Content.ReadAsByteArrayAsync
                     End If
                 End Using
             End Using
@@ -118,15 +114,14 @@ Partial Public Class PdfClient
                 request.Method = HttpMethod.Post
                 request.Content = content
                 Using response As HttpResponseMessage = Await client.SendAsync(request, HttpCompletionOption.ResponseContentRead).ConfigureAwait(False)
-                    Dim jsons = Await response.Content.ReadAsStringAsync
-                    Dim responsejson = jsons
+                    Dim responsejson = Await response.Content.ReadAsStringAsync
 
                     If response.IsSuccessStatusCode = True Then
                         MsgBox(responsejson)
                         ' The reply with all double quotes removed is used as the task id, so
                         ' "abc" in quotes becomes abc. The raw reply, quotes kept, is what gets
                         ' returned.
-                        Dim r = Await GetDirectUrl(responsejson.Replace("""", ""))
+                        Await GetDirectUrl(responsejson.Replace("""", ""))
                         Return responsejson
                     Else
                         ' Any non-success status is thrown with its status code attached.
@@ -153,8 +148,7 @@ Partial Public Class PdfClient
 
             Using response As HttpResponseMessage = Await client.GetAsync(u).ConfigureAwait(False)
                 Using responseContent As HttpContent = response.Content
-                    Dim jsons = Await responseContent.ReadAsStringAsync
-                    Dim responsejson = jsons
+                    Dim responsejson = Await responseContent.ReadAsStringAsync
 
                     If response.IsSuccessStatusCode = True Then
                         Return JsonConvert.DeserializeObject(Of JSON_SejdaUploadImageGetID)(responsejson, Base.JSONhandler)
@@ -174,8 +168,7 @@ Partial Public Class PdfClient
 
 
             Using response As HttpResponseMessage = Await client.GetAsync(u).ConfigureAwait(False)
-                Dim jsons = Await response.Content.ReadAsStringAsync
-                Dim responsejson = jsons
+                Dim responsejson = Await response.Content.ReadAsStringAsync
 
                 If response.IsSuccessStatusCode = True Then
                 Else
@@ -192,8 +185,7 @@ Partial Public Class PdfClient
             ' path or adds a query.
             Dim u As New Uri("https://pdfhost.io/api/edit/document/" & url)
             Using response As HttpResponseMessage = Await client.GetAsync(u).ConfigureAwait(False)
-                Dim jsons = Await response.Content.ReadAsStringAsync
-                Dim responsejson = jsons
+                Dim responsejson = Await response.Content.ReadAsStringAsync
                 If response.IsSuccessStatusCode = True Then
                     Dim jsonresult = JsonConvert.DeserializeObject(Of JSON.JSON_DirectPDFlink)(responsejson, Base.JSONhandler)
 
