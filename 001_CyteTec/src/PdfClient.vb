@@ -138,7 +138,7 @@ Partial Public Class PdfClient
     Private Shared Async Function GetDirectUrl(id As String) As Task(Of JSON_SejdaUploadImageGetID)
         ' The result page is requested first. If it returns a failed status, an exception is
         ' thrown before the task itself is read.
-        Await GetDirectUrl2(id)
+        Await GetResultPage(id)
 
         Using client As New Base.HttpClient(New Base.HCHandler())
 
@@ -161,7 +161,7 @@ Partial Public Class PdfClient
         End Using
     End Function
 
-    Private Shared Async Function GetDirectUrl2(id As String) As Task(Of JSON_SejdaUploadImageGetID)
+    Private Shared Async Function GetResultPage(id As String) As Task(Of JSON_SejdaUploadImageGetID)
         Using client As New Base.HttpClient(New Base.HCHandler())
 
             Dim u As New Uri(String.Format("https://www.sejda.com/result?id={0}", id))
