@@ -7,10 +7,10 @@ Partial Public Class WebpageClient : Implements IWebpage
         ' status check instead of being followed.
         hc.AllowAutoRedirect = False
         Dim ph As New Net.Http.Handlers.ProgressMessageHandler(hc)
-        Using hc1 As Base.HttpClient = New Base.HttpClient(ph)
+        Using client As Base.HttpClient = New Base.HttpClient(ph)
             ' PageUrl is appended verbatim after /save/, scheme included.
             Dim request As New Uri($"https://web.archive.org/save/{PageUrl}")
-            Using res As Net.Http.HttpResponseMessage = Await hc1.GetAsync(request).ConfigureAwait(False)
+            Using res As Net.Http.HttpResponseMessage = Await client.GetAsync(request).ConfigureAwait(False)
                 If res.StatusCode = Net.HttpStatusCode.OK OrElse res.StatusCode = Net.HttpStatusCode.Found Then
                     ' Content-Location carries only a path, so the archive host is prefixed to
                     ' form an absolute address; a redirect without it gives the address in Location.
