@@ -70,8 +70,7 @@ Public Class ezgif
             ' breaks, so each line gives at most one match.
             UploadUrl = FinalBetween(UploadResult, "files/[0-9]{4}/", ".[a-zA-Z0-9]{2,}")
             ' Size is empty when the page has no " Size: <b>" marker.
-            Dim re As JSON.JSON_ezgifVideoCutter = New JSON.JSON_ezgifVideoCutter With {.ConvertedVideoUrl = $"https://s4.ezgif.com/files/{UploadUrl}", .Size = Between(UploadResult, " Size: <b>", "</b>")}
-            Return re
+            Return New JSON.JSON_ezgifVideoCutter With {.ConvertedVideoUrl = $"https://s4.ezgif.com/files/{UploadUrl}", .Size = Between(UploadResult, " Size: <b>", "</b>")}
         End Using
     End Function
 
