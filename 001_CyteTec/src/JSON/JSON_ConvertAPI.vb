@@ -18,8 +18,7 @@ Public Class JSON_convertapi_File
     ''' </summary>
     ReadOnly Property FileInBytes As Byte()
         Get
-            Dim convertedBytes As Byte() = Convert.FromBase64String(Me.FileData)
-            Return convertedBytes
+            Return Convert.FromBase64String(Me.FileData)
         End Get
     End Property
     ''' <summary>

@@ -15,8 +15,7 @@ Public Class JSON_Imgur
             _SecToResetPostRateLimit = value
         End Set
         Get
-            Dim _ConvertToString = ISisFunctions.Seconds_To_MinHrsDay.SetSeconds(_SecToResetPostRateLimit)
-            SecToResetPostRateLimit = _ConvertToString
+            SecToResetPostRateLimit = ISisFunctions.Seconds_To_MinHrsDay.SetSeconds(_SecToResetPostRateLimit)
         End Get
     End Property
 

@@ -17,8 +17,7 @@ Public Class JSON_Imgur_data
             _size = value
         End Set
         Get
-            Dim _ConvertToString = ISisFunctions.Bytes_To_KbMbGb.SetBytes(_size)
-            size = _ConvertToString
+            size = ISisFunctions.Bytes_To_KbMbGb.SetBytes(_size)
         End Get
     End Property
 

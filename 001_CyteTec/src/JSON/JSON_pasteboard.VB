@@ -8,8 +8,7 @@ Public Class JSON_pasteboard
             _url = value
         End Set
         Get
-            Dim _replaced As String = _url.Replace("https://pasteboard.co/", "https://cdn.pbrd.co/images/")
-            url = _replaced
+            url = _url.Replace("https://pasteboard.co/", "https://cdn.pbrd.co/images/")
         End Get
     End Property
     Public Property fileName As String
