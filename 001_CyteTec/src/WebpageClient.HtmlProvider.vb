@@ -58,8 +58,8 @@ Partial Public Class WebpageClient
         Dim ProgressHandler = New ProgressMessageHandler(Handler)
 
         AddHandler ProgressHandler.HttpSendProgress, Sub(ByVal sender As Object, ByVal e As HttpProgressEventArgs)
-                                                    If ReportCls IsNot Nothing Then ReportCls.Report(New ReportStatus(e.ProgressPercentage, e.BytesTransferred, e.TotalBytes, "Uploading..."))
-                                                End Sub
+                                                         If ReportCls IsNot Nothing Then ReportCls.Report(New ReportStatus(e.ProgressPercentage, e.BytesTransferred, e.TotalBytes, "Uploading..."))
+                                                     End Sub
 
         Dim Result As String
         Try

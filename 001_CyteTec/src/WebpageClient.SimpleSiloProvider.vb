@@ -57,8 +57,8 @@ Partial Public Class WebpageClient
         ' Progress covers the request body only; the handler checks ReportCls on each event
         ' because it is optional.
         AddHandler ProgressHandler.HttpSendProgress, Sub(ByVal sender As Object, ByVal e As HttpProgressEventArgs)
-                                                    If ReportCls IsNot Nothing Then ReportCls.Report(New ReportStatus(e.ProgressPercentage, e.BytesTransferred, e.TotalBytes, "Uploading..."))
-                                                End Sub
+                                                         If ReportCls IsNot Nothing Then ReportCls.Report(New ReportStatus(e.ProgressPercentage, e.BytesTransferred, e.TotalBytes, "Uploading..."))
+                                                     End Sub
 
         Dim Result As String
         Try
